@@ -1,0 +1,15 @@
+using System;
+using System.Web;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+
+public partial class pages_logs : dortenor.PageBase
+{
+    protected void Page_Load(object sender, EventArgs e)
+    {
+    }
+
+
+
+
+}

@@ -1,0 +1,118 @@
+Option Strict On
+Option Explicit On
+
+
+Imports DortenorWA.userControls
+Namespace Global.ASP
+Public Class account_confirm_aspx
+    Inherits Global.Confirm
+    Implements Global.System.Web.SessionState.IRequiresSessionState, Global.System.Web.IHttpHandler
+
+    Private Shared __initialized As Boolean
+
+    Private Shared __fileDependencies As Object
+
+    <DebuggerNonUserCode()>
+    Public Sub New()
+        MyBase.AppRelativeVirtualPath = "~/Account/Confirm.aspx"
+        If Not account_confirm_aspx.__initialized Then
+            Dim dependencies(2) As String
+            dependencies(0) = "~/Account/Confirm.aspx"
+            dependencies(1) = "~/Light.master"
+            dependencies(2) = "~/Root.master"
+            account_confirm_aspx.__fileDependencies = MyBase.GetWrappedFileDependencies(dependencies)
+            account_confirm_aspx.__initialized = True
+        End If
+    End Sub
+
+    Protected ReadOnly Property Profile() As Global.System.Web.Profile.DefaultProfile
+        Get
+            Return CType(Me.Context.Profile, Global.System.Web.Profile.DefaultProfile)
+        End Get
+    End Property
+
+    Protected ReadOnly Property ApplicationInstance() As global_asax
+        Get
+            Return CType(Me.Context.ApplicationInstance, global_asax)
+        End Get
+    End Property
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControllogin() As Global.DevExpress.Web.ASPxHyperLink
+        Dim link As Global.DevExpress.Web.ASPxHyperLink = New Global.DevExpress.Web.ASPxHyperLink()
+        Me.login = link
+        link.ApplyStyleSheetSkin(Me)
+        link.ApplyStyleSheetThemeInternal()
+        link.ID = "login"
+        link.NavigateUrl = "~/Account/Login.aspx"
+        link.Text = "here"
+        Return link
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlsuccessPanel() As Global.System.Web.UI.WebControls.PlaceHolder
+        Dim holder As Global.System.Web.UI.WebControls.PlaceHolder = New Global.System.Web.UI.WebControls.PlaceHolder()
+        Me.successPanel = holder
+        holder.TemplateControl = Me
+        holder.ID = "successPanel"
+        holder.ViewStateMode = Global.System.Web.UI.ViewStateMode.Disabled
+        holder.Visible = True
+        Dim parser As Global.System.Web.UI.IParserAccessor = holder
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(vbCrLf & "        <p>" & vbCrLf & "            Thank you for confirming your account. Click "))
+        Dim link As Global.DevExpress.Web.ASPxHyperLink = Me.__BuildControllogin()
+        parser.AddParsedSubObject(link)
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(" to login" & vbCrLf & "        </p>" & vbCrLf & "    "))
+        Return holder
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlerrorPanel() As Global.System.Web.UI.WebControls.PlaceHolder
+        Dim holder As Global.System.Web.UI.WebControls.PlaceHolder = New Global.System.Web.UI.WebControls.PlaceHolder()
+        Me.errorPanel = holder
+        holder.TemplateControl = Me
+        holder.ID = "errorPanel"
+        holder.ViewStateMode = Global.System.Web.UI.ViewStateMode.Disabled
+        holder.Visible = False
+        Dim parser As Global.System.Web.UI.IParserAccessor = holder
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(vbCrLf & "        <p>An error has occurred.</p>" & vbCrLf & "    "))
+        Return holder
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Sub __BuildControlClientArea(ByVal __ctrl As Global.System.Web.UI.Control)
+        Dim parser As Global.System.Web.UI.IParserAccessor = __ctrl
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(vbCrLf & "     " & vbCrLf & "    <div class=""accountHeader"">" & vbCrLf & "        <h2>Account Confirmation</h2>" & vbCrLf & "    </div>" & vbCrLf & "    "))
+        Dim successHolder As Global.System.Web.UI.WebControls.PlaceHolder = Me.__BuildControlsuccessPanel()
+        parser.AddParsedSubObject(successHolder)
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(vbCrLf & "    "))
+        Dim errorHolder As Global.System.Web.UI.WebControls.PlaceHolder = Me.__BuildControlerrorPanel()
+        parser.AddParsedSubObject(errorHolder)
+        parser.AddParsedSubObject(New Global.System.Web.UI.LiteralControl(vbCrLf))
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Sub __BuildControlTree(ByVal __ctrl As account_confirm_aspx)
+        __ctrl.MasterPageFile = "~/Light.master"
+        Me.InitializeCulture()
+        MyBase.AddContentTemplate("MainContent", New Global.System.Web.UI.CompiledTemplateBuilder(New Global.System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControlClientArea)))
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Protected Overrides Sub FrameworkInitialize()
+        MyBase.FrameworkInitialize()
+        Me.__BuildControlTree(Me)
+        MyBase.AddWrappedFileDependencies(account_confirm_aspx.__fileDependencies)
+        MyBase.Request.ValidateInput()
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Public Overrides Function GetTypeHashCode() As Integer
+        Return 1821754322
+    End Function
+
+    <DebuggerNonUserCode()>
+    Public Overrides Sub ProcessRequest(ByVal requestContext As Global.System.Web.HttpContext)
+        MyBase.ProcessRequest(requestContext)
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,19 @@
+Option Strict On
+Option Explicit On
+Imports DortenorWA.userControls
+Namespace Global.ASP
+Partial Public Class usercontrols_design_edit_ascx
+
+    Protected ReadOnly Property Profile As Global.System.Web.Profile.DefaultProfile
+        Get
+            Return CType(Me.Context.Profile, Global.System.Web.Profile.DefaultProfile)
+        End Get
+    End Property
+
+    Protected ReadOnly Property ApplicationInstance As global_asax
+        Get
+            Return CType(Me.Context.ApplicationInstance, global_asax)
+        End Get
+    End Property
+End Class
+End Namespace

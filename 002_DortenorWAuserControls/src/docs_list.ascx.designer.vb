@@ -1,0 +1,23 @@
+Imports DortenorWA.userControls
+Namespace Global.ASP
+Partial Public Class usercontrols_docs_list_ascx
+
+    '''<summary>
+    '''Profile property.
+    '''</summary>
+    Protected ReadOnly Property Profile() As Global.System.Web.Profile.DefaultProfile
+        Get
+            Return CType(Me.Context.Profile, Global.System.Web.Profile.DefaultProfile)
+        End Get
+    End Property
+
+    '''<summary>
+    '''ApplicationInstance property.
+    '''</summary>
+    Protected ReadOnly Property ApplicationInstance() As Global.global_asax
+        Get
+            Return CType(Me.Context.ApplicationInstance, Global.global_asax)
+        End Get
+    End Property
+End Class
+End Namespace

@@ -1,0 +1,84 @@
+Option Strict On
+Option Explicit On
+
+Imports DortenorWA.userControls
+Namespace Global.ASP
+Public Class pages_unit_item_aspx
+    Inherits Global.pages_unit_item
+    Implements System.Web.SessionState.IRequiresSessionState, System.Web.IHttpHandler
+
+    Private Shared __initialized As Boolean
+    Private Shared __fileDependencies As Object
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Public Sub New()
+        MyBase.AppRelativeVirtualPath = "~/pages/unit_item.aspx"
+        If Not __initialized Then
+            Dim dependencies(2) As String
+            dependencies(0) = "~/pages/unit_item.aspx"
+            dependencies(1) = "~/Root3.master"
+            dependencies(2) = "~/userControls/unit_item.ascx"
+            __fileDependencies = MyBase.GetWrappedFileDependencies(dependencies)
+            __initialized = True
+        End If
+    End Sub
+
+    Protected ReadOnly Property Profile() As System.Web.Profile.DefaultProfile
+        Get
+            Return CType(Me.Context.Profile, System.Web.Profile.DefaultProfile)
+        End Get
+    End Property
+
+    Protected ReadOnly Property ApplicationInstance() As global_asax
+        Get
+            Return CType(Me.Context.ApplicationInstance, global_asax)
+        End Get
+    End Property
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Private Function __BuildControluc_test() As usercontrols_unit_item_ascx
+        Dim ctrl As New usercontrols_unit_item_ascx()
+        uc_test = ctrl
+        ctrl.InitializeAsUserControl(Me.Page)
+        ctrl.ID = "uc_test"
+        Return ctrl
+    End Function
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Private Sub __BuildControlContent1(ByVal __ctrl As System.Web.UI.Control)
+        Dim parser As System.Web.UI.IParserAccessor = __ctrl
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    "))
+        Dim userControl As usercontrols_unit_item_ascx = __BuildControluc_test()
+        parser.AddParsedSubObject(userControl)
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf))
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Private Sub __BuildControlTree(ByVal __ctrl As pages_unit_item_aspx)
+        __ctrl.Title = ""
+        __ctrl.MasterPageFile = "~/Root3.master"
+        Me.InitializeCulture()
+        MyBase.AddContentTemplate("MainContent", New System.Web.UI.CompiledTemplateBuilder(New System.Web.UI.BuildTemplateMethod(AddressOf __BuildControlContent1)))
+        Dim parser As System.Web.UI.IParserAccessor = __ctrl
+        parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & vbCrLf))
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub FrameworkInitialize()
+        MyBase.FrameworkInitialize()
+        __BuildControlTree(Me)
+        MyBase.AddWrappedFileDependencies(__fileDependencies)
+        MyBase.Request.ValidateInput()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Public Overrides Function GetTypeHashCode() As Integer
+        Return -1058190740
+    End Function
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Public Overrides Sub ProcessRequest(ByVal context As System.Web.HttpContext)
+        MyBase.ProcessRequest(context)
+    End Sub
+End Class
+End Namespace
