@@ -656,13 +656,13 @@ order by b.date_,b.id,t.id";
             cmd.Parameters.Add(p("name", row["doc_name"]));
             cmd.Parameters.Add(p("no", row["bill_no2"]));
             cmd.Parameters.Add(p("iq", iq));
-            cmd.Parameters.Add(p("iu", iu));
+            cmd.Parameters.Add(p("iu", Math.Round(iu, 6)));
             cmd.Parameters.Add(p("oq", oq));
-            cmd.Parameters.Add(p("ou", ou));
-            cmd.Parameters.Add(p("ru", ru));
+            cmd.Parameters.Add(p("ou", Math.Round(ou, 6)));
+            cmd.Parameters.Add(p("ru", Math.Round(ru, 6)));
             cmd.Parameters.Add(p("nq", s[0]));
-            cmd.Parameters.Add(p("nu", s[1]));
-            cmd.Parameters.Add(p("nt", s[0] * s[1]));
+            cmd.Parameters.Add(p("nu", Math.Round(s[1], 6)));
+            cmd.Parameters.Add(p("nt", Math.Round(s[0] * s[1], 6)));
             cmd.Parameters.Add(p("edate", row["e_date"]));
             cmd.ExecuteNonQuery();
         }
@@ -768,7 +768,8 @@ where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int order by t
             ASPxGridViewExporter exporter = new ASPxGridViewExporter();
             exporter.ID = grid.ID + "_exporter";
             exporter.GridViewID = grid.ID;
-            (grid.Parent ?? grid.NamingContainer).Controls.Add(exporter);
+            Control container = grid.Parent ?? grid.NamingContainer;
+            if (container != null) container.Controls.Add(exporter);
             return exporter;
         }
 
