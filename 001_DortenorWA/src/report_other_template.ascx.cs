@@ -821,7 +821,7 @@ a._id,a.cus_id,a.f1,round((case when sum(a.f2)<=0 then abs(sum(a.f2)) else 0 end
 				  select
 a.f_id||'' as _id,0 cus_id, a.f_name f1,
 
-                          (
+                          
     (COALESCE(abs( sum(case when (case when (a.t_cus_id=a.b_id) then -1*a.out_ else   
                           (a.in*a.out_) end)>= 0 then 0 else  (case when (a.t_cus_id=a.b_id) then -1*a.out_ else   
                           (a.in*a.out_) end)  end )),0) 
