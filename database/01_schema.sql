@@ -1,6 +1,7 @@
 -- Tables and views of the application database (PostgreSQL 15).
 -- Loaded by the start command into a new database and re-applied by DB.fun.upgrade_db():
 -- every statement is idempotent (IF NOT EXISTS / OR REPLACE).
+SET client_min_messages = warning;
 
 -- users, roles and permissions
 CREATE TABLE IF NOT EXISTS roles (id serial PRIMARY KEY, name text);
@@ -23,13 +24,17 @@ CREATE TABLE IF NOT EXISTS sys_conf (id integer PRIMARY KEY, value_ text);
 
 -- accounts and cost centres
 CREATE TABLE IF NOT EXISTS account_tree (id bigint PRIMARY KEY, name text, parent_id bigint);
+-- id is the account id within a company (fixed negative ids per company), id_no the row key
+CREATE SEQUENCE IF NOT EXISTS customers_id_seq;
 CREATE TABLE IF NOT EXISTS customers (
-  id serial PRIMARY KEY, name text, acc_p_id bigint, acc_no bigint, id_no integer, comp_id integer,
-  gsm text, email text, address text, vat_no text);
+  id_no serial PRIMARY KEY, id integer NOT NULL DEFAULT nextval('customers_id_seq'), name text, acc_p_id bigint, acc_no bigint, comp_id integer,
+  gsm text, email text, address text, vat_no text, UNIQUE (id, comp_id));
 CREATE TABLE IF NOT EXISTS cc_account_tree (id bigint PRIMARY KEY, name text, parent_id bigint, comp_id integer);
+CREATE SEQUENCE IF NOT EXISTS cc_customers_id_seq;
 CREATE TABLE IF NOT EXISTS cc_customers (
-  id serial PRIMARY KEY, name text, comp_id integer, is_active integer DEFAULT 1, acc_p_id bigint, id_no integer,
-  gsm text, email text, address text);
+  id_no serial PRIMARY KEY, id integer NOT NULL DEFAULT nextval('cc_customers_id_seq'), name text, comp_id integer,
+  is_active integer DEFAULT 1, acc_p_id bigint,
+  gsm text, email text, address text, UNIQUE (id, comp_id));
 
 -- currencies and reference lists
 CREATE TABLE IF NOT EXISTS currency (id serial PRIMARY KEY, name text, code_name text, fils_name text, curr_type integer);
