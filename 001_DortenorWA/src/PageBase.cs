@@ -7,6 +7,7 @@ using System.Web.SessionState;
 using System.Configuration;
 using System.Collections.Generic;
 
+namespace dortenor {
 /// <summary>
 /// هذا الصفحة يجب أن ترث من جميع صفحات الفورم
 /// </summary>
@@ -27,7 +28,7 @@ public class PageBase : System.Web.UI.Page {
         VerifyPermission(page_id);
     }
 
-    protected void Page_Init(object sender, EventArgs e) {
+    protected virtual void Page_Init(object sender, EventArgs e) {
         set_sql_datasource_conn();
     }
 
@@ -218,4 +219,5 @@ select distinct b.id,c.id c_id
             SignOut("ApplicationCookie");
         Response.Redirect("../Account/Login.aspx?url=" + Server.UrlEncode(Request.Url.AbsoluteUri));
     }
+}
 }

@@ -10,6 +10,7 @@ using dortenor;
 
 public partial class pages_account_tree2 : PageBase
 { 
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -10,6 +10,7 @@ using dortenor;
 
 public partial class pages_account_tree2_cc : PageBase
 { 
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

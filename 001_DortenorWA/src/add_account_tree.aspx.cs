@@ -8,6 +8,7 @@ using dortenor;
 
 public partial class pages_add_account_tree : PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -11,6 +11,7 @@ using DevExpress.Web;
 using DevExpress.Xpo;
 public partial class pages_add_adj : PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

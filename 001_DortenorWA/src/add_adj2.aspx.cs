@@ -12,6 +12,7 @@ using DevExpress.Xpo;
 
 public partial class pages_add_adj2 : PageBase
 {
+    protected userControls_adj2_edit uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack && !IsCallback)

@@ -12,6 +12,7 @@ using DevExpress.Xpo;
 
 public partial class pages_add_bill : PageBase
 {
+    protected userControls_bill_edit uc_bill_edit;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack && !IsCallback)

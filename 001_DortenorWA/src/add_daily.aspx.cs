@@ -7,6 +7,8 @@ using System.Web.Services;
 using dortenor;
 public partial class pages_add_daily : PageBase
 {
+    protected global::System.Web.UI.ScriptManager ScriptManager1;
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

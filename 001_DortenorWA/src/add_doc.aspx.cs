@@ -9,6 +9,8 @@ using DevExpress.Web;
 using DevExpress.Xpo;
 public partial class pages_add_doc : PageBase
 {
+    protected global::System.Web.UI.ScriptManager ScriptManager1;
+    protected userControls_transactions_doc_in uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -14,6 +14,7 @@ using DevExpress.Xpo;
 
 public partial class pages_add_manu : PageBase
 {
+    protected userControls_manu_edit uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack && !IsCallback)

@@ -11,6 +11,7 @@ using dortenor;
 
 public partial class pages_add_move : PageBase
 {
+    protected userControls_move_edit uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

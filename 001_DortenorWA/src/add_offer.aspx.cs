@@ -42,6 +42,7 @@ using DevExpress.Richedit.Export.Doc;
 
 public partial class pages_add_offer : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
 

@@ -38,6 +38,8 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_add_open_tr : dortenor.PageBase
 {
+    protected global::System.Web.UI.ScriptManager ScriptManager1;
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         

@@ -3,7 +3,7 @@ using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
-public partial class pages_add_stock : PageBase
+public partial class pages_add_stock : dortenor.PageBase
 {
     /// <summary>
     /// Permission 35 is checked only on the first request; postbacks are not re-checked here.

@@ -32,6 +32,7 @@ using DevExpress.XtraReports.Web.ReportDesigner;
 using static System.Net.Mime.MediaTypeNames;
 public partial class pages_backup_db : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -39,6 +39,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_contact_us : dortenor.PageBase
 {
+    protected dortenor.ControlBase contacts;
     protected void Page_Load(object sender, EventArgs e)
     {
         

@@ -39,6 +39,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_currency : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if(!IsPostBack)

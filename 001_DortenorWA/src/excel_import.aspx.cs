@@ -40,6 +40,7 @@ using DevExpress.Richedit.Export.Doc;
 
 public partial class pages_excel_import : dortenor.PageBase
 {
+    protected userControls_excel_import uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
 

@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_excel_import_account : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -33,6 +33,7 @@ using System.Data.OleDb;
 
 public partial class pages_item_price : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

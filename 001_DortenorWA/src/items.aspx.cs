@@ -36,6 +36,7 @@ using DevExpress.XtraSpellChecker.Native;
 
 public partial class pages_items : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -5,6 +5,7 @@ using System.Web.UI.WebControls;
 
 public partial class pages_logs : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
     }

@@ -39,6 +39,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_print_adj : dortenor.PageBase
 {
+    protected userControls_adj_print uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if(!IsPostBack)

@@ -37,6 +37,7 @@ using DevExpress.XtraReports.Web.ReportDesigner;
 using static System.Net.Mime.MediaTypeNames;
 public partial class pages_print_cost : dortenor.PageBase
 {
+    protected userControls_cost_print uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_print_doc : dortenor.PageBase
 {
+    protected userControls_doc_print uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_print_move : dortenor.PageBase
 {
+    protected userControls_move_print uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

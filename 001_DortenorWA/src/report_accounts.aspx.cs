@@ -41,6 +41,7 @@ using static pages_account_details;
 
 public partial class pages_report_accounts : dortenor.PageBase
 {
+    protected userControls_account_list uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

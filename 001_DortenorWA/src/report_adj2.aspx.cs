@@ -39,6 +39,7 @@ using static pages_account_details;
 
 public partial class pages_report_adj2 : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -37,6 +37,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_balance_sheet : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

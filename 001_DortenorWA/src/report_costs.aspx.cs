@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_costs : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         VerifyPermission(32);

@@ -41,6 +41,7 @@ using static pages_account_details;
 
 public partial class pages_report_customer_details : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         VerifyPermission(31);

@@ -38,6 +38,7 @@ using static pages_account_details;
 
 public partial class pages_report_customer_details2 : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

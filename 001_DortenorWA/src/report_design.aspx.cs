@@ -39,6 +39,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_design : dortenor.PageBase
 {
+    protected userControls_design_list uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

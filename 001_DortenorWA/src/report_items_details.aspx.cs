@@ -39,6 +39,7 @@ using DevExpress.Richedit.Export.Doc;
 
 public partial class pages_report_items_details : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -3,7 +3,7 @@ using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
-public partial class pages_report_manu : PageBase
+public partial class pages_report_manu : dortenor.PageBase
 {
     protected void Page_Load(object sender, EventArgs e)
     {

@@ -40,6 +40,7 @@ using static pages_add_account;
 
 public partial class pages_report_move : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
        

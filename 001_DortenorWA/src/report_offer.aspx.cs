@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_offer : dortenor.PageBase
 {
+    protected userControls_offer_list uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

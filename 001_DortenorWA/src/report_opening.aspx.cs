@@ -38,6 +38,7 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_opening : dortenor.PageBase
 {
+    protected userControls_opening_list uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -15,6 +15,9 @@ using static System.Net.Mime.MediaTypeNames;
 
 public partial class pages_report_other_template : dortenor.PageBase
 {
+    protected global::System.Web.UI.HtmlControls.HtmlLink themeLink;
+    protected userControls_report_other_template uc_test;
+    protected global::System.Web.UI.HtmlControls.HtmlForm form1;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)
@@ -32,9 +35,9 @@ public partial class pages_report_other_template : dortenor.PageBase
     {
         base.Page_Init(sender, e);
 
-        DB.fun DB = define_db();
+        DB.fun db = define_db();
 
-        string style_ = DB.get_sys_conf("23");
+        string style_ = db.get_sys_conf("23");
 
         if (style_ == null || style_ == "Glass")
             style_ = "purple";

@@ -42,6 +42,7 @@ using DevExpress.XtraReports;
 
 public partial class pages_report_total_accounts : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

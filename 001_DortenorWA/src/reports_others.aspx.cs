@@ -38,6 +38,7 @@ using DevExpress.XtraReports.Web.ReportDesigner;
 using static System.Net.Mime.MediaTypeNames;
 public partial class pages_reports_others : dortenor.PageBase
 {
+    protected userControls_reports_others uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -34,6 +34,7 @@ using static pages_account_details;
 
 public partial class pages_unit_item : dortenor.PageBase
 {
+    protected dortenor.ControlBase uc_test;
     protected void Page_Load(object sender, EventArgs e)
     {
         if (!IsPostBack)

@@ -5,7 +5,7 @@ using System.Web.DynamicData;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
-public partial class pages_upgrade : PageBase
+public partial class pages_upgrade : dortenor.PageBase
 {
     protected userControls_upgrade_uc upgrade_uc;
 

@@ -4,7 +4,7 @@ using System.Web.DynamicData;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
-public partial class pages_users : PageBase
+public partial class pages_users : dortenor.PageBase
 {
     protected userControls_user_setting uc_test;
 
