@@ -202,6 +202,15 @@ public partial class userControls_design_edit : dortenor.ControlBase
         th.Start();
        
     }
+    void check_item_price_edit()
+    {
+        get_params();
+        if (Session["param_15"].ToString() == "0")
+        {
+            ((GridViewDataColumn)ASPxGridView1.Columns["item_price"]).ReadOnly = true;
+            ((GridViewDataColumn)ASPxGridView1.Columns["item_total"]).ReadOnly = true;
+        }
+    }
     private void get_params()
     {
         fun pfun = define_db();

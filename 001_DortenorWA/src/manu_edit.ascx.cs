@@ -183,6 +183,15 @@ public partial class userControls_manu_edit : ControlBase
         Thread thread = new Thread(job);
         thread.Start();
     }
+    void check_item_price_edit()
+    {
+        get_params();
+        if (Session["param_15"].ToString() == "0")
+        {
+            ((GridViewDataColumn)ASPxGridView1.Columns["item_price"]).ReadOnly = true;
+            ((GridViewDataColumn)ASPxGridView1.Columns["item_total"]).ReadOnly = true;
+        }
+    }
     void get_params()
     {
         DB.fun db1 = define_db();

@@ -111,7 +111,7 @@ Public Class usercontrols_account_list_ascx
 
     <DebuggerNonUserCode>
     Private Sub __BuildControl__control14(ByVal __ctrl As BootstrapEditorValidationSettings)
-        __BuildControl__control15(DirectCast(__ctrl, ValidationSettings).RequiredField)
+        __BuildControl__control15(DirectCast(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
     End Sub
 
     <DebuggerNonUserCode>
@@ -233,7 +233,7 @@ Public Class usercontrols_account_list_ascx
 
     <DebuggerNonUserCode>
     Private Sub __BuildControl__control29(ByVal __ctrl As BootstrapEditorValidationSettings)
-        __BuildControl__control30(DirectCast(__ctrl, ValidationSettings).RequiredField)
+        __BuildControl__control30(DirectCast(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
     End Sub
 
     <DebuggerNonUserCode>
@@ -292,7 +292,7 @@ Public Class usercontrols_account_list_ascx
 
     <DebuggerNonUserCode>
     Private Sub __BuildControl__control37(ByVal __ctrl As BootstrapEditorValidationSettings)
-        __BuildControl__control38(DirectCast(__ctrl, ValidationSettings).RequiredField)
+        __BuildControl__control38(DirectCast(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
     End Sub
 
     <DebuggerNonUserCode>
@@ -320,7 +320,7 @@ Public Class usercontrols_account_list_ascx
 
     <DebuggerNonUserCode>
     Private Sub __BuildControl__control41(ByVal __ctrl As BootstrapEditorValidationSettings)
-        __BuildControl__control42(DirectCast(__ctrl, ValidationSettings).RequiredField)
+        __BuildControl__control42(DirectCast(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
     End Sub
 
     <DebuggerNonUserCode>

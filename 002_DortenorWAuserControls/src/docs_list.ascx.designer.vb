@@ -14,9 +14,9 @@ Partial Public Class usercontrols_docs_list_ascx
     '''<summary>
     '''ApplicationInstance property.
     '''</summary>
-    Protected ReadOnly Property ApplicationInstance() As Global.global_asax
+    Protected ReadOnly Property ApplicationInstance() As Global.ASP.global_asax
         Get
-            Return CType(Me.Context.ApplicationInstance, Global.global_asax)
+            Return CType(Me.Context.ApplicationInstance, Global.ASP.global_asax)
         End Get
     End Property
 End Class

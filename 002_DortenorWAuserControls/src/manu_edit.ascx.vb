@@ -158,7 +158,7 @@ Namespace Global.ASP
         Private Sub __BuildControl__control17(ByVal __ctrl As BootstrapEditorValidationSettings)
             ' No ValidationGroup is set, so this required check belongs to the default group and
             ' not to entryGroup.
-            Me.__BuildControl__control18(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control18(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -217,7 +217,7 @@ Namespace Global.ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control23(ByVal __ctrl As BootstrapEditorValidationSettings)
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control24(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control24(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -355,7 +355,7 @@ Namespace Global.ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control33(ByVal __ctrl As BootstrapEditorValidationSettings)
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control34(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control34(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -458,7 +458,7 @@ Namespace Global.ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control42(ByVal __ctrl As BootstrapEditorValidationSettings)
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control43(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control43(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -533,7 +533,7 @@ Namespace Global.ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control48(ByVal __ctrl As BootstrapEditorValidationSettings)
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control49(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control49(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -595,7 +595,7 @@ Namespace Global.ASP
         <DebuggerNonUserCode()>
         Private Sub __BuildControl__control54(ByVal __ctrl As BootstrapEditorValidationSettings)
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control55(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control55(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
@@ -1915,7 +1915,7 @@ Namespace Global.ASP
             ' Validating entryGroup therefore also requires this popup field to be filled.
             __ctrl.SetFocusOnError = True
             __ctrl.ValidationGroup = "entryGroup"
-            Me.__BuildControl__control143(CType(__ctrl, ValidationSettings).RequiredField)
+            Me.__BuildControl__control143(CType(__ctrl, DevExpress.Web.ValidationSettings).RequiredField)
         End Sub
 
         <DebuggerNonUserCode()>
