@@ -7,6 +7,7 @@ using System.Web.SessionState;
 using System.Configuration;
 using System.Collections.Generic;
 
+namespace dortenor {
 /// <summary>
 /// هذا الصفحة يجب أن ترث من جميع صفحات الفورم
 /// </summary>
@@ -27,7 +28,7 @@ public class PageBase : System.Web.UI.Page {
         VerifyPermission(page_id);
     }
 
-    protected void Page_Init(object sender, EventArgs e) {
+    protected virtual void Page_Init(object sender, EventArgs e) {
         set_sql_datasource_conn();
     }
 
@@ -218,4 +219,10 @@ select distinct b.id,c.id c_id
             SignOut("ApplicationCookie");
         Response.Redirect("../Account/Login.aspx?url=" + Server.UrlEncode(Request.Url.AbsoluteUri));
     }
+
+    public new object ReadStringResource() { return MarkupResource.Pointer; }
+    protected new void SetStringResourcePointer(object stringResourcePointer, int maxResourceOffset) { }
+    protected new System.Web.UI.LiteralControl CreateResourceBasedLiteralControl(int offset, int size, bool fAsciiOnly) { return MarkupResource.Literal(offset, size); }
+    protected new void WriteUTF8ResourceString(System.Web.UI.HtmlTextWriter output, int offset, int size, bool fAsciiOnly) { output.Write(MarkupResource.Text(offset, size)); }
+}
 }
