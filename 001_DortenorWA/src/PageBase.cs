@@ -219,10 +219,5 @@ select distinct b.id,c.id c_id
             SignOut("ApplicationCookie");
         Response.Redirect("../Account/Login.aspx?url=" + Server.UrlEncode(Request.Url.AbsoluteUri));
     }
-
-    public new object ReadStringResource() { return MarkupResource.Pointer; }
-    protected new void SetStringResourcePointer(object stringResourcePointer, int maxResourceOffset) { }
-    protected new System.Web.UI.LiteralControl CreateResourceBasedLiteralControl(int offset, int size, bool fAsciiOnly) { return MarkupResource.Literal(offset, size); }
-    protected new void WriteUTF8ResourceString(System.Web.UI.HtmlTextWriter output, int offset, int size, bool fAsciiOnly) { output.Write(MarkupResource.Text(offset, size)); }
 }
 }

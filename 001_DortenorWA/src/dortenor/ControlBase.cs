@@ -1103,10 +1103,5 @@ and  exists(select 1 from currency_price f where f.curr_id=c.id
             cmb.Fields.Add("gsm", "التلفون");
         }
        
-
-        public new object ReadStringResource() { return MarkupResource.Pointer; }
-        protected new void SetStringResourcePointer(object stringResourcePointer, int maxResourceOffset) { }
-        protected new System.Web.UI.LiteralControl CreateResourceBasedLiteralControl(int offset, int size, bool fAsciiOnly) { return MarkupResource.Literal(offset, size); }
-        protected new void WriteUTF8ResourceString(System.Web.UI.HtmlTextWriter output, int offset, int size, bool fAsciiOnly) { output.Write(MarkupResource.Text(offset, size)); }
     }
 }
