@@ -21,6 +21,20 @@ namespace DevExpress.Data.Filtering
         }
         /// <summary>Evaluates the criteria against a row (field name → value).</summary>
         public abstract bool Fit(System.Func<string, object> field);
+
+        // The code hands criteria over as text (e.FilterExpression = criteria.ToString()); the text of a criteria built
+        // on this thread is remembered so that a combo box can apply it without a parser.
+        [System.ThreadStatic] static Dictionary<string, CriteriaOperator> built;
+        protected abstract string ToText();
+        public sealed override string ToString()
+        {
+            var text = ToText();
+            if (built == null || built.Count > 256) built = new Dictionary<string, CriteriaOperator>();
+            built[text] = this;
+            return text;
+        }
+        internal static CriteriaOperator FromText(string text) =>
+            !string.IsNullOrEmpty(text) && built != null && built.TryGetValue(text, out var op) ? op : null;
     }
 
     public class GroupOperator : CriteriaOperator
@@ -28,7 +42,7 @@ namespace DevExpress.Data.Filtering
         public GroupOperator(GroupOperatorType type, IEnumerable<CriteriaOperator> operands) { OperatorType = type; Operands = operands.ToList(); }
         public GroupOperatorType OperatorType { get; }
         public List<CriteriaOperator> Operands { get; }
-        public override string ToString() => string.Join(OperatorType == GroupOperatorType.And ? " And " : " Or ", Operands.Select(o => "(" + o + ")"));
+        protected override string ToText() => string.Join(OperatorType == GroupOperatorType.And ? " And " : " Or ", Operands.Select(o => "(" + o + ")"));
         public override bool Fit(System.Func<string, object> field) =>
             OperatorType == GroupOperatorType.And ? Operands.All(o => o.Fit(field)) : Operands.Any(o => o.Fit(field));
     }
@@ -37,7 +51,7 @@ namespace DevExpress.Data.Filtering
     {
         public OperandProperty(string propertyName) { PropertyName = propertyName; }
         public string PropertyName { get; }
-        public override string ToString() => "[" + PropertyName + "]";
+        protected override string ToText() => "[" + PropertyName + "]";
         public override bool Fit(System.Func<string, object> field) => field(PropertyName) is bool b && b;
     }
 
@@ -45,7 +59,7 @@ namespace DevExpress.Data.Filtering
     {
         public OperandValue(object value) { Value = value; }
         public object Value { get; }
-        public override string ToString() => Value is string s ? "'" + s.Replace("'", "''") + "'" : System.Convert.ToString(Value, System.Globalization.CultureInfo.InvariantCulture);
+        protected override string ToText() => Value is string s ? "'" + s.Replace("'", "''") + "'" : System.Convert.ToString(Value, System.Globalization.CultureInfo.InvariantCulture);
         public override bool Fit(System.Func<string, object> field) => Value is bool b && b;
     }
 
@@ -58,7 +72,7 @@ namespace DevExpress.Data.Filtering
         }
         public FunctionOperatorType OperatorType { get; }
         public List<CriteriaOperator> Operands { get; }
-        public override string ToString() => OperatorType + "(" + string.Join(", ", Operands) + ")";
+        protected override string ToText() => OperatorType + "(" + string.Join(", ", Operands) + ")";
         public override bool Fit(System.Func<string, object> field)
         {
             if (Operands.Count < 2) return false;
