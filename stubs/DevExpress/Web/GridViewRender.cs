@@ -20,6 +20,16 @@ namespace DevExpress.Web
         GridViewStatusBarTemplateContainer statusBar;
         GridViewEditFormTemplateContainer editForm;
         internal GridEditorsContainer editors;
+        List<string> validationErrors;
+
+        /// <summary>Kept for the answer: the row error and each column's error ("Caption: text").</summary>
+        internal override void OnValidationErrors(Data.ASPxDataValidationEventArgs e)
+        {
+            validationErrors = validationErrors ?? new List<string>();
+            if (!string.IsNullOrEmpty(e.RowError)) validationErrors.Add(e.RowError);
+            foreach (var kv in e.Errors.Concat(e.EditorPropertiesErrors))
+                validationErrors.Add((kv.Key?.HeaderText ?? "") + ": " + kv.Value);
+        }
 
         protected override void CreateChildControls()
         {
@@ -199,6 +209,12 @@ namespace DevExpress.Web
             if (Settings.ShowColumnHeaders) RenderHeader(w);
             w.RenderBeginTag(HtmlTextWriterTag.Tbody);
             bool newTop = SettingsEditing.NewItemRowPosition == GridViewNewItemRowPosition.Top;
+            if (validationErrors != null && validationErrors.Count > 0)
+            {
+                w.AddAttribute(HtmlTextWriterAttribute.Class, "dxgvEditingErrorRow"); w.RenderBeginTag(HtmlTextWriterTag.Tr);
+                w.AddAttribute(HtmlTextWriterAttribute.Colspan, Math.Max(1, leaves.Count).ToString()); w.RenderBeginTag(HtmlTextWriterTag.Td);
+                w.WriteEncodedText(string.Join("; ", validationErrors)); w.RenderEndTag(); w.RenderEndTag();
+            }
             if (IsNewRowEditing && newTop && SettingsEditing.Mode != GridViewEditingMode.PopupEditForm) RenderEditRow(w, leaves, -1);
             var r = OrderedRows;
             int editing = IsNewRowEditing ? -1 : EditingRowVisibleIndex;
