@@ -104,21 +104,24 @@ namespace DevExpress.Web
         protected ASPxDataWebControlBase(HtmlTextWriterTag tag) : base(tag) { }
 
         object dataSource;
-        public virtual object DataSource { get => dataSource; set { dataSource = value; RequiresDataBinding = true; } }
-        public virtual string DataSourceID { get => (string)ViewState["DataSourceID"] ?? ""; set { ViewState["DataSourceID"] = value; RequiresDataBinding = true; } }
+        bool inited;
+        public virtual object DataSource { get => dataSource; set => dataSource = value; }
+        public virtual string DataSourceID { get => (string)ViewState["DataSourceID"] ?? ""; set { ViewState["DataSourceID"] = value; if (inited) RequiresDataBinding = true; } }
         public string DataMember { get => (string)ViewState["DataMember"] ?? ""; set => ViewState["DataMember"] = value; }
         public event EventHandler DataBound;
 
         protected bool RequiresDataBinding { get; set; }
         protected bool IsBoundUsingDataSourceID => !string.IsNullOrEmpty(DataSourceID);
 
+        /// <summary>DataBinding event, select, PerformDataBinding, then the children are bound (with this control's
+        /// data item as Eval context when it is an IDataItemContainer), then DataBound.</summary>
         public override void DataBind()
         {
             OnDataBinding(EventArgs.Empty);
             RequiresDataBinding = false;
             PerformDataBinding(DxData.Select(this, DataSource, DataSourceID, DataMember));
             EnsureChildControls();
-            DataBindChildren();
+            base.DataBind(false);
             OnDataBound(EventArgs.Empty);
         }
 
@@ -132,10 +135,14 @@ namespace DevExpress.Web
         protected virtual void PerformDataBinding(IEnumerable data) { }
         protected virtual void OnDataBound(EventArgs e) => DataBound?.Invoke(this, e);
 
+        /// <summary>False (default): a DataSourceID control binds itself on the first request only (posted values and
+        /// view state carry it on postbacks); true: on every request (controls that keep no rows, such as grids).</summary>
+        protected virtual bool RebindOnEveryRequest => false;
+        protected override void OnInit(EventArgs e) { base.OnInit(e); inited = true; }
         protected override void OnLoad(EventArgs e)
         {
             base.OnLoad(e);
-            if (!Page.IsPostBack && IsBoundUsingDataSourceID) RequiresDataBinding = true;
+            if ((!Page.IsPostBack || RebindOnEveryRequest) && IsBoundUsingDataSourceID) RequiresDataBinding = true;
         }
         protected override void OnPreRender(EventArgs e)
         {
