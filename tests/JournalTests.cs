@@ -1,0 +1,135 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Net.Http;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace Tests
+{
+    // Journal entries, opening balances, vouchers and the exchange-rate pop-up (issue 10), through the
+    // started program as the seeded admin.
+    public class JournalTests
+    {
+        static Dictionary<string, string> Inputs(string html)
+        {
+            var d = new Dictionary<string, string>();
+            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
+            {
+                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
+                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
+                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
+                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
+            }
+            return d;
+        }
+
+        static string Name(Dictionary<string, string> f, string id) =>
+            f.Keys.First(k => k == id || k.EndsWith("$" + id));
+
+        // UniqueID of a control from the posted names of the controls it holds (or the one it is).
+        static string Owner(Dictionary<string, string> f, string id) =>
+            f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
+                  .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
+
+        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
+        {
+            var post = new Dictionary<string, string>(f);
+            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
+            post["__CALLBACKID"] = target;
+            post["__CALLBACKPARAM"] = param;
+            return s.Post(path, post);
+        }
+
+        static void Login(Site s)
+        {
+            var f = Inputs(s.Get("/Account/Login.aspx"));
+            f[Name(f, "tbUserName")] = "admin";
+            f[Name(f, "tbPassword")] = "admin";
+            var post = new Dictionary<string, string>(f) { ["__EVENTTARGET"] = Owner(f, "btnLogin") };
+            s.Post("/Account/Login.aspx", post);
+        }
+
+        static string Account(string name) =>
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',123,123000+(random()*99999)::int,1) returning id").ToString();
+
+        [Fact]
+        public void Journal_entry_saved_listed_printed_and_rate_added()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Account("مدين " + tag), b = Account("دائن " + tag);
+            Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}')");
+            string cur = Site.Scalar($"select id from currency where name='عملة {tag}'").ToString();
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_daily.aspx?id=0";
+                var f = Inputs(s.Get(page));
+                string grid = Owner(f, "ASPxGridView1"), panel = Owner(f, "ASPxCallbackPanel1");
+                // two lines, and one with no account, which the code refuses
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" +
+                    $"{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"cr_amount\":100}}," +
+                    $"{{\"cus_name\":\"{b}\",\"curr_name\":{cur},\"db_amount\":100}}," +
+                    $"{{\"curr_name\":{cur},\"cr_amount\":7}}]}}");
+                Assert.Equal(2L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id in ({a},{b})"));
+                Assert.Equal(0m, Site.Scalar($"select COALESCE(sum(curr_price),0) from tr_p_temps where cus_id={a}"));
+                // the rate pop-up: the currency has no rate for the date; after it, the line takes it
+                string popup = Owner(f, "ASPxCallbackPanel_add_curr");
+                Callback(s, page, f, popup, "1", new Dictionary<string, string> {
+                    ["curr_name_"] = "عملة " + tag, ["curr_price_date_"] = DateTime.Today.ToString("yyyy-MM-dd"), ["curr_price_value"] = "2.5" });
+                Assert.Equal(2.5m, Site.Scalar($"select curr_price from tr_p_temps where bill_id=-2 and cus_id={a}"));
+                // save
+                Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["remarks"] = "قيد " + tag });
+                Assert.Equal(1, Site.Scalar($"select \"in\" from transactions where bill_id=-2 and cus_id={a}"));
+                Assert.Equal(-1, Site.Scalar($"select \"in\" from transactions where bill_id=-2 and cus_id={b}"));
+                Assert.Equal(0L, Site.Scalar("select count(*) from transactions where bill_id=-2 and out=7"));
+                Assert.Contains("قيد " + tag, s.Get("/pages/report_daily.aspx"));
+                var pdf = s.Http.GetAsync(Site.Root + "/pages/print_daily.aspx").Result;
+                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf.Content.ReadAsByteArrayAsync().Result, 0, 4));
+            }
+        }
+
+        [Fact]
+        public void Opening_balance_saved_and_reopened()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Account("افتتاحي " + tag);
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('رأس مال {tag}',211,211900,1)");
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_open_tr.aspx";
+                var f = Inputs(s.Get(page));
+                f[Name(f, "hf")] = "{\"cbVal\":\"رأس مال " + tag + "\"}";
+                Callback(s, page, f, Owner(f, "ASPxCallbackPanel1"), "1",
+                    new Dictionary<string, string> { ["acc_name"] = a, ["amount"] = "250" });
+                Assert.Equal(250m, Site.Scalar($"select out from transactions where bill_id=-1 and cus_id={a}"));
+                // reopened from the opening list (its first row is the newest entry)
+                var l = Inputs(s.Get("/pages/report_opening.aspx"));
+                string answer = Callback(s, "/pages/report_opening.aspx", l, Owner(l, "ASPxGridView1"), "CUSTOM|1");
+                Assert.Contains("add_open_tr.aspx", answer);
+                Assert.Contains("250", s.Get(page));
+            }
+        }
+
+        [Fact]
+        public void Receipt_voucher_lines_total_and_licence_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Account("عميل " + tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_doc.aspx?t=5&id=0";
+                var f = Inputs(s.Get(page));
+                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"),
+                    $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":40}},{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":60}}]}}");
+                Assert.Equal(100m, Site.Scalar($"select sum(out) from tr_p_temps where bill_id=-3 and cus_id={a}"));
+                Assert.Contains("100", answer);
+                answer = Callback(s, page, f, Owner(f, "ASPxCallbackPanel1"), "1");
+                Assert.Contains("/pages/contact_us.aspx", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from transactions where cus_id={a}"));
+            }
+        }
+    }
+}
