@@ -17,7 +17,7 @@ using DevExpress.Web.Data;
 namespace DevExpress.Web
 {
     /// <summary>Data and edit operations shared by the grids.</summary>
-    public class ASPxGridBase : ASPxDataWebControlBase, IPostBackDataHandler
+    public class ASPxGridBase : ASPxDataWebControlBase, IPostBackDataHandler, INamingContainer
     {
         internal List<object> rows = new List<object>();
         internal bool bound;

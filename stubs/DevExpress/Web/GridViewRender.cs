@@ -173,7 +173,6 @@ namespace DevExpress.Web
 
         protected override void AddAttributesToRender(HtmlTextWriter writer)
         {
-            writer.AddAttribute(HtmlTextWriterAttribute.Id, ClientID);
             if (!string.IsNullOrEmpty(ClientInstanceName)) writer.AddAttribute("data-client-instance", ClientInstanceName);
             base.AddAttributesToRender(writer);
         }
@@ -204,6 +203,8 @@ namespace DevExpress.Web
             if (IsEditing && SettingsEditing.Mode == GridViewEditingMode.PopupEditForm) RenderEditForm(w, true);
 
             var leaves = GridColumnWalk.Leaves(Columns);
+            if (Columns.Count == 0 && AutoGenerateColumns && rows.Count > 0)
+                leaves = RowValues(rows[0]).Keys.Cast<object>().Select(k => (GridViewColumn)new GridViewDataColumn((string)k)).ToList();
             w.AddAttribute(HtmlTextWriterAttribute.Class, TableCssClass);
             w.RenderBeginTag(HtmlTextWriterTag.Table);
             if (Settings.ShowColumnHeaders) RenderHeader(w);
@@ -384,6 +385,12 @@ namespace DevExpress.Web
                     cell.Text = CommandCellHtml(cc, i);
                 }
                 row.Cells.Add(cell);
+            }
+            if (SettingsDetail.ShowDetailRow && row.Cells.Count > 0 && !content.ContainsKey(row.Cells[0]) && DetailButtonVisible(i))
+            {
+                bool open = DetailRows.IsVisible(i);
+                row.Cells[0].Text = "<button type=\"button\" class=\"dxgvDetailButton\" data-callback=\"" + (open ? "COLLAPSEDETAIL|" : "EXPANDDETAIL|")
+                    + HttpUtility.HtmlAttributeEncode(DxRender.ToStr(key)) + "\">" + (open ? "-" : "+") + "</button>" + row.Cells[0].Text;
             }
             RaiseHtmlRow(rowArgs);
             RenderRow(w, row, content);
