@@ -22,6 +22,8 @@ namespace DevExpress.Web
         internal List<object> rows = new List<object>();
         internal bool bound;
 
+        public override object DataSource { get => base.DataSource; set { base.DataSource = value; bound = false; } }
+        public override string DataSourceID { get => base.DataSourceID; set { base.DataSourceID = value; bound = false; } }
         public string KeyFieldName { get => (string)ViewState["KeyFieldName"] ?? ""; set => ViewState["KeyFieldName"] = value; }
         public bool AutoGenerateColumns { get; set; } = true;
         public bool EnableRowsCache { get; set; } = true;
