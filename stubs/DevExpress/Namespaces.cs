@@ -1,6 +1,6 @@
 // Stand-in for DevExpress (commercial, not served): namespaces that the code only imports (C# using / VB Imports)
 // and uses no type of. A namespace exists in a referenced assembly only if it holds a type, so each holds one
-// internal marker type.
+// internal marker type. (DevExpress.Web.ASPxMenu, imported only by VB, is the menu class here.)
 namespace DevExpress.ClipboardSource.SpreadsheetML { internal static class NamespaceMarker { } }
 namespace DevExpress.CodeParser { internal static class NamespaceMarker { } }
 namespace DevExpress.Data.Browsing.Design { internal static class NamespaceMarker { } }
@@ -24,6 +24,5 @@ namespace DevExpress.XtraSpellChecker.Native { internal static class NamespaceMa
 namespace DevExpress.XtraTreeList { internal static class NamespaceMarker { } }
 namespace DevExpress.XtraTreeList.Nodes { internal static class NamespaceMarker { } }
 namespace DevExpress.Web.ASPxEditors { internal static class NamespaceMarker { } }
-namespace DevExpress.Web.ASPxMenu { internal static class NamespaceMarker { } }
 namespace DevExpress.Web.ASPxRoundPanel { internal static class NamespaceMarker { } }
 namespace DevExpress.Web.ASPxThemes { internal static class NamespaceMarker { } }

@@ -3,6 +3,7 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
+using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 using DevExpress.Utils;
@@ -29,6 +30,7 @@ namespace DevExpress.Web
         public MenuItemImageProperties Image { get; } = new MenuItemImageProperties();
         public ITemplate Template { get; set; }
         public object DataItem { get; set; }
+        public Style ItemStyle { get; } = new Style();
         public MenuItem Parent { get; internal set; }
         public int Index => Parent != null ? Parent.Items.IndexOf(this) : -1;
         MenuItemCollection items;
@@ -61,6 +63,164 @@ namespace DevExpress.Web
                 if (found != null) return found;
             }
             return null;
+        }
+    }
+
+    public class MenuItemEventArgs : EventArgs
+    {
+        public MenuItemEventArgs(MenuItem item) { Item = item; }
+        public MenuItem Item { get; }
+    }
+    public delegate void MenuItemEventHandler(object source, MenuItemEventArgs e);
+
+    public class MenuClientSideEvents : ClientSideEvents
+    {
+        public string ItemClick { get => GetEventHandler("ItemClick"); set => SetEventHandler("ItemClick", value); }
+    }
+
+    /// <summary>Template container of a menu item (Eval reads the item's bound data).</summary>
+    public class MenuItemTemplateContainer : Control, IDataItemContainer
+    {
+        public MenuItemTemplateContainer(MenuItem item) { Item = item; }
+        public MenuItem Item { get; }
+        public object DataItem => Item.DataItem;
+        int IDataItemContainer.DataItemIndex => Item.Index;
+        int IDataItemContainer.DisplayIndex => Item.Index;
+    }
+
+    /// <summary>Reading hierarchical data (XmlDataSource, SiteMapDataSource) into items.</summary>
+    internal static class DxHierarchy
+    {
+        internal static IHierarchicalEnumerable Select(Control owner, object dataSource, string dataSourceID)
+        {
+            var ds = !string.IsNullOrEmpty(dataSourceID) ? FindControl(owner, dataSourceID) as IHierarchicalDataSource : dataSource as IHierarchicalDataSource;
+            return ds?.GetHierarchicalView("").Select();
+        }
+        static Control FindControl(Control owner, string id)
+        {
+            for (var c = owner.NamingContainer; c != null; c = c.NamingContainer)
+                if (c.FindControl(id) is Control found) return found;
+            return owner.Page?.FindControl(id);
+        }
+        /// <summary>A field of a hierarchy node: the named field, else the usual ones (Text / Title, NavigateUrl / Url, Name / Key).</summary>
+        internal static string Get(object node, string field, params string[] defaults)
+        {
+            var data = node is IHierarchyData h ? h.Item : node;
+            foreach (var f in string.IsNullOrEmpty(field) ? defaults : new[] { field })
+            {
+                object v = null;
+                try { v = DataBinder.GetPropertyValue(data, f); } catch (HttpException) { }
+                if (v == null && !ReferenceEquals(data, node)) try { v = DataBinder.GetPropertyValue(node, f); } catch (HttpException) { }
+                if (v == null && data is System.Xml.XmlElement x && x.HasAttribute(f)) v = x.GetAttribute(f);
+                if (v != null) return v.ToString();
+            }
+            return "";
+        }
+    }
+
+    /// <summary>Menu: items (or items bound from a hierarchical data source) rendered as nested lists of links.
+    /// An item without NavigateUrl posts back its index path and raises ItemClick.</summary>
+    public class ASPxMenuBase : ASPxDataWebControlBase, IPostBackEventHandler
+    {
+        MenuItemCollection items;
+        public MenuItemCollection Items => items ?? (items = new MenuItemCollection());
+        public string TextField { get; set; } = "";
+        public string NavigateUrlField { get; set; } = "";
+        public string NameField { get; set; } = "";
+        public string IconCssClassField { get; set; } = "";
+        public string Target { get; set; } = "";
+        public bool AllowSelectItem { get; set; }
+        public bool ItemAutoWidth { get; set; }
+        public DefaultBoolean ShowPopOutImages { get; set; } = DefaultBoolean.Default;
+        public Orientation Orientation { get; set; }
+        public ITemplate ItemTextTemplate { get; set; }
+        public ITemplate SubMenuTemplate { get; set; }
+        public MenuItem SelectedItem { get; set; }
+        public MenuClientSideEvents ClientSideEvents => (MenuClientSideEvents)GetClientSideEvents();
+        protected override ClientSideEventsBase CreateClientSideEvents() => new MenuClientSideEvents();
+        public event MenuItemEventHandler ItemClick;
+        public event MenuItemEventHandler ItemDataBound;
+        protected override bool RebindOnEveryRequest => true;
+
+        protected virtual void RaiseItemClick(MenuItem item) => ItemClick?.Invoke(this, new MenuItemEventArgs(item));
+        protected virtual void RaiseItemDataBound(MenuItem item) => ItemDataBound?.Invoke(this, new MenuItemEventArgs(item));
+        protected virtual bool HasItemClick => ItemClick != null;
+
+        public override void DataBind()
+        {
+            OnDataBinding(EventArgs.Empty);
+            RequiresDataBinding = false;
+            var data = DxHierarchy.Select(this, DataSource, DataSourceID);
+            if (data != null) { Items.Clear(); Fill(Items, data); }
+            base.DataBind(false);
+            OnDataBound(EventArgs.Empty);
+        }
+        void Fill(MenuItemCollection target, IHierarchicalEnumerable data)
+        {
+            foreach (var node in data)
+            {
+                var item = new MenuItem
+                {
+                    Text = DxHierarchy.Get(node, TextField, "Text", "Title"),
+                    NavigateUrl = DxHierarchy.Get(node, NavigateUrlField, "NavigateUrl", "Url"),
+                    Name = DxHierarchy.Get(node, NameField, "Name", "Key"),
+                    DataItem = node is IHierarchyData hd ? hd.Item : node
+                };
+                target.Add(item);
+                if (node is IHierarchyData h && h.HasChildren) Fill(item.Items, h.GetChildren());
+                RaiseItemDataBound(item);
+            }
+        }
+
+        void IPostBackEventHandler.RaisePostBackEvent(string eventArgument)
+        {
+            EnsureDataBound();
+            MenuItem item = null;
+            var list = Items;
+            foreach (var part in (eventArgument ?? "").Split(':'))
+            {
+                if (!int.TryParse(part, out int i) || i < 0 || i >= list.Count) return;
+                item = list[i];
+                list = item.Items;
+            }
+            if (item == null) return;
+            if (AllowSelectItem) SelectedItem = item;
+            RaiseItemClick(item);
+        }
+
+        protected override void RenderContents(HtmlTextWriter w) => RenderItems(w, Items, "");
+        void RenderItems(HtmlTextWriter w, MenuItemCollection list, string path)
+        {
+            w.RenderBeginTag(HtmlTextWriterTag.Ul);
+            for (int i = 0; i < list.Count; i++)
+            {
+                var item = list[i];
+                if (!item.Visible) continue;
+                string p = path.Length == 0 ? i.ToString() : path + ":" + i;
+                if (!item.ClientVisible) w.AddStyleAttribute(HtmlTextWriterStyle.Display, "none");
+                w.RenderBeginTag(HtmlTextWriterTag.Li);
+                DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target.Length > 0 ? item.Target : Target, HasItemClick ? p : null);
+                if (item.HasItems) RenderItems(w, item.Items, p);
+                w.RenderEndTag();
+            }
+            w.RenderEndTag();
+        }
+    }
+
+    public class ASPxMenu : ASPxMenuBase { }
+
+    internal static class DxLinks
+    {
+        /// <summary>&lt;a href=NavigateUrl target=..&gt; or, with a postback argument, a postback link.</summary>
+        internal static void Render(HtmlTextWriter w, Control owner, string text, string url, string target, string postBackArgument)
+        {
+            if (!string.IsNullOrEmpty(url)) w.AddAttribute(HtmlTextWriterAttribute.Href, owner.ResolveClientUrl(url));
+            else if (postBackArgument != null && owner.Page != null)
+                w.AddAttribute(HtmlTextWriterAttribute.Href, owner.Page.ClientScript.GetPostBackClientHyperlink(owner, postBackArgument));
+            if (!string.IsNullOrEmpty(target)) w.AddAttribute(HtmlTextWriterAttribute.Target, target);
+            w.RenderBeginTag(HtmlTextWriterTag.A);
+            w.WriteEncodedText(text ?? "");
+            w.RenderEndTag();
         }
     }
 }

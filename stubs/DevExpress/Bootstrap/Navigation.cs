@@ -1,0 +1,139 @@
+// Stand-in for DevExpress (commercial, not served): Bootstrap menu, tree view and accordion (derived from the ASPx
+// menu / tree view / nav bar; CSS settings stored).
+using System;
+using System.Web.UI;
+using DevExpress.Web;
+
+namespace DevExpress.Web.Bootstrap
+{
+    // ---- menu ----
+    public class BootstrapMenuCssClasses
+    {
+        public string Control { get; set; } = "";
+        public string Menu { get; set; } = "";
+        public string MenuItem { get; set; } = "";
+        public string SubMenuItem { get; set; } = "";
+    }
+    public class BootstrapMenuBootstrapSpecificSettings { public bool NavbarMode { get; set; } }
+    public class BootstrapMenuItemEventArgs : MenuItemEventArgs
+    {
+        public BootstrapMenuItemEventArgs(MenuItem item) : base(item) { }
+    }
+    public delegate void BootstrapMenuItemEventHandler(object sender, BootstrapMenuItemEventArgs e);
+
+    public class BootstrapMenu : ASPxMenu
+    {
+        public BootstrapMenuCssClasses CssClasses { get; } = new BootstrapMenuCssClasses();
+        public BootstrapMenuBootstrapSpecificSettings SettingsBootstrap { get; } = new BootstrapMenuBootstrapSpecificSettings();
+        public new event BootstrapMenuItemEventHandler ItemClick;
+        public new event BootstrapMenuItemEventHandler ItemDataBound;
+        protected override void RaiseItemClick(MenuItem item) { base.RaiseItemClick(item); ItemClick?.Invoke(this, new BootstrapMenuItemEventArgs(item)); }
+        protected override void RaiseItemDataBound(MenuItem item) { base.RaiseItemDataBound(item); ItemDataBound?.Invoke(this, new BootstrapMenuItemEventArgs(item)); }
+        protected override bool HasItemClick => base.HasItemClick || ItemClick != null;
+    }
+
+    // ---- tree view ----
+    public class BootstrapTreeViewCssClasses
+    {
+        public string Control { get; set; } = "";
+        public string Node { get; set; } = "";
+        public string NodeList { get; set; } = "";
+    }
+    public class BootstrapTreeViewNode : TreeViewNode
+    {
+        public new BootstrapTreeViewNodeCollection Nodes => (BootstrapTreeViewNodeCollection)base.Nodes;
+        protected override TreeViewNodeCollection CreateNodes() => new BootstrapTreeViewNodeCollection(this);
+    }
+    public class BootstrapTreeViewNodeCollection : TreeViewNodeCollection
+    {
+        public BootstrapTreeViewNodeCollection() { }
+        public BootstrapTreeViewNodeCollection(TreeViewNode owner) : base(owner) { }
+        public new BootstrapTreeViewNode this[int index] => (BootstrapTreeViewNode)base[index];
+    }
+    public class BootstrapTreeViewNodeEventArgs : EventArgs
+    {
+        public BootstrapTreeViewNodeEventArgs(BootstrapTreeViewNode node) { Node = node; }
+        public BootstrapTreeViewNode Node { get; }
+    }
+    public class BootstrapTreeViewVirtualModeCreateChildrenEventArgs : TreeViewVirtualModeCreateChildrenEventArgs
+    {
+        public BootstrapTreeViewVirtualModeCreateChildrenEventArgs(string nodeName) : base(nodeName) { }
+    }
+    public class BootstrapTreeView : ASPxTreeView
+    {
+        public BootstrapTreeViewCssClasses CssClasses { get; } = new BootstrapTreeViewCssClasses();
+        public new BootstrapTreeViewNodeCollection Nodes => (BootstrapTreeViewNodeCollection)base.Nodes;
+        protected override TreeViewNodeCollection CreateNodes() => new BootstrapTreeViewNodeCollection();
+        protected override TreeViewNode CreateNode() => new BootstrapTreeViewNode();
+        public new BootstrapTreeViewNode SelectedNode { get => base.SelectedNode as BootstrapTreeViewNode; set => base.SelectedNode = value; }
+    }
+
+    // ---- accordion (nav bar) ----
+    public class BootstrapAccordionCssClasses
+    {
+        public string Control { get; set; } = "";
+        public string GroupContent { get; set; } = "";
+        public string GroupHeader { get; set; } = "";
+        public string Item { get; set; } = "";
+    }
+    public class BootstrapAccordionItem : NavBarItem
+    {
+        public string IconCssClass { get; set; } = "";
+    }
+    public class BootstrapAccordionItemCollection : Collection<BootstrapAccordionItem> { }
+    public class BootstrapAccordionGroup
+    {
+        public string Text { get; set; } = "";
+        public string Name { get; set; } = "";
+        public bool Visible { get; set; } = true;
+        public BootstrapAccordionItemCollection Items { get; } = new BootstrapAccordionItemCollection();
+    }
+    public class BootstrapAccordionGroupCollection : Collection<BootstrapAccordionGroup> { }
+    public class BootstrapAccordionItemEventArgs : NavBarItemEventArgs
+    {
+        public BootstrapAccordionItemEventArgs(BootstrapAccordionItem item) : base(item) { }
+        public new BootstrapAccordionItem Item => (BootstrapAccordionItem)base.Item;
+    }
+    public delegate void BootstrapAccordionItemEventHandler(object source, BootstrapAccordionItemEventArgs e);
+
+    /// <summary>Accordion: groups with a header and their items as links; an item without NavigateUrl posts back
+    /// "group:item" and raises ItemClick.</summary>
+    public class BootstrapAccordion : ASPxWebControl, IPostBackEventHandler
+    {
+        public BootstrapAccordionGroupCollection Groups { get; } = new BootstrapAccordionGroupCollection();
+        public ITemplate GroupHeaderTemplate { get; set; }
+        public bool AllowSelectItem { get; set; }
+        public BootstrapAccordionCssClasses CssClasses { get; } = new BootstrapAccordionCssClasses();
+        public NavBarClientSideEvents ClientSideEvents => (NavBarClientSideEvents)GetClientSideEvents();
+        protected override ClientSideEventsBase CreateClientSideEvents() => new NavBarClientSideEvents();
+        public event BootstrapAccordionItemEventHandler ItemClick;
+
+        void IPostBackEventHandler.RaisePostBackEvent(string eventArgument)
+        {
+            var p = (eventArgument ?? "").Split(':');
+            if (p.Length == 2 && int.TryParse(p[0], out int g) && int.TryParse(p[1], out int i) && g >= 0 && g < Groups.Count && i >= 0 && i < Groups[g].Items.Count)
+                ItemClick?.Invoke(this, new BootstrapAccordionItemEventArgs(Groups[g].Items[i]));
+        }
+        protected override void RenderContents(HtmlTextWriter w)
+        {
+            for (int g = 0; g < Groups.Count; g++)
+            {
+                var group = Groups[g];
+                if (!group.Visible) continue;
+                w.RenderBeginTag(HtmlTextWriterTag.Div);
+                w.RenderBeginTag(HtmlTextWriterTag.H6); w.WriteEncodedText(group.Text); w.RenderEndTag();
+                w.RenderBeginTag(HtmlTextWriterTag.Ul);
+                for (int i = 0; i < group.Items.Count; i++)
+                {
+                    var item = group.Items[i];
+                    if (!item.Visible) continue;
+                    w.RenderBeginTag(HtmlTextWriterTag.Li);
+                    DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target, ItemClick != null ? g + ":" + i : null);
+                    w.RenderEndTag();
+                }
+                w.RenderEndTag();
+                w.RenderEndTag();
+            }
+        }
+    }
+}
