@@ -17,11 +17,13 @@ using DevExpress.Web.Data;
 namespace DevExpress.Web
 {
     /// <summary>Data and edit operations shared by the grids.</summary>
-    public class ASPxGridBase : ASPxDataWebControlBase, IPostBackDataHandler
+    public class ASPxGridBase : ASPxDataWebControlBase, IPostBackDataHandler, INamingContainer
     {
         internal List<object> rows = new List<object>();
         internal bool bound;
 
+        public override object DataSource { get => base.DataSource; set { base.DataSource = value; bound = false; } }
+        public override string DataSourceID { get => base.DataSourceID; set { base.DataSourceID = value; bound = false; } }
         public string KeyFieldName { get => (string)ViewState["KeyFieldName"] ?? ""; set => ViewState["KeyFieldName"] = value; }
         public bool AutoGenerateColumns { get; set; } = true;
         public bool EnableRowsCache { get; set; } = true;
