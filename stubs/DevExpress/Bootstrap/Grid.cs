@@ -48,6 +48,12 @@ namespace DevExpress.Web.Bootstrap
             base.RaiseToolbarItemClick(e);
         }
 
+        protected override ASPxComboBox NewComboBox() => new BootstrapComboBox();
+        protected override ASPxSpinEdit NewSpinEdit() => new BootstrapSpinEdit();
+        protected override ASPxDateEdit NewDateEdit() => new BootstrapDateEdit();
+        protected override ASPxCheckBox NewCheckBox() => new BootstrapCheckBox();
+        protected override ASPxTextBox NewTextBox() => new BootstrapTextBox();
+
         protected override string GridCssClass => JoinCss("dxbs-gridview", CssClasses.Control);
         protected override string TableCssClass => JoinCss("table", SettingsBootstrap.Striped ? "table-striped" : null,
             SettingsBootstrap.Sizing == BootstrapSizing.Small ? "table-sm" : null, CssClasses.Table);

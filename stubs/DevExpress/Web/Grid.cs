@@ -45,7 +45,7 @@ namespace DevExpress.Web
         protected override void PerformDataBinding(IEnumerable data)
         {
             rows = data == null ? new List<object>() : data.Cast<object>().ToList();
-            bound = true;
+            bound = true; implicitEarlyBind = false;
             OnRowsBound();
         }
         internal virtual void OnRowsBound() { }
@@ -53,7 +53,17 @@ namespace DevExpress.Web
         /// <summary>Binds when the rows were not bound in this request (postbacks and callbacks re-read the data source).</summary>
         internal void EnsureRows()
         {
-            if (!bound && (IsBoundUsingDataSourceID || DataSource != null)) DataBind();
+            if (!bound && (IsBoundUsingDataSourceID || DataSource != null)) { DataBind(); implicitEarlyBind = !loaded; }
+        }
+
+        // Rows read implicitly before Load (e.g. by the editors made while posted values load) are read again after
+        // Load, so the data source parameters the page sets in Page_Load apply.
+        bool loaded, implicitEarlyBind;
+        protected override void OnLoad(EventArgs e)
+        {
+            base.OnLoad(e);
+            loaded = true;
+            if (bound && implicitEarlyBind) { implicitEarlyBind = false; Invalidate(); }
         }
         /// <summary>Marks the rows stale (after an edit), so the next read re-selects them.</summary>
         internal void Invalidate() { bound = false; }

@@ -185,7 +185,15 @@ namespace DevExpress.Web
         public void EndUpdate() { if (updateLock > 0) updateLock--; orderedRows = null; }
 
         List<object> orderedRows;
-        internal override void OnRowsBound() { orderedRows = null; summaryCache.Clear(); ChildControlsCreated = false; }
+        /// <summary>New rows: orders and summaries recomputed, per-row template containers made again when rendered
+        /// (the editors and the other containers stay, so posted editor values survive a re-read of the rows).</summary>
+        internal override void OnRowsBound()
+        {
+            orderedRows = null; summaryCache.Clear();
+            foreach (var c in rowContainers.Values) Controls.Remove(c);
+            rowContainers.Clear();
+            if (editForm != null && !IsNewRowEditing) editForm.DataItem = RowAt(EditingRowVisibleIndex);
+        }
         /// <summary>Rows in display order: sorted by the group columns when grouped.</summary>
         internal override IList<object> OrderedRows
         {
@@ -298,11 +306,16 @@ namespace DevExpress.Web
             if (state.TryGetValue("f", out var f) && f is int fi) ViewState["FocusedRowIndex"] = fi;
             if (state.TryGetValue("p", out var p) && p is int pi) ViewState["PageIndex"] = pi;
             if (state.TryGetValue("s", out var s) && s is IEnumerable keys && !(s is string)) Selection.Keys = keys.Cast<object>().ToList();
+            bool wasNew = IsNewRowEditing; var wasKey = ViewState["EditingKey"];
+            if (state.TryGetValue("n", out var n) && n is bool nb) ViewState["NewRow"] = nb;
+            if (state.TryGetValue("e", out var ek)) ViewState["EditingKey"] = ek;
+            if (wasNew != IsNewRowEditing || !SameKey(wasKey, ViewState["EditingKey"])) ChildControlsCreated = false;
         }
 
         internal string ClientStateJson() => DxRender.Json.Serialize(new Dictionary<string, object>
         {
             ["f"] = (int?)ViewState["FocusedRowIndex"] ?? -1, ["p"] = PageIndex, ["s"] = Selection.Keys,
+            ["n"] = IsNewRowEditing, ["e"] = ViewState["EditingKey"],
         });
 
         public List<object> GetSelectedFieldValues(params string[] fieldNames)
