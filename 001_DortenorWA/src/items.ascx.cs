@@ -18,9 +18,9 @@ using dortenor;
 public partial class userControls_items : ControlBase
 {
     protected ASPxGridViewExporter Exporter;
-    protected ASPxComboBox ASPxComboBox1;
+    protected DevExpress.Web.Bootstrap.BootstrapComboBox ASPxComboBox1;
     protected SqlDataSource SqlDataSource_comps;
-    protected ASPxGridView ASPxGridView1;
+    protected DevExpress.Web.Bootstrap.BootstrapGridView ASPxGridView1;
     protected SqlDataSource SqlDataSource_item_type;
     protected SqlDataSource SqlDataSource_units;
     protected SqlDataSource SqlDataSource1;

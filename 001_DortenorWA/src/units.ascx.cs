@@ -14,7 +14,7 @@ using dortenor;
 public partial class userControls_units : ControlBase
 {
     protected ASPxGridViewExporter Exporter;
-    protected ASPxGridView ASPxGridView1;
+    protected DevExpress.Web.Bootstrap.BootstrapGridView ASPxGridView1;
     protected SqlDataSource SqlDataSource1;
 
     protected void Page_Load(object sender, EventArgs e)
