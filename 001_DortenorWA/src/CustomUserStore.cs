@@ -9,7 +9,7 @@ using Dortenor;
 
 
 public class CustomUserStore
-: IUserStore<CustomUser>, IUserStore<CustomUser, string>
+: IUserStore<CustomUser>, IUserStore<CustomUser, string>, IUserPasswordStore<CustomUser>
 {
     CustomDbContext database;
 
@@ -42,7 +42,36 @@ public class CustomUserStore
 
     public Task UpdateAsync(CustomUser user)
     {
-        throw new NotImplementedException();
+        // Only the password is changed through the identity classes.
+        using (var conn = new Npgsql.NpgsqlConnection(new DB.fun().get_conn_string()))
+        using (var cmd = new Npgsql.NpgsqlCommand("update users set pw=@pw where id=@id::int", conn))
+        {
+            cmd.Parameters.AddWithValue("pw", user.pw);
+            cmd.Parameters.AddWithValue("id", user.Id);
+            conn.Open();
+            cmd.ExecuteNonQuery();
+        }
+        return Task.FromResult(0);
+    }
+
+    public Task SetPasswordHashAsync(CustomUser user, string passwordHash) { user.pw = passwordHash; return Task.FromResult(0); }
+    public Task<string> GetPasswordHashAsync(CustomUser user) { return Task.FromResult(user.pw); }
+    public Task<bool> HasPasswordAsync(CustomUser user) { return Task.FromResult(user.pw != null); }
+
+    // md5 as lower-case hex, the form PostgreSQL's md5() stores.
+    public class Md5Hasher : IPasswordHasher
+    {
+        public string HashPassword(string password)
+        {
+            using (var md5 = System.Security.Cryptography.MD5.Create())
+                return string.Concat(md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(password)).Select(b => b.ToString("x2")));
+        }
+
+        public PasswordVerificationResult VerifyHashedPassword(string hashedPassword, string providedPassword)
+        {
+            return string.Equals(hashedPassword, HashPassword(providedPassword), StringComparison.OrdinalIgnoreCase)
+                ? PasswordVerificationResult.Success : PasswordVerificationResult.Failed;
+        }
     }
 
     public Task DeleteAsync(CustomUser user)

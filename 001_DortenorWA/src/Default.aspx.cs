@@ -1,0 +1,68 @@
+using System;
+using System.Data;
+using System.Linq;
+using System.Text;
+using System.Web;
+using System.Web.Services;
+using System.Web.UI;
+using Newtonsoft.Json;
+using Npgsql;
+
+// ~/Default.aspx: the application shell (Main.master in Root.master). Its content is the frame the
+// top menu targets (ifMainContent), opening on the dashboard; the item search of Default.aspx calls
+// the WebMethods LoadApp (the company's items) and ItemDetails (one item).
+public partial class _Default : dortenor.PageBase
+{
+    protected void Page_Load(object sender, EventArgs e)
+    {
+        if (Session["user_id"] == null || !User.Identity.IsAuthenticated)
+            Response.Redirect("~/Account/Login.aspx?url=" + Server.UrlEncode(Request.Url.AbsoluteUri));
+    }
+
+    // The page content stood in the compiled markup that is not in the first commit: its plainest
+    // working form is the frame the menus load pages into.
+    protected new LiteralControl CreateResourceBasedLiteralControl(int offset, int size, bool fAsciiOnly)
+    {
+        return new LiteralControl("<iframe id=\"ifMainContent\" name=\"ifMainContent\" src=\"Default2.aspx\" style=\"border:0;width:100%;height:100vh\"></iframe>"
+            + "<script>function menu_item_click2(url) { window.frames['ifMainContent'].location = url; }</script>");
+    }
+
+    [WebMethod(EnableSession = true)]
+    public static string LoadApp()
+    {
+        DataTable dt = get_data("select id, name from items where comp_id=@comp_id::int and coalesce(is_active,1)=1 order by name");
+        return JsonConvert.SerializeObject(dt.Rows.Cast<DataRow>().Select(r => new { Text = r["name"].ToString(), Value = r["id"] }));
+    }
+
+    [WebMethod(EnableSession = true)]
+    public static string ItemDetails(int ItmId)
+    {
+        DataTable dt = get_data(@"select a.name, a.barcode, t.name type_name, u.name unit_name, ui.u_val
+            from items a left join item_type t on t.id=a.item_type_id left join unit_item ui on ui.item_id=a.id left join units u on u.id=ui.unit_id
+            where a.id=@id and a.comp_id=@comp_id::int order by ui.u_val", ItmId);
+        if (dt.Rows.Count == 0) return JsonConvert.SerializeObject("");
+        DataRow r0 = dt.Rows[0];
+        var html = new StringBuilder();
+        html.AppendFormat("<h3>{0}</h3><p>{1}</p><p>{2}</p><ul>", HttpUtility.HtmlEncode(r0["name"]), HttpUtility.HtmlEncode(r0["barcode"]), HttpUtility.HtmlEncode(r0["type_name"]));
+        foreach (DataRow r in dt.Rows)
+            if (r["unit_name"] != DBNull.Value) html.AppendFormat("<li>{0} ({1})</li>", HttpUtility.HtmlEncode(r["unit_name"]), r["u_val"]);
+        return JsonConvert.SerializeObject(html.Append("</ul>").ToString());
+    }
+
+    // Runs a query of the signed-in user's company (Session comp_id); nothing without a session.
+    static DataTable get_data(string sql, int id = 0)
+    {
+        var dt = new DataTable();
+        object comp_id = HttpContext.Current.Session["comp_id"];
+        if (comp_id == null) return dt;
+        using (var conn = new NpgsqlConnection(new DB.fun().get_conn_string()))
+        using (var cmd = new NpgsqlCommand(sql, conn))
+        {
+            cmd.Parameters.AddWithValue("comp_id", comp_id.ToString());
+            if (sql.Contains("@id")) cmd.Parameters.AddWithValue("id", id);
+            conn.Open();
+            using (var rd = cmd.ExecuteReader()) dt.Load(rd);
+        }
+        return dt;
+    }
+}
