@@ -47,8 +47,11 @@ namespace Tests
 
         static int Int(string sql) => Convert.ToInt32(Site.Scalar(sql));
 
-        static int ItemType() =>
-            Int("insert into item_type(name,comp_id) select 'عام',1 where not exists (select 1 from item_type where comp_id=1); select min(id) from item_type where comp_id=1");
+        static int ItemType()
+        {
+            Site.Scalar("insert into item_type(name,comp_id) select 'عام',1 where not exists (select 1 from item_type where comp_id=1)");
+            return Int("select min(id) from item_type where comp_id=1");
+        }
 
         [Fact]
         public void Item_added_with_unit_and_price_is_listed()
