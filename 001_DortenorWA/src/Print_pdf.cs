@@ -296,7 +296,7 @@ public class Print_pdf
             return null;
         }
         float borderThickness = 0.1f;
-        BaseColor headerBackgroundColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor headerBackgroundColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
@@ -954,7 +954,7 @@ and a.item_id=b.id and a.unit_id=c.id
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -962,9 +962,9 @@ and a.item_id=b.id and a.unit_id=c.id
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -1202,7 +1202,7 @@ and a.item_id=b.id and a.unit_id=c.id
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -1210,9 +1210,9 @@ and a.item_id=b.id and a.unit_id=c.id
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -1755,7 +1755,7 @@ desc,a.p_id desc ", sql_num(comp_id), sql_num(user_id), sql_num(p_tr_id), sql_nu
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -1763,9 +1763,9 @@ desc,a.p_id desc ", sql_num(comp_id), sql_num(user_id), sql_num(p_tr_id), sql_nu
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -1935,7 +1935,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -1943,9 +1943,9 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -2077,7 +2077,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -2085,9 +2085,9 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -2228,7 +2228,7 @@ get_cc_account_det({0}, {1}, '{2}', '{3}') a;";
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -2236,9 +2236,9 @@ get_cc_account_det({0}, {1}, '{2}', '{3}') a;";
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -2518,7 +2518,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", "Identity-H", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", "Identity-H", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", "Identity-H", 8, Font.BOLD);
@@ -2526,9 +2526,9 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
         string pdfFont = System.Environment.GetEnvironmentVariable("SystemRoot") + "\\fonts\\Arial.ttf";
         BaseFont bfArabic = BaseFont.CreateFont(pdfFont, BaseFont.IDENTITY_H, BaseFont.EMBEDDED);
@@ -2734,7 +2734,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", 8, Font.BOLD);
@@ -2742,12 +2742,12 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
 
         // Colors
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
 
         Rectangle pageSize = writer.PageSize;
@@ -2840,7 +2840,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", 8, Font.BOLD);
@@ -2848,12 +2848,12 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
 
         // Colors
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
 
         Rectangle pageSize = writer.PageSize;
@@ -3009,7 +3009,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", 8, Font.BOLD);
@@ -3017,12 +3017,12 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
 
         // Colors
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
 
         Rectangle pageSize = writer.PageSize;
@@ -3125,7 +3125,7 @@ and a.p_id={2}
         Font NormalFont = FontFactory.GetFont("Arial", 12, Font.BOLD);
 
 
-        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.BLUE);
+        Font headFont = FontFactory.GetFont("Arial", 14, Font.NORMAL, BaseColor.Blue);
 
 
         Font FooterFont = FontFactory.GetFont("Arial", 8, Font.BOLD);
@@ -3133,12 +3133,12 @@ and a.p_id={2}
         Font NormalFont2 = FontFactory.GetFont("Arial", 8, Font.NORMAL);
 
 
-        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.BLUE);
+        Font smallFont = FontFactory.GetFont("Arial", 8, Font.NORMAL, BaseColor.Blue);
 
 
         // Colors
 
-        BaseColor grayColor = WebColors.GetRGBColor("#EEEEEE");
+        BaseColor grayColor = WebColors.GetRgbColor("#EEEEEE");
         BaseColor borderColor = new BaseColor(System.Drawing.Color.Gray);
 
         Rectangle pageSize = writer.PageSize;
