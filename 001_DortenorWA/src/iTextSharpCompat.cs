@@ -12,8 +12,8 @@ public static class iTextSharpCompat
 
     extension(PdfPTable table)
     {
-        // iText 5 kept a table's top padding for block containers (PdfDiv); a table added to a
-        // document or a cell ignores it, so the value has nothing to drive here.
+        // The port's table has no top padding; Print_pdf takes its block spacing from SpacingBefore
+        // (see its comment at the call), so the value is dropped.
         public float PaddingTop { set { } }
     }
 
