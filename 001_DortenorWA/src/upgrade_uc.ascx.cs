@@ -1,0 +1,34 @@
+using System;
+using System.Web;
+using System.Web.UI;
+using DevExpress.Web;
+using Npgsql;
+
+// Database upgrade to the running version (DB.fun.upgrade_db records DB.fun.app_ver in app_ver).
+public partial class userControls_upgrade_uc : dortenor.ControlBase
+{
+    protected void Page_Load(object sender, EventArgs e)
+    {
+        if (!IsPostBack && !IsCallback)
+            ASPxLabel_desc.Text = version_text();
+    }
+
+    string version_text()
+    {
+        bool done;
+        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().conn_string))
+        using (NpgsqlCommand cmd = new NpgsqlCommand("select count(*) from app_ver where name=@v", conn))
+        {
+            cmd.Parameters.AddWithValue("v", DB.fun.app_ver);
+            conn.Open();
+            done = Convert.ToInt64(cmd.ExecuteScalar()) > 0;
+        }
+        return "الإصدار : " + DB.fun.app_ver + (done ? " - قاعدة البيانات محدثة" : " - قاعدة البيانات تحتاج إلى تحديث");
+    }
+
+    protected void ASPxCallbackPanel1_Callback(object sender, CallbackEventArgsBase e)
+    {
+        define_db().upgrade_db();
+        ASPxLabel_desc.Text = version_text();
+    }
+}
