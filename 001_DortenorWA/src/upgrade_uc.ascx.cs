@@ -9,7 +9,7 @@ public partial class userControls_upgrade_uc : dortenor.ControlBase
 {
     protected void Page_Load(object sender, EventArgs e)
     {
-        if (!IsPostBack && !IsCallback)
+        if (!IsPostBack && !Page.IsCallback)
             ASPxLabel_desc.Text = version_text();
     }
 

@@ -271,8 +271,8 @@ Public Class usercontrols_roles2_ascx
 
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control31(ByVal __ctrl As DevExpress.Web.Bootstrap.BootstrapGridViewTextSettings)
-        __ctrl.CommandBatchEditCancel = System.Convert.ToString(System.Web.UI.TemplateControl.GetGlobalResourceObject("Resource", "cancel_gv"), System.Globalization.CultureInfo.CurrentCulture)
-        __ctrl.CommandBatchEditUpdate = System.Convert.ToString(System.Web.UI.TemplateControl.GetGlobalResourceObject("Resource", "save_gv"), System.Globalization.CultureInfo.CurrentCulture)
+        __ctrl.CommandBatchEditCancel = System.Convert.ToString(MyBase.GetGlobalResourceObject("Resource", "cancel_gv"), System.Globalization.CultureInfo.CurrentCulture)
+        __ctrl.CommandBatchEditUpdate = System.Convert.ToString(MyBase.GetGlobalResourceObject("Resource", "save_gv"), System.Globalization.CultureInfo.CurrentCulture)
     End Sub
 
     <DebuggerNonUserCode()>
