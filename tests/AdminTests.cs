@@ -130,8 +130,8 @@ namespace Tests
             {
                 string html = s.Get("/pages/others.aspx");
                 var f = Fields(html);
-                f[P + "uc_test$account_remarks"] = "statement footer";
-                f[P + "uc_test$ASPxFormLayout1_E2"] = "save";
+                f[Regex.Match(html, "name=\"([^\"]*account_remarks)\"").Groups[1].Value] = "statement footer";
+                f[Regex.Match(html, "name=\"([^\"]*ASPxFormLayout1_E2)\"").Groups[1].Value] = "save";
                 s.Post("/pages/others.aspx", f);
                 Assert.Equal("statement footer", Str(Site.Scalar("select value_ from sys_conf where id=12")));
                 Assert.Contains("statement footer", s.Get("/pages/others.aspx"));
