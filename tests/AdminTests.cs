@@ -57,6 +57,13 @@ namespace Tests
             return s;
         }
 
+        // UniqueID of a control: from a rendered input named by it (or inside it), else the fallback.
+        static string Uid(string html, string id, string fallback)
+        {
+            var m = Regex.Match(html, "name=\"([^\"]*\\$" + id + ")[\"$]");
+            return m.Success ? m.Groups[1].Value : fallback;
+        }
+
         static string Str(object o) { return o == null || o is DBNull ? null : o.ToString(); }
 
         [Fact]
@@ -66,12 +73,12 @@ namespace Tests
             using (var s = Login("admin", "admin"))
             {
                 string html = s.Get("/pages/currency.aspx");
-                Callback(s, "/pages/currency.aspx", html, P + "uc_test$ASPxGridView1",
+                Callback(s, "/pages/currency.aspx", html, Uid(html, "ASPxGridView1", P + "uc_test$ASPxGridView1"),
                     "INSERT|{\"name\":\"dollar " + code + "\",\"code_name\":\"" + code + "\",\"fils_name\":\"cent\"}");
                 string id = Str(Site.Scalar("select id from currency where code_name='" + code + "'"));
                 Assert.NotNull(id);
                 html = s.Get("/pages/currency.aspx");
-                Callback(s, "/pages/currency.aspx", html, P + "uc_test$ASPxGridView2",
+                Callback(s, "/pages/currency.aspx", html, Uid(html, "ASPxGridView2", P + "uc_test$ASPxGridView2"),
                     "INSERT|{\"curr_id\":" + id + ",\"price\":3.75,\"f_date\":\"2024-01-01\"}");
                 Assert.Equal("3.75", Str(Site.Scalar("select price from currency_price where curr_id=" + id)));
                 // the rate an entry form reads for that currency and a date in its range
@@ -89,7 +96,7 @@ namespace Tests
             using (var s = Login("admin", "admin"))
             {
                 string html = s.Get("/Test.aspx");
-                Callback(s, "/Test.aspx", html, P + "uc_test$grid",
+                Callback(s, "/Test.aspx", html, Uid(html, "grid", P + "uc_test$grid"),
                     "INSERT|{\"name\":\"" + name + "\",\"username\":\"" + name + "\",\"pw\":\"secret1\",\"is_active\":1,\"role_id\":" + role
                     + ",\"comp_id\":1,\"br_id\":1,\"all_br\":0,\"admin_br\":0}");
             }
@@ -189,7 +196,7 @@ namespace Tests
             using (var s = Login("admin", "admin"))
             {
                 string html = s.Get("/pages/upgrade.aspx");
-                Callback(s, "/pages/upgrade.aspx", html, P + "upgrade_uc$ASPxCallbackPanel1", "1");
+                Callback(s, "/pages/upgrade.aspx", html, Uid(html, "ASPxCallbackPanel1", P + "upgrade_uc$ASPxCallbackPanel1"), "1");
                 Assert.Equal("1", Str(Site.Scalar("select count(*) from app_ver")));
             }
         }
@@ -200,7 +207,7 @@ namespace Tests
             using (var s = Login("admin", "admin"))
             {
                 string html = s.Get("/pages/contact_us.aspx");
-                string uid = P + "contacts$ASPxCallbackPanel1";
+                string uid = Uid(html, "ASPxCallbackPanel1", P + "contacts$ASPxCallbackPanel1");
                 string name = Regex.Match(html, "name=\"([^\"]*cus_name_add)\"").Groups[1].Value;
                 string gsm = Regex.Match(html, "name=\"([^\"]*cus_gsm_add)\"").Groups[1].Value;
                 string answer = Callback(s, "/pages/contact_us.aspx", html, uid, "1",
