@@ -41,6 +41,11 @@ http {
 }
 NG
 export MONO_IOMAP=all
+# Print_pdf loads %SystemRoot%\fonts\Arial.ttf / arialbd.ttf: point SystemRoot at a folder holding DejaVu copies.
+mkdir -p $RUN/winroot/fonts
+cp /usr/share/fonts/truetype/dejavu/DejaVuSans.ttf $RUN/winroot/fonts/Arial.ttf
+cp /usr/share/fonts/truetype/dejavu/DejaVuSans-Bold.ttf $RUN/winroot/fonts/arialbd.ttf
+export SystemRoot=$RUN/winroot
 nohup fastcgi-mono-server4 --applications=/:$RUN/site --socket=tcp:127.0.0.1:$FCGI > $RUN/fastcgi.log 2>&1 &
 echo $! > $RUN/fastcgi.pid
 nohup nginx -c $RUN/nginx.conf > $RUN/nginx.out 2>&1 &

@@ -18,7 +18,7 @@ public partial class userControls_user_setting : dortenor.ControlBase
         }
     }
 
-    protected void ASPxPageControl1_ActiveTabChanging1(object source, BootstrapPageControlCancelEventArgs e)
+    protected void ASPxPageControl1_ActiveTabChanging1(object source, TabControlCancelEventArgs e)
     {
         Session["role_tab_active"] = null;
     }
