@@ -1,9 +1,10 @@
 #!/bin/bash
 # Builds the program, lays out the site in run/site, starts PostgreSQL (database "8085", created and
-# loaded from database/ when new), fastcgi-mono-server4 and nginx on 127.0.0.1:8085.
+# loaded from database/ when new), fastcgi-mono-server4 and nginx on 127.0.0.1:8085 (SECURITY_PORT
+# names another port, and so another database).
 set -e
 cd "$(dirname "$0")/.."
-ROOT=$(pwd); RUN=$ROOT/run; PORT=8085; FCGI=9085
+ROOT=$(pwd); RUN=$ROOT/run; PORT=${SECURITY_PORT:-8085}; FCGI=$((PORT + 1000))
 build/build.sh
 python3 build/layout.py
 mkdir -p $RUN
@@ -14,8 +15,8 @@ pg_ctlcluster $CL start 2>/dev/null || true
 for i in $(seq 30); do pg_isready -q && break; sleep 1; done
 psql_() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -q "$@"; }
 psql_ -tc "select 1 from pg_roles where rolname='dortenor'" | grep -q 1 || psql_ -c "create role dortenor login superuser password 'dortenor'"
-if ! psql_ -tc "select 1 from pg_database where datname='$PORT'" | grep -q 1; then
-  runuser -u postgres -- createdb -O dortenor "$PORT"
+psql_ -tc "select 1 from pg_database where datname='$PORT'" | grep -q 1 || runuser -u postgres -- createdb -O dortenor "$PORT"
+if ! psql_ -d "$PORT" -tc "select 1 from pg_tables where tablename='users'" | grep -q 1; then
   shopt -s nullglob; for f in database/*.sql; do PGPASSWORD=dortenor psql -h 127.0.0.1 -U dortenor -d "$PORT" -v ON_ERROR_STOP=1 -q -f "$f" >/dev/null; done
 fi
 # web server
@@ -51,7 +52,7 @@ echo $! > $RUN/fastcgi.pid
 nohup nginx -c $RUN/nginx.conf > $RUN/nginx.out 2>&1 &
 echo $! > $RUN/nginx.pid.launcher
 for i in $(seq 120); do
-  code=$(curl -s -o /dev/null -w '%{http_code}' http://127.0.0.1:$PORT/Identify.aspx || true)
+  code=$(curl -s -o $RUN/probe.html -w '%{http_code}' http://127.0.0.1:$PORT/Identify.aspx || true)
   [ "$code" != "000" ] && [ "$code" != "502" ] && break
   sleep 1
 done

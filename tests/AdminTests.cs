@@ -163,7 +163,7 @@ namespace Tests
                 var si = new ProcessStartInfo("pg_restore", "-h 127.0.0.1 -U dortenor --no-owner -d " + db + " \"" + file + "\"") { UseShellExecute = false };
                 si.EnvironmentVariables["PGPASSWORD"] = "dortenor";
                 using (var p = Process.Start(si)) p.WaitForExit();
-                using (var c = new Npgsql.NpgsqlConnection(Site.Db.Replace("Database=8085", "Database=" + db)))
+                using (var c = new Npgsql.NpgsqlConnection(Site.Db.Replace("Database=" + Site.Port, "Database=" + db)))
                 {
                     c.Open();
                     using (var cmd = new Npgsql.NpgsqlCommand("select username from users where id=0", c))

@@ -11,8 +11,10 @@ namespace Tests
     // with the page's own hidden fields.
     public class Site : IDisposable
     {
-        public const string Root = "http://127.0.0.1:8085";
-        public const string Db = "Server=127.0.0.1;Database=8085;User Id=dortenor;Password=dortenor;";
+        // The port is the database name (8085 unless SECURITY_PORT says another, as build/start.sh reads it).
+        public static readonly string Port = System.Environment.GetEnvironmentVariable("SECURITY_PORT") ?? "8085";
+        public static readonly string Root = "http://127.0.0.1:" + Port;
+        public static readonly string Db = "Server=127.0.0.1;Database=" + Port + ";User Id=dortenor;Password=dortenor;";
         public readonly CookieContainer Cookies = new CookieContainer();
         public readonly HttpClient Http;
         public HttpResponseMessage Last;

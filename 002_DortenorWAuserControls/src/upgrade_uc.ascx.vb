@@ -59,8 +59,8 @@ Public Class usercontrols_upgrade_uc_ascx
     End Function
 
     <System.Diagnostics.DebuggerNonUserCode()>
-    Private Function __BuildControlurIframe() As System.Web.UI.HtmlControls.HtmlIframe
-        Dim ctrl As System.Web.UI.HtmlControls.HtmlIframe = New System.Web.UI.HtmlControls.HtmlIframe()
+    Private Function __BuildControlurIframe() As System.Web.UI.HtmlControls.HtmlGenericControl
+        Dim ctrl As System.Web.UI.HtmlControls.HtmlGenericControl = New System.Web.UI.HtmlControls.HtmlGenericControl("iframe")
         Me.urIframe = ctrl
         CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("border", "0")
         CType(ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("frameborder", "0")
@@ -80,7 +80,7 @@ Public Class usercontrols_upgrade_uc_ascx
         Dim label As DevExpress.Web.ASPxLabel = Me.__BuildControlASPxLabel_desc()
         parser.AddParsedSubObject(label)
         parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "    <br />" & vbCrLf & "            "))
-        Dim frame As System.Web.UI.HtmlControls.HtmlIframe = Me.__BuildControlurIframe()
+        Dim frame As System.Web.UI.HtmlControls.HtmlGenericControl = Me.__BuildControlurIframe()
         parser.AddParsedSubObject(frame)
         parser.AddParsedSubObject(New System.Web.UI.LiteralControl("             " & vbCrLf & "    "))
         Return content
