@@ -1,6 +1,7 @@
 # Lays out the precompiled site in run/site: Web.config, PrecompiledApp.config, App_Data, database/,
 # bin/ with the built assemblies, and one *.compiled mapping per generated page, master and user
-# control class in the build (read from each class's AppRelativeVirtualPath) plus /global.asax.
+# control class in the build (read from each class's AppRelativeVirtualPath), one per theme (its
+# App_Themes folder) and one for /global.asax.
 import glob, os, re, shutil, sys
 root = os.path.dirname(os.path.dirname(os.path.abspath(__file__)))
 site = os.path.join(root, 'run', 'site')
@@ -29,10 +30,13 @@ for path in glob.glob(os.path.join(vbsrc, '**', '*.vb'), recursive=True):
     if rel in excluded or rel.startswith(('bin', 'obj')):
         continue
     text = open(path, encoding='utf-8-sig').read()
-    for cls, body in re.findall(r'Public (?:Partial )?Class (\w+)(.*?)End Class', text, re.S):
+    for cls, body in re.findall(r'Public (?:Partial )?Class \[?(\w+)\]?(.*?)End Class', text, re.S):
         m = re.search(r'AppRelativeVirtualPath = "~(/[^"]+)"', body)
         if m:
             mapped[m.group(1)] = 'ASP.' + cls
+        t = re.search(r'Inherits System\.Web\.UI\.PageTheme.*?Return "(/App_Themes/[^"]+?)/?"', body, re.S)
+        if t:
+            mapped[t.group(1)] = 'ASP.' + cls
 def write(vpath, rtype, asm, typ):
     name = vpath.strip('/').replace('/', '.').lower()
     name = re.sub(r'[^a-z0-9._]', '_', name) + '.' + typ.split('.')[-1].lower() + '.compiled'
