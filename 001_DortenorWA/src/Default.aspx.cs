@@ -24,7 +24,18 @@ public partial class _Default : dortenor.PageBase
     protected new LiteralControl CreateResourceBasedLiteralControl(int offset, int size, bool fAsciiOnly)
     {
         return new LiteralControl("<iframe id=\"ifMainContent\" name=\"ifMainContent\" src=\"Default2.aspx\" style=\"border:0;width:100%;height:100vh\"></iframe>"
-            + "<script>function menu_item_click2(url) { window.frames['ifMainContent'].location = url; }</script>");
+            + "<script>function menu_item_click2(url) { window.frames['ifMainContent'].location = url; }\n"
+            // Root.master asks users holding the backup page (23) for a backup before logging out.
+            + "function startBackup() { if (confirm('نسخة إحتياطية قبل الخروج؟')) window.open('/api/session/backup');"
+            + " var x = new XMLHttpRequest(); x.open('POST', '/Default.aspx/LogOut'); x.setRequestHeader('Content-Type', 'application/json; charset=utf-8');"
+            + " x.onloadend = function () { window.location = '/Account/Login.aspx'; }; x.send('{}'); }</script>");
+    }
+
+    // Log out after the backup prompt (startBackup): session cleared, OWIN signed out.
+    [WebMethod(EnableSession = true)]
+    public static string LogOut()
+    {
+        return RootMaster.LogOut_fn();
     }
 
     [WebMethod(EnableSession = true)]
