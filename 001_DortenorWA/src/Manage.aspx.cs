@@ -1,4 +1,5 @@
 using System;
+using System.Web;
 using DevExpress.Web;
 using Microsoft.AspNet.Identity;
 using Microsoft.AspNet.Identity.Owin;
