@@ -1,6 +1,6 @@
 # Lays out the precompiled site in run/site: Web.config, PrecompiledApp.config, App_Data, database/,
 # bin/ with the built assemblies, and one *.compiled mapping per generated page, master and user
-# control class in the build (read from each class's AppRelativeVirtualPath) plus /global.asax.
+# control class in the build (read from each class's AppRelativeVirtualPath), page theme, plus /global.asax.
 import glob, os, re, shutil, sys
 root = os.path.dirname(os.path.dirname(os.path.abspath(__file__)))
 site = os.path.join(root, 'run', 'site')
@@ -33,6 +33,9 @@ for path in glob.glob(os.path.join(vbsrc, '**', '*.vb'), recursive=True):
         m = re.search(r'AppRelativeVirtualPath = "~(/[^"]+)"', body)
         if m:
             mapped[m.group(1)] = 'ASP.' + cls
+    # Page themes (Page.Theme) by their template directory: ASP.MyDefault -> /App_Themes/MyDefault.
+    for cls, theme in re.findall(r'Public Class \[?(\w+)\]?\s+Inherits System\.Web\.UI\.PageTheme.*?Return "/(App_Themes/\w+)/"', text, re.S):
+        mapped['/' + theme] = 'ASP.' + cls
 def write(vpath, rtype, asm, typ):
     name = vpath.strip('/').replace('/', '.').lower()
     name = re.sub(r'[^a-z0-9._]', '_', name) + '.' + typ.split('.')[-1].lower() + '.compiled'

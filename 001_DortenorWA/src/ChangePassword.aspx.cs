@@ -27,22 +27,23 @@ public partial class ChangePassword : System.Web.UI.Page
 
     protected void btnChangePassword_Click(object sender, EventArgs e)
     {
-        save_password(m => m.ChangePassword(User.Identity.GetUserId(), tbCurrentPassword.Text ?? "", tbPassword.Text ?? ""));
+        save_password(m => m.ChangePasswordAsync(User.Identity.GetUserId(), tbCurrentPassword.Text ?? "", tbPassword.Text ?? ""));
     }
 
     protected void btnSetPassword_Click(object sender, EventArgs e)
     {
-        save_password(m => m.AddPassword(User.Identity.GetUserId(), tbPassword.Text ?? ""));
+        save_password(m => m.AddPasswordAsync(User.Identity.GetUserId(), tbPassword.Text ?? ""));
     }
 
-    void save_password(Func<CustomUserManager, IdentityResult> change)
+    // The identity calls complete on this thread (the store reads through HttpContext.Current).
+    void save_password(Func<CustomUserManager, System.Threading.Tasks.Task<IdentityResult>> change)
     {
         if (tbPassword.Text != tbConfirmPassword.Text)
         {
             ErrorMessage.Text = "The Password and Confirmation Password must match.";
             return;
         }
-        IdentityResult result = change(Context.GetOwinContext().GetUserManager<CustomUserManager>());
+        IdentityResult result = change(Context.GetOwinContext().GetUserManager<CustomUserManager>()).GetAwaiter().GetResult();
         if (result.Succeeded)
         {
             Response.Redirect("~/Account/ChangePasswordSuccess.aspx", false);

@@ -19,7 +19,9 @@ public partial class Login : System.Web.UI.Page
     protected void btnLogin_Click(object sender, EventArgs e)
     {
         var owin = Context.GetOwinContext();
-        CustomUser user = owin.GetUserManager<CustomUserManager>().Find(tbUserName.Text ?? "", tbPassword.Text ?? "");
+        // The identity calls complete on this thread (the store reads through HttpContext.Current),
+        // so they are awaited here rather than through the extensions that move to another thread.
+        CustomUser user = owin.GetUserManager<CustomUserManager>().FindAsync(tbUserName.Text ?? "", tbPassword.Text ?? "").GetAwaiter().GetResult();
         DataTable info = user == null ? null : get_data(
             "select u.id, u.br_id, b.comp_id from users u join branches b on b.id=u.br_id where u.id=@id::int and coalesce(u.is_active,1)=1", user.Id);
         if (info == null || info.Rows.Count == 0)
@@ -28,7 +30,7 @@ public partial class Login : System.Web.UI.Page
             tbPassword.ErrorText = "اسم المستخدم أو كلمة المرور غير صحيحة";
             return;
         }
-        owin.Get<CustomSignInManager>().SignIn(user, false, false);
+        owin.Get<CustomSignInManager>().SignInAsync(user, false, false).GetAwaiter().GetResult();
 
         // pages: the pages the user's role may view (privilege 1), with their group.
         DataTable pages = get_data(@"select distinct b.id, b.p_g_id from pages b, page_privilege d, role_privilege e, users f
