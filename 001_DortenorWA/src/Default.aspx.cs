@@ -13,6 +13,14 @@ using Npgsql;
 // the WebMethods LoadApp (the company's items) and ItemDetails (one item).
 public partial class _Default : dortenor.PageBase
 {
+    // Root.master registers the backup prompt through ScriptManager, which under Mono registers
+    // nothing on a page without one.
+    protected override void OnInit(EventArgs e)
+    {
+        base.OnInit(e);
+        Form.Controls.Add(new ScriptManager());
+    }
+
     protected void Page_Load(object sender, EventArgs e)
     {
         if (Session["user_id"] == null || !User.Identity.IsAuthenticated)
