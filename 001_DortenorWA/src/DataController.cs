@@ -1,3 +1,4 @@
+using DataProviderModels;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -470,11 +471,15 @@ public class Country
     public string CountryName { get; set; }
 }
 
+// In a namespace of its own: a global Unit hides System.Web.UI.WebControls.Unit from the generated VB pages.
+namespace DataProviderModels
+{
 public class Unit
 {
     public int unit_id { get; set; }
     public String name { get; set; }
     public int item_id { get; set; }
+}
 
 
 }

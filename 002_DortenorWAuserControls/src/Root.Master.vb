@@ -376,9 +376,9 @@ Public Class root_master
 	Private Function __BuildControl__control23() As DevExpress.Web.SiteMapColumn
 		Dim __ctrl As New DevExpress.Web.SiteMapColumn()
 		__ctrl.CssClass = "p-0 m-0"
-		__ctrl.Paddings.Padding = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.Paddings.PaddingTop = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.Paddings.PaddingBottom = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.Paddings.Padding = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.Paddings.PaddingTop = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.Paddings.PaddingBottom = New Unit(0.0R, UnitType.Pixel)
 		Return __ctrl
 	End Function
 
@@ -390,30 +390,30 @@ Public Class root_master
 
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Private Sub __BuildControl__control24(ByVal __ctrl As DevExpress.Web.Paddings)
-		__ctrl.Padding = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.PaddingTop = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.PaddingBottom = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.Padding = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.PaddingTop = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.PaddingBottom = New Unit(0.0R, UnitType.Pixel)
 	End Sub
 
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Private Sub __BuildControl__control25(ByVal __ctrl As DevExpress.Web.BorderWrapper)
-		__ctrl.BorderWidth = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.BorderWidth = New Unit(0.0R, UnitType.Pixel)
 	End Sub
 
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Private Sub __BuildControl__control27(ByVal __ctrl As DevExpress.Web.Paddings)
-		__ctrl.Padding = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.Padding = New Unit(0.0R, UnitType.Pixel)
 	End Sub
 
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Private Sub __BuildControl__control26(ByVal __ctrl As DevExpress.Web.ColumnSeparatorStyle)
-		__ctrl.Width = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.Width = New Unit(0.0R, UnitType.Pixel)
 		__BuildControl__control27(__ctrl.Paddings)
 	End Sub
 
 	<System.Diagnostics.DebuggerNonUserCode()>
 	Private Sub __BuildControl__control28(ByVal __ctrl As DevExpress.Web.BorderWrapper)
-		__ctrl.BorderWidth = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.BorderWidth = New Unit(0.0R, UnitType.Pixel)
 	End Sub
 
 	<System.Diagnostics.DebuggerNonUserCode()>
@@ -429,21 +429,21 @@ Public Class root_master
 		__ctrl.ID = "ASPxSiteMapControl1"
 		__ctrl.CssClass = "p-0 m-0"
 		__ctrl.DefaultLevelProperties.CssClass = "p-0 m-0"
-		__ctrl.DefaultLevelProperties.ChildNodesPaddings.Padding = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.ChildNodesPaddings.PaddingTop = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.ChildNodesPaddings.PaddingBottom = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.NodePaddings.Padding = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.NodePaddings.PaddingTop = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.NodePaddings.PaddingBottom = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.BorderBottom.BorderWidth = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
-		__ctrl.DefaultLevelProperties.NodeSpacing = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.ChildNodesPaddings.Padding = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.ChildNodesPaddings.PaddingTop = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.ChildNodesPaddings.PaddingBottom = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.NodePaddings.Padding = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.NodePaddings.PaddingTop = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.NodePaddings.PaddingBottom = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.BorderBottom.BorderWidth = New Unit(0.0R, UnitType.Pixel)
+		__ctrl.DefaultLevelProperties.NodeSpacing = New Unit(0.0R, UnitType.Pixel)
 		__ctrl.DefaultLevelProperties.VerticalAlign = VerticalAlign.Middle
-		__ctrl.Border.BorderWidth = New System.Web.UI.WebControls.Unit(0.0R, UnitType.Pixel)
+		__ctrl.Border.BorderWidth = New Unit(0.0R, UnitType.Pixel)
 		' The submenu lays out right to left to match the Arabic interface.
 		__ctrl.RightToLeft = DevExpress.Utils.DefaultBoolean.True
 		' Full width and height let the site map fill the submenu template area.
-		__ctrl.Width = New System.Web.UI.WebControls.Unit(100.0R, UnitType.Percentage)
-		__ctrl.Height = New System.Web.UI.WebControls.Unit(100.0R, UnitType.Percentage)
+		__ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+		__ctrl.Height = New Unit(100.0R, UnitType.Percentage)
 		__BuildControl__control22(__ctrl.Columns)
 		__BuildControl__control24(__ctrl.Paddings)
 		__BuildControl__control25(__ctrl.Border)
