@@ -24,7 +24,8 @@ internal static class account_tree_sql
     }
 
     // Under Mono a SqlDataSource parameter typed only by DbType reaches PostgreSQL as text
-    // ("integer = text"): give such parameters the matching TypeCode.
+    // ("integer = text"): give such parameters the matching TypeCode. A name given twice (the
+    // cost-centre tree's comp_id) fails there too: the repeat is dropped.
     public static void fix_param_types(System.Web.UI.Control root)
     {
         foreach (System.Web.UI.Control c in root.Controls)
@@ -32,9 +33,16 @@ internal static class account_tree_sql
             var ds = c as System.Web.UI.WebControls.SqlDataSource;
             if (ds != null)
                 foreach (var ps in new[] { ds.SelectParameters, ds.InsertParameters, ds.UpdateParameters, ds.DeleteParameters })
-                    foreach (System.Web.UI.WebControls.Parameter x in ps)
+                {
+                    var seen = new System.Collections.Generic.HashSet<string>();
+                    for (int i = 0; i < ps.Count; i++)
+                    {
+                        var x = ps[i];
+                        if (!seen.Add(x.Name)) { ps.RemoveAt(i--); continue; }
                         if (x.Type == TypeCode.Empty && x.DbType != DbType.Object)
                             x.Type = System.Web.UI.WebControls.Parameter.ConvertDbTypeToTypeCode(x.DbType);
+                    }
+                }
             fix_param_types(c);
         }
     }
@@ -127,6 +135,14 @@ and not exists(select 1 from bills b where b.cus_id=a.id and b.comp_id=a.comp_id
         return query(conn_string, "select a.id::text id,a.name,exists(select 1 from " + tree(cc) + " b where b.parent_id=a.id) has_children from "
             + tree(cc) + " a where a.parent_id is not distinct from @p" + comp_cond(cc) + " order by a.id::text",
             big("p", node), big("c", comp_id));
+    }
+
+    // The whole chart for printing: code, name, parent.
+    public static DataTable chart(string conn_string, bool cc, object comp_id)
+    {
+        return query(conn_string, "select id::text \"رقم الحساب\",name \"إسم الحساب\",(select b.name from " + tree(cc) + " b where b.id=a.parent_id) \"الحساب الرئيسي\" from "
+            + tree(cc) + " a where true" + comp_cond(cc) + " union all select " + (cc ? "id" : "acc_no") + "::text,name,(select b.name from " + tree(cc)
+            + " b where b.id=a.acc_p_id) from " + accounts(cc) + " a where comp_id=@c order by 1", big("c", comp_id));
     }
 
     public static string node_id(string conn_string, bool cc, object comp_id, string name)
