@@ -323,7 +323,7 @@ Partial Public Class usercontrols_total_accounts_ascx
         ctrl.ApplyStyleSheetSkin(Me.Page)
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "tbToolbarSearch"
-        ctrl.Width = New Unit(150.0R, UnitType.Pixel)
+        ctrl.Width = New System.Web.UI.WebControls.Unit(150.0R, UnitType.Pixel)
         ctrl.NullText = "بحث ..."
         __BuildControl__control37(ctrl.ClearButton)
         __BuildControl__control38(ctrl.ClientSideEvents)
@@ -382,7 +382,7 @@ Partial Public Class usercontrols_total_accounts_ascx
         ' The from-date editor can be reached on the client as f_date_. The to-date editor has no
         ' ClientInstanceName set.
         ctrl.ClientInstanceName = "f_date_"
-        ctrl.Width = New Unit(150.0R, UnitType.Pixel)
+        ctrl.Width = New System.Web.UI.WebControls.Unit(150.0R, UnitType.Pixel)
         ctrl.NullText = "من تاريخ"
         ' Edit and display use the same yyyy-MM-dd pattern, so a typed date looks the same after
         ' it is shown again.
@@ -424,7 +424,7 @@ Partial Public Class usercontrols_total_accounts_ascx
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "t_date"
         ctrl.NullText = "إلى تاريخ"
-        ctrl.Width = New Unit(150.0R, UnitType.Pixel)
+        ctrl.Width = New System.Web.UI.WebControls.Unit(150.0R, UnitType.Pixel)
         ctrl.EditFormatString = "yyyy-MM-dd"
         ctrl.DisplayFormatString = "yyyy-MM-dd"
         ctrl.HelpTextSettings.Position = HelpTextPosition.Bottom

@@ -1,0 +1,143 @@
+using System;
+using System.Web;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using DevExpress.Web;
+using DevExpress.Data;
+
+// Code-behind of ~/userControls/trail_balance.ascx (trial balance, page 19): the grid reads
+// get_trail_bal(comp_id, f_date, t_date); the footer shows the debit and credit totals.
+public partial class userControls_trail_balance : dortenor.ControlBase
+{
+    private ASPxDateEdit f_date_, t_date_;
+    private string comp_id = "0";
+    private string user_id = "1";
+    double totalSumCredit;
+    double totalSumDebit;
+    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_comps;
+    protected DevExpress.Web.ASPxGridViewExporter Exporter;
+    protected DevExpress.Web.Bootstrap.BootstrapGridView ASPxGridView1;
+    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource1;
+    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_account_parent;
+
+    protected void Page_Load(object sender, EventArgs e)
+    {
+        get_user_info();
+        if (!IsPostBack)
+        {
+            this.Page.Title = "ميزان المراجعة";
+        }
+        bind_gv();
+    }
+    protected void Page_Init(object sender, EventArgs e)
+    {
+        GridViewFeaturesHelper.SetupGlobalGridViewBehavior(ASPxGridView1, "", true);
+    }
+    void bind_gv()
+    {
+        string f = f_date_ == null || f_date_.Text.Length == 0 ? "%" : f_date_.Text;
+        string t = t_date_ == null || t_date_.Text.Length == 0 ? "%" : t_date_.Text;
+        SqlDataSource1.SelectParameters["comp_id"].DefaultValue = comp_id;
+        SqlDataSource1.SelectParameters["f_date"].DefaultValue = f;
+        SqlDataSource1.SelectParameters["t_date"].DefaultValue = t;
+        SqlDataSource1.SelectParameters["round"].DefaultValue = get_web_conf("round").ToString();
+        ASPxGridView1.Columns["title"].Caption = get_header("تقرير ميزان المراجعة", f, t);
+        ASPxGridView1.DataBind();
+    }
+    private string get_header(string name_, string f_date, string t_date)
+    {
+        string sname = name_;
+        if (f_date.Length > 0 && f_date != "%") sname += " من تاريخ " + f_date;
+        if (t_date.Length > 0 && t_date != "%") sname += " إلى تاريخ " + t_date;
+        return HttpUtility.HtmlEncode(sname);
+    }
+    private void get_user_info()
+    {
+        reset_sessions_info();
+        comp_id = Session["comp_id"].ToString();
+        user_id = Session["user_id"].ToString();
+    }
+
+    protected void ASPxGridView1_ToolbarItemClick(object source, DevExpress.Web.Bootstrap.BootstrapGridViewToolbarItemClickEventArgs e)
+    {
+        string name_ = "ميزان المراجعة";
+        switch (((GridToolbarItem)e.Item).Name)
+        {
+            case "ExportToPDF":
+                new DB.fun().export_pdf(this, Exporter, name_);
+                break;
+            case "ExportToXLSX":
+                new DB.fun().export_xlsx(ASPxGridView1, name_);
+                break;
+            case "Refresh":
+                bind_gv();
+                break;
+            case "New":
+                Session["daily_tr_id"] = "";
+                ASPxWebControl.RedirectOnCallback("add_daily.aspx");
+                break;
+            case "Edit":
+                open_account();
+                break;
+        }
+    }
+    // Parameter "1" (row double click) and the "Edit" item open the focused account's statement.
+    protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
+    {
+        if (e.Parameters == "1") open_account();
+    }
+    void open_account()
+    {
+        if (ASPxGridView1.FocusedRowIndex < 0) return;
+        Session["cus_details_id"] = ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, "id").ToString();
+        Session["cus_details_name"] = ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, "f1").ToString();
+        ASPxWebControl.RedirectOnCallback("report_customer_details.aspx");
+    }
+    // Footer: total debit (cr_l), total credit (db_l), and on the name column the difference.
+    protected void ASPxGridView1_CustomSummaryCalculate(object sender, CustomSummaryEventArgs e)
+    {
+        if (e.SummaryProcess == CustomSummaryProcess.Start)
+        {
+            totalSumCredit = 0;
+            totalSumDebit = 0;
+        }
+        if (e.SummaryProcess == CustomSummaryProcess.Calculate)
+        {
+            totalSumDebit += num(e.GetValue("cr_l"));
+            totalSumCredit += num(e.GetValue("db_l"));
+        }
+        if (e.SummaryProcess == CustomSummaryProcess.Finalize)
+        {
+            string field = ((ASPxSummaryItem)e.Item).FieldName;
+            if (field == "cr_l") e.TotalValue = round_number(totalSumDebit);
+            else if (field == "db_l") e.TotalValue = round_number(totalSumCredit);
+            else e.TotalValue = round_number(totalSumDebit - totalSumCredit);
+        }
+    }
+    static double num(object v)
+    {
+        return v == null || v is DBNull ? 0 : Convert.ToDouble(v);
+    }
+    protected void ASPxGridView1_SummaryDisplayText(object sender, ASPxGridViewSummaryDisplayTextEventArgs e)
+    {
+        if (e.IsTotalSummary)
+        {
+            e.Text = e.Item.FieldName == "f5" ? "الفرق  : " + format_number(e.Value) : format_number(e.Value);
+        }
+    }
+    protected void ASPxGridView1_CustomColumnDisplayText(object sender, ASPxGridViewColumnDisplayTextEventArgs e)
+    {
+        if (e.Column.FieldName == "cr_l" || e.Column.FieldName == "db_l" || e.Column.FieldName == "cr_f" || e.Column.FieldName == "db_f")
+        {
+            e.DisplayText = format_number(e.Value);
+        }
+    }
+    protected void f_date_Load(object sender, EventArgs e)
+    {
+        f_date_ = sender as ASPxDateEdit;
+    }
+    protected void t_date_Load(object sender, EventArgs e)
+    {
+        t_date_ = sender as ASPxDateEdit;
+    }
+}
