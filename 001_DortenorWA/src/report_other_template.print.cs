@@ -1,0 +1,72 @@
+using System;
+using System.Data;
+using System.Data.Common;
+using System.Web;
+using System.Web.UI.WebControls;
+using DevExpress.Web;
+
+// Additions to the other-reports control (issue 11).
+// print_table.aspx prints Session["inp_table"] (a DataTable: one column per visible grid column,
+// its Caption the column's caption, the rows as shown) under Session["inp_title"]: print_input
+// writes them from the grid, for the PDF item of the toolbar.
+// Under Mono a SqlDataSource parameter added with only a DbType (create_grid's
+// SelectParameters.Add(name, DbType.Int32, value)) reaches PostgreSQL as text ("integer = text"):
+// before each select, such parameters get the value of their DbType.
+public partial class userControls_report_other_template
+{
+    protected override void OnInit(EventArgs e)
+    {
+        base.OnInit(e);
+        SqlDataSource1.Selecting += SqlDataSource1_typed;
+    }
+
+    void SqlDataSource1_typed(object sender, SqlDataSourceSelectingEventArgs e)
+    {
+        foreach (Parameter x in SqlDataSource1.SelectParameters)
+        {
+            if (x.Type != TypeCode.Empty || x.DbType == DbType.Object) continue;
+            foreach (DbParameter p in e.Command.Parameters)
+            {
+                if (p.ParameterName.TrimStart('@', ':') != x.Name || !(p.Value is string)) continue;
+                p.DbType = x.DbType;
+                p.Value = Convert.ChangeType(p.Value, Parameter.ConvertDbTypeToTypeCode(x.DbType));
+            }
+        }
+    }
+
+    void print_input()
+    {
+        DataTable dt = new DataTable();
+        var fields = new System.Collections.Generic.List<string>();
+        add_columns(ASPxGridView1.Columns[0].Columns, dt, fields);
+        for (int i = 0; i < ASPxGridView1.VisibleRowCount; i++)
+        {
+            DataRow row = dt.NewRow();
+            for (int c = 0; c < fields.Count; c++)
+            {
+                object v = ASPxGridView1.GetRowValues(i, fields[c]);
+                row[c] = v is DateTime ? ((DateTime)v).ToString("dd/MM/yyyy")
+                    : v is decimal || v is double || v is float ? format_number(v) : Convert.ToString(v);
+            }
+            dt.Rows.Add(row);
+        }
+        Session["inp_table"] = dt;
+        Session["inp_title"] = HttpUtility.HtmlDecode(ASPxGridView1.Columns[0].Caption);
+    }
+
+    static void add_columns(GridViewColumnCollection columns, DataTable dt, System.Collections.Generic.List<string> fields)
+    {
+        foreach (GridViewColumn col in columns)
+        {
+            if (!col.Visible) continue;
+            GridViewDataColumn data = col as GridViewDataColumn;
+            if (data == null)
+            {
+                add_columns(col.Columns, dt, fields);
+                continue;
+            }
+            dt.Columns.Add("c" + fields.Count).Caption = data.Caption;
+            fields.Add(data.FieldName);
+        }
+    }
+}
