@@ -36,7 +36,8 @@ public partial class userControls_report_other_template
 
     void print_input()
     {
-        DataTable dt = new DataTable();
+        // table_print reads an empty ToString() (the table name) as no input.
+        DataTable dt = new DataTable("inp_table");
         var fields = new System.Collections.Generic.List<string>();
         add_columns(ASPxGridView1.Columns[0].Columns, dt, fields);
         for (int i = 0; i < ASPxGridView1.VisibleRowCount; i++)
