@@ -554,9 +554,10 @@ order by (a.name=@name) desc,a.id limit 1", p("name", item_name), p("comp", comp
             // Rebuilds items_cost_calc from the saved bills: one row per line and branch, with the
             // running quantity (n_q), moving average cost (n_u) and value (n_t) per item and
             // branch. Quantities are in base units, prices per base unit in local currency.
-            // A transfer (3) gives an out row at br_id and an in row at to_br_id.
+            // A transfer (3) gives an out row at br_id and an in row at to_br_id. name is the bill's party
+            // (customer, else param2, else the document type): report 8 matches it with the customer.
             const string lines = @"select b.id bill_id,b.tr_type,COALESCE(b.is_back,0) is_back,COALESCE(b.adj_id,0) adj_id,
- b.date_,b.br_id,b.to_br_id,COALESCE(tt.name,'')||'' doc_name,b.bill_no2,t.item_id,t.e_date,
+ b.date_,b.br_id,b.to_br_id,COALESCE((select c.name from customers c where c.id=b.cus_id and c.comp_id=b.comp_id),nullif(b.param2,''),tt.name,'') doc_name,b.bill_no2,t.item_id,t.e_date,
  (COALESCE(t.qty,0)*COALESCE(t.u_val,1))::numeric q,
  (case when b.curr_price=0 or b.curr_price is null then 1 else b.curr_price end) rate,
  COALESCE(nullif(t.cost_price,0),t.sls_u_price,0) pc,COALESCE(nullif(t.sls_u_price,0),t.cost_price,0) ps,

@@ -1,0 +1,162 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace Tests
+{
+    // Trial balance, income statement, balance sheet, the other reports and print_table (issue 11),
+    // through the started program as the seeded admin, on rows the tests write.
+    public class ReportsTests
+    {
+        static Dictionary<string, string> Inputs(string html)
+        {
+            var d = new Dictionary<string, string>();
+            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
+            {
+                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
+                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
+                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
+                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
+            }
+            return d;
+        }
+
+        static string Key(Dictionary<string, string> f, string id) => f.Keys.First(k => k == id || k.EndsWith("$" + id));
+
+        static void Login(Site s)
+        {
+            var f = Inputs(s.Get("/Account/Login.aspx"));
+            f[Key(f, "tbUserName")] = "admin";
+            f[Key(f, "tbPassword")] = "admin";
+            string user = Key(f, "tbUserName");
+            f["__EVENTTARGET"] = user.Substring(0, user.LastIndexOf('$') + 1) + "btnLogin";
+            s.Post("/Account/Login.aspx", f);
+        }
+
+        // The page posted back with its date editors set ("%" leaves one out).
+        static string Dated(Site s, string page, string from, string to)
+        {
+            var f = Inputs(s.Get(page));
+            foreach (var k in f.Keys.ToList())
+            {
+                if (k.EndsWith("$f_date_")) f[k] = from;
+                if (k.EndsWith("$t_date")) f[k] = to;
+            }
+            return s.Post(page, f);
+        }
+
+        static int Rows(string html) => Regex.Matches(html, "data-visible-index=").Count;
+
+        static string[] Footer(string html) =>
+            Regex.Matches(Regex.Match(html, "<tfoot>.*?</tfoot>", RegexOptions.Singleline).Value, "<td>([^<]*)</td>")
+                 .Cast<Match>().Select(m => m.Groups[1].Value.Trim()).ToArray();
+
+        static string Row(string html, string name) =>
+            Regex.Match(html, "<tr[^>]*data-visible-index[^>]*>(?:(?!</tr>).)*" + Regex.Escape(name) + ".*?</tr>", RegexOptions.Singleline).Value;
+
+        static string Account(string name, int tree) =>
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',{tree},{tree}000+(random()*99999)::int,1) returning id").ToString();
+
+        static void Line(long p, string acc, int sign, int amount, string date) =>
+            Site.Scalar($@"insert into transactions(p_id,cus_id,out,""in"",curr_id,p_curr_id,bill_id,tr_type,date_,p_date,comp_id,user_id,r_user_id)
+                values({p},{acc},{amount},{sign},0,0,-2,-2,'{date}','{date}',1,1,1)");
+
+        [Fact]
+        public void Trial_balance_income_statement_and_balance_sheet_from_journal_lines()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            int year = 2200 + new Random().Next(700);
+            string d = year + "-03-", from = d + "01", to = d + "31";
+            string capital = Account("رأس مال " + tag, 211), expense = Account("مصروف " + tag, 31),
+                   customer = Account("عميل " + tag, 123), sales = Account("مبيعات " + tag, 41);
+            long p = 900000000L + new Random().Next(99999999);
+            Line(p, "-3", 1, 300, d + "02"); Line(p, capital, -1, 300, d + "02");
+            Line(p + 1, expense, 1, 50, d + "03"); Line(p + 1, "-3", -1, 50, d + "03");
+            Line(p + 2, customer, 1, 200, d + "04"); Line(p + 2, sales, -1, 200, d + "04");
+            using (var s = new Site())
+            {
+                Login(s);
+                string tb = Dated(s, "/pages/report_trail_balance.aspx", from, to);
+                Assert.Equal(5, Rows(tb));
+                Assert.Contains(">250 <", Row(tb, "الصندوق"));
+                Assert.Contains(">300 <", Row(tb, "رأس مال " + tag));
+                Assert.Equal(new[] { "500", "500" }, Footer(tb).Where(x => x.Length > 0).Skip(1).ToArray());
+                Assert.Equal(0, Rows(Dated(s, "/pages/report_trail_balance.aspx", (year - 1) + "-01-01", (year - 1) + "-12-31")));
+
+                string inc = Dated(s, "/pages/report_total_accounts.aspx", from, to);
+                Assert.Equal(2, Rows(inc));
+                Assert.Contains("150", Footer(inc).First(x => x.Length > 0));
+
+                string bs = Dated(s, "/pages/report_balance_sheet.aspx", "%", to);
+                Assert.True(Rows(bs) > 0);
+                var sides = Footer(bs).Where(x => x.Length > 0).ToArray();
+                Assert.Equal(2, sides.Length);
+                Assert.Equal(sides[0], sides[1]);
+                Assert.Equal(0, Rows(Dated(s, "/pages/report_balance_sheet.aspx", "%", "1900-01-01")));
+            }
+        }
+
+        static string Callback(Site s, string page, string param, int focus = -1)
+        {
+            var f = Inputs(s.Get(page));
+            string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
+            f[grid] = "{\"f\":" + focus + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+            f["__CALLBACKID"] = grid;
+            f["__CALLBACKPARAM"] = param;
+            return s.Post(page, f);
+        }
+
+        [Fact]
+        public void Every_other_report_answers_rows_and_print_table_prints_them()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string date = DateTime.Today.ToString("yyyy-MM-dd");
+            string cus = Account("عميل تقارير " + tag, 123), sup = Account("مورد تقارير " + tag, 221);
+            string item = Site.Scalar($"insert into items(name,comp_id,is_active,unit_id) values('صنف {tag}',1,1,1) returning id").ToString();
+            string br = Site.Scalar("select min(id) from branches").ToString();
+            foreach (var b in new[] { new { t = 2, c = sup, q = 10, pr = 3 }, new { t = 1, c = cus, q = 4, pr = 5 } })
+            {
+                string bill = Site.Scalar($@"insert into bills(id,tr_type,date_,amount,cus_id,bill_no2,curr_id,br_id,is_back,comp_id,user_id,r_user_id,curr_price,tax_amount,d_amount,bill_type)
+                    values((select COALESCE(max(id),0)+1 from bills),{b.t},'{date}',{b.q * b.pr},{b.c},1,0,{br},0,1,1,1,0,0,0,1) returning id").ToString();
+                Site.Scalar($@"insert into bill_transactions(bill_id,item_id,qty,u_val,unit_id,cost_price,sls_u_price,curr_id)
+                    values({bill},{item},{b.q},1,1,{b.pr},{b.pr},0)");
+            }
+            long p = 800000000L + new Random().Next(99999999);
+            Line(p, cus, 1, 40, date); Line(p, sup, -1, 40, date);
+            using (var s = new Site())
+            {
+                Login(s);
+                string R(string q) => "/pages/report_other_template.aspx?id=" + q + "&name=" + Uri.EscapeDataString("تقرير " + tag);
+                foreach (var q in new[] { "1", "3", "4", "6&t=1", "6&t=2", "9&t=1", "9&t=2", "10", "11", "12", "14", "15", "16" })
+                {
+                    string h = s.Get(R(q));
+                    Assert.True(s.Last.IsSuccessStatusCode, q + ": " + h.Substring(0, Math.Min(400, h.Length)));
+                    Assert.True(Rows(h) > 0, "report " + q + " has no rows");
+                }
+                Assert.True(s.Last.IsSuccessStatusCode, s.Get(R("5")));
+                // drill-downs: 1 -> 2, 3 -> 8, 6 -> 7 (from the first row)
+                foreach (var pair in new[] { new[] { "1", "2" }, new[] { "3", "8" }, new[] { "6&t=1", "7" } })
+                {
+                    Assert.Contains("report_other_template.aspx?id=" + pair[1], Callback(s, R(pair[0]), "CUSTOM|1", 0));
+                    string h = s.Get(R(pair[1]));
+                    Assert.True(s.Last.IsSuccessStatusCode && Rows(h) > 0, "drill-down " + pair[1]);
+                }
+                // print_table: the PDF item of report 11 hands its rows over; an empty range prints fewer
+                Assert.Contains("print_table.aspx", Callback(s, R("11"), "TOOLBAR|ExportToPDF"));
+                var pdf = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
+                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf, 0, 4));
+                var f = Inputs(s.Get(R("11")));
+                string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
+                f[f.Keys.First(k => k.EndsWith("$f_date_"))] = "1900-01-01";
+                f[f.Keys.First(k => k.EndsWith("$t_date"))] = "1900-01-02";
+                f["__CALLBACKID"] = grid; f["__CALLBACKPARAM"] = "TOOLBAR|ExportToPDF";
+                s.Post(R("11"), f);
+                var empty = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
+                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(empty, 0, 4));
+                Assert.True(pdf.Length > empty.Length);
+            }
+        }
+    }
+}
