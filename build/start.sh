@@ -1,6 +1,6 @@
 #!/bin/bash
 # Builds the program, lays out the site in run/site, starts PostgreSQL (database "8085", created and
-# loaded from database/ when new), fastcgi-mono-server4 and nginx on 127.0.0.1:8085 (SECURITY_PORT
+# brought up to date from database/; FRESH_DB=1 makes it anew), fastcgi-mono-server4 and nginx on 127.0.0.1:8085 (SECURITY_PORT
 # names another port, and so another database).
 set -e
 cd "$(dirname "$0")/.."
@@ -15,10 +15,10 @@ pg_ctlcluster $CL start 2>/dev/null || true
 for i in $(seq 30); do pg_isready -q && break; sleep 1; done
 psql_() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -q "$@"; }
 psql_ -tc "select 1 from pg_roles where rolname='dortenor'" | grep -q 1 || psql_ -c "create role dortenor login superuser password 'dortenor'"
+[ "$FRESH_DB" = 1 ] && runuser -u postgres -- dropdb --if-exists --force "$PORT"
 psql_ -tc "select 1 from pg_database where datname='$PORT'" | grep -q 1 || runuser -u postgres -- createdb -O dortenor "$PORT"
-if ! psql_ -d "$PORT" -tc "select 1 from pg_tables where tablename='users'" | grep -q 1; then
-  shopt -s nullglob; for f in database/*.sql; do PGPASSWORD=dortenor psql -h 127.0.0.1 -U dortenor -d "$PORT" -v ON_ERROR_STOP=1 -q -f "$f" >/dev/null; done
-fi
+# The scripts are idempotent: a new database is created by them, an older one brought up to date.
+shopt -s nullglob; for f in database/*.sql; do PGPASSWORD=dortenor psql -h 127.0.0.1 -U dortenor -d "$PORT" -v ON_ERROR_STOP=1 -q -f "$f" >/dev/null; done
 # web server
 cat > $RUN/nginx.conf <<NG
 daemon off;

@@ -37,6 +37,7 @@ public class PageBase : System.Web.UI.Page {
             foreach (System.Web.UI.Control item2 in FindAllControls(item1)) {
                 if (item2 is System.Web.UI.WebControls.SqlDataSource) {
                     (item2 as SqlDataSource).ConnectionString = get_conn_string();
+                    SqlDataSourceMono.Prepare(item2 as SqlDataSource);
                 }
             }
         }

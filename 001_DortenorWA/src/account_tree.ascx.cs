@@ -16,11 +16,6 @@ public partial class userControls_account_tree : dortenor.ControlBase
     protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_account_parent;
     string comp_id = "0";
 
-    protected override void OnLoad(EventArgs e)
-    {
-        account_tree_sql.fix_param_types(this);
-        base.OnLoad(e);
-    }
 
     protected void Page_Load(object sender, EventArgs e)
     {

@@ -31,11 +31,6 @@ public abstract class account_tree_view : dortenor.ControlBase
     string parent_key { get { return cc ? "acc_tree_cc_parent" : "acc_tree_parent"; } }
     string parent { get { return Convert.ToString(Session[parent_key]); } set { Session[parent_key] = value; } }
 
-    protected override void OnLoad(EventArgs e)
-    {
-        account_tree_sql.fix_param_types(this);
-        base.OnLoad(e);
-    }
 
     protected void Page_Load(object sender, EventArgs e)
     {

@@ -23,29 +23,6 @@ internal static class account_tree_sql
         return x;
     }
 
-    // Under Mono a SqlDataSource parameter typed only by DbType reaches PostgreSQL as text
-    // ("integer = text"): give such parameters the matching TypeCode. A name given twice (the
-    // cost-centre tree's comp_id) fails there too: the repeat is dropped.
-    public static void fix_param_types(System.Web.UI.Control root)
-    {
-        foreach (System.Web.UI.Control c in root.Controls)
-        {
-            var ds = c as System.Web.UI.WebControls.SqlDataSource;
-            if (ds != null)
-                foreach (var ps in new[] { ds.SelectParameters, ds.InsertParameters, ds.UpdateParameters, ds.DeleteParameters })
-                {
-                    var seen = new System.Collections.Generic.HashSet<string>();
-                    for (int i = 0; i < ps.Count; i++)
-                    {
-                        var x = ps[i];
-                        if (!seen.Add(x.Name)) { ps.RemoveAt(i--); continue; }
-                        if (x.Type == TypeCode.Empty && x.DbType != DbType.Object)
-                            x.Type = System.Web.UI.WebControls.Parameter.ConvertDbTypeToTypeCode(x.DbType);
-                    }
-                }
-            fix_param_types(c);
-        }
-    }
 
     public static DataTable query(string conn_string, string sql, params NpgsqlParameter[] ps)
     {

@@ -37,11 +37,6 @@ public abstract class statement_list : dortenor.ControlBase
     protected abstract string print_url { get; }
     protected abstract string title { get; }
 
-    protected override void OnLoad(EventArgs e)
-    {
-        account_tree_sql.fix_param_types(this);
-        base.OnLoad(e);
-    }
 
     protected void Page_Load(object sender, EventArgs e)
     {

@@ -21,11 +21,6 @@ public class userControls_excel_import_account : dortenor.ControlBase
     private string user_id = "1";
     public const string UploadDirectory = "~/UploadFiles/";
 
-    protected override void OnLoad(EventArgs e)
-    {
-        account_tree_sql.fix_param_types(this);
-        base.OnLoad(e);
-    }
 
     protected void Page_Load(object sender, EventArgs e)
     {

@@ -9,31 +9,8 @@ using DevExpress.Web;
 // print_table.aspx prints Session["inp_table"] (a DataTable: one column per visible grid column,
 // its Caption the column's caption, the rows as shown) under Session["inp_title"]: print_input
 // writes them from the grid, for the PDF item of the toolbar.
-// Under Mono a SqlDataSource parameter added with only a DbType (create_grid's
-// SelectParameters.Add(name, DbType.Int32, value)) reaches PostgreSQL as text ("integer = text"):
-// before each select, such parameters get the value of their DbType.
 public partial class userControls_report_other_template
 {
-    protected override void OnInit(EventArgs e)
-    {
-        base.OnInit(e);
-        SqlDataSource1.Selecting += SqlDataSource1_typed;
-    }
-
-    void SqlDataSource1_typed(object sender, SqlDataSourceSelectingEventArgs e)
-    {
-        foreach (Parameter x in SqlDataSource1.SelectParameters)
-        {
-            if (x.Type != TypeCode.Empty || x.DbType == DbType.Object) continue;
-            foreach (DbParameter p in e.Command.Parameters)
-            {
-                if (p.ParameterName.TrimStart('@', ':') != x.Name || !(p.Value is string)) continue;
-                p.DbType = x.DbType;
-                p.Value = Convert.ChangeType(p.Value, Parameter.ConvertDbTypeToTypeCode(x.DbType));
-            }
-        }
-    }
-
     void print_input()
     {
         // table_print reads an empty ToString() (the table name) as no input.

@@ -50,6 +50,7 @@ namespace dortenor
                     if (uc_ is System.Web.UI.WebControls.SqlDataSource)
                     {
                         ((System.Web.UI.WebControls.SqlDataSource)uc_).ConnectionString = get_conn_string();
+                        SqlDataSourceMono.Prepare((System.Web.UI.WebControls.SqlDataSource)uc_);
                     }
                 }
             }

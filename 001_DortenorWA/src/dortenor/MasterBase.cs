@@ -32,6 +32,7 @@ namespace dortenor
                     if (ctrl is SqlDataSource)
                     {
                         ((SqlDataSource)ctrl).ConnectionString = get_conn_string();
+                        SqlDataSourceMono.Prepare((SqlDataSource)ctrl);
                     }
                 }
             }

@@ -1,0 +1,43 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Data.Common;
+using System.Web.UI.WebControls;
+
+namespace dortenor
+{
+    // Mono's SqlDataSource differs from the .NET Framework's in three ways the markup relies on: a
+    // parameter declared with only a DbType keeps its value untyped (PostgreSQL then compares
+    // integer = text), an empty value goes to the provider as null (Npgsql wants DBNull), and a
+    // parameter name declared twice throws. The bases apply this where they set the connection.
+    public static class SqlDataSourceMono
+    {
+        public static void Prepare(SqlDataSource ds)
+        {
+            foreach (var ps in new[] { ds.SelectParameters, ds.InsertParameters, ds.UpdateParameters, ds.DeleteParameters })
+            {
+                var seen = new HashSet<string>();
+                for (int i = 0; i < ps.Count; i++)
+                    if (!seen.Add(ps[i].Name)) ps.RemoveAt(i--);
+            }
+            ds.Selecting += (s, e) => Typed(e.Command, ds.SelectParameters);
+            ds.Inserting += (s, e) => Typed(e.Command, ds.InsertParameters);
+            ds.Updating += (s, e) => Typed(e.Command, ds.UpdateParameters);
+            ds.Deleting += (s, e) => Typed(e.Command, ds.DeleteParameters);
+        }
+
+        static void Typed(DbCommand command, ParameterCollection declared)
+        {
+            foreach (DbParameter p in command.Parameters)
+            {
+                Parameter x = declared[p.ParameterName.TrimStart('@', ':')];
+                if (p.Value == null) p.Value = DBNull.Value;
+                else if (x != null && x.Type == TypeCode.Empty && x.DbType != DbType.Object && p.Value is string)
+                {
+                    p.DbType = x.DbType;
+                    p.Value = ((string)p.Value).Length == 0 ? (object)DBNull.Value : Convert.ChangeType(p.Value, Parameter.ConvertDbTypeToTypeCode(x.DbType));
+                }
+            }
+        }
+    }
+}
