@@ -159,13 +159,15 @@ namespace Tests
                 string name = "سريع " + Guid.NewGuid().ToString("N").Substring(0, 6);
                 string page = s.Get("/pages/add_move.aspx");
                 var f = Form(page);
-                f[Name(page, "acc_name_add")] = name;
-                f[Name(page, "acc_parent_add")] = ItemType().ToString();
-                f["__CALLBACKID"] = Regex.Match(page, "name=\"([^\"]*add_item\\$ASPxCallbackPanel2)\"").Groups[1].Value;
+                f[Name(page, "add_item\\$acc_name_add")] = name;
+                f[Name(page, "add_item\\$acc_parent_add")] = ItemType().ToString();
+                f["__CALLBACKID"] = Name(page, "add_item\\$acc_name_add").Replace("acc_name_add", "ASPxCallbackPanel2");
                 f["__CALLBACKPARAM"] = "1";
                 s.Post("/pages/add_move.aspx", f);
                 Assert.Equal(1, Int("select count(*) from items where name='" + name + "' and comp_id=1"));
-                Assert.Contains(name, s.Get("/pages/add_move.aspx"));
+                // a new line of the entry form offers it in its item list
+                page = s.Get("/pages/add_move.aspx");
+                Assert.Contains(name, Callback(s, "/pages/add_move.aspx", page, "ASPxGridView1", "ADDNEW"));
             }
         }
     }
