@@ -62,8 +62,11 @@ namespace Tests
                 string page = s.Get("/pages/items.aspx");
                 string answer = Callback(s, "/pages/items.aspx", page, "ASPxGridView1",
                     "INSERT|{\"name\":\"" + name + "\",\"item_type_id\":\"" + ItemType() + "\",\"unit_id\":\"1\",\"sls_u_price\":12.5,\"is_active\":true}");
-                Assert.Contains(name, answer);
                 int id = Int("select id from items where name='" + name + "'");
+                // listed on the grid's page that holds it (10 rows a page, in id order; other tests add items too)
+                int row = Int("select count(*) from items where comp_id=1 and id<=" + id) - 1;
+                if (row >= 10) answer = Callback(s, "/pages/items.aspx", s.Get("/pages/items.aspx"), "ASPxGridView1", "PAGE|" + row / 10);
+                Assert.Contains(name, answer);
                 Assert.Equal(1, Int("select count(*) from unit_item where item_id=" + id + " and unit_id=1 and u_val=1"));
                 Assert.Equal(12.5m, Convert.ToDecimal(Site.Scalar("select sls_u_price from item_price where item_id=" + id)));
             }
