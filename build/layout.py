@@ -11,9 +11,10 @@ shutil.rmtree(site, ignore_errors=True)
 os.makedirs(os.path.join(site, 'bin'))
 for f in ('Web.config', 'PrecompiledApp.config'):
     shutil.copy(os.path.join(src, f), site)
-for d in ('App_Data',):
+for d in ('App_Data', 'conf'):
     if os.path.isdir(os.path.join(src, d)):
         shutil.copytree(os.path.join(src, d), os.path.join(site, d))
+os.makedirs(os.path.join(site, 'UploadFiles'))  # bills' QR images, e-invoice XML, receipt printer stand-in
 if os.path.isdir(os.path.join(root, 'database')):
     shutil.copytree(os.path.join(root, 'database'), os.path.join(site, 'database'))
 for f in glob.glob(os.path.join(vbsrc, 'bin', 'Debug', '*')):

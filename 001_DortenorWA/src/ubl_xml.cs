@@ -21,7 +21,7 @@ public class ubl_xml
         return null;
     }
 
-    // Writes <upload_dir>/<uuid>.xml and returns its path. net is the lines' total before discount and tax.
+    // Writes <upload_dir>/<uuid>.xml, records its name in bills.xml_file and returns its path. net is the lines' total before discount and tax.
     public string Create_ubl_simple(DataTable hdr, string inv_counter, string comp_name, string tax_no, string date, string time,
         string uuid, string currency, string code1, List<string> vat_config, string code2, string cus_id,
         decimal d_amount, decimal tax_amount, decimal tax_per, decimal net, invoice_item[] items, string upload_dir, XmlDocument doc, DB.fun db)
@@ -72,6 +72,18 @@ public class ubl_xml
                 w.WriteEndElement();
             }
             w.WriteEndElement();
+        }
+        // The bill keeps the file's name; download_.aspx?id=&fid=&name=xml streams it from there.
+        if (db != null && hdr != null && hdr.Rows.Count > 0 && hdr.Columns.Contains("id"))
+        {
+            using (var conn = new Npgsql.NpgsqlConnection(db.get_conn_string()))
+            using (var cmd = new Npgsql.NpgsqlCommand("update bills set xml_file=@f where id=@id", conn))
+            {
+                conn.Open();
+                cmd.Parameters.AddWithValue("f", Path.GetFileName(path));
+                cmd.Parameters.AddWithValue("id", System.Convert.ToInt32(hdr.Rows[0]["id"]));
+                cmd.ExecuteNonQuery();
+            }
         }
         return path;
     }
