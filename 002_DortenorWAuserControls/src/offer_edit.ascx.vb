@@ -164,7 +164,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "doc_ref_no"
         ctrl.ClientInstanceName = "doc_ref_no"
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         Me.__BuildControl__control16(ctrl.SpinButtons)
         ' Required with no ValidationGroup. It is checked with the default group, not with the
         ' entryGroup editors.
@@ -233,7 +233,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.ApplyStyleSheetSkin(Me.Page)
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "date_"
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         ctrl.ClientInstanceName = "date_"
         ctrl.EditFormatString = "yyyy-MM-dd"
         ctrl.DisplayFormatString = "yyyy-MM-dd"
@@ -277,7 +277,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.ApplyStyleSheetSkin(Me.Page)
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "br_name"
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         ctrl.ClientInstanceName = "br_name"
         ctrl.DataSourceID = "SqlDataSource_branches"
         ctrl.TextField = "name"
@@ -381,7 +381,7 @@ Public Class usercontrols_offer_edit_ascx
         ' The value is typed as Integer to match the curr alias (c.id) from both the currency list
         ' and the header query.
         ctrl.ValueType = GetType(Integer)
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         ctrl.DataSourceID = "SqlDataSource_curr"
         ctrl.TextField = "name"
         ctrl.ValueField = "curr"
@@ -606,7 +606,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.ApplyStyleSheetSkin(Me.Page)
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "remarks"
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         ctrl.ClientInstanceName = "remarks"
         Return ctrl
     End Function
@@ -660,7 +660,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.ApplyStyleSheetSkin(Me.Page)
         ctrl.ApplyStyleSheetThemeInternal()
         ctrl.ID = "fund_name"
-        ctrl.Width = New Unit(100.0R, UnitType.Percentage)
+        ctrl.Width = New WebControls.Unit(100.0R, UnitType.Percentage)
         ctrl.ClientInstanceName = "fund_name"
         ctrl.Font.Underline = True
         Me.__BuildControl__control55(ctrl.ClientSideEvents)
@@ -1669,7 +1669,7 @@ Public Class usercontrols_offer_edit_ascx
         ctrl.TextField = "name"
         ctrl.ValueField = "discount_id"
         ' A fixed 200px width keeps the horizontal radio list on one line.
-        ctrl.Width = New Unit(200.0R, UnitType.Pixel)
+        ctrl.Width = New WebControls.Unit(200.0R, UnitType.Pixel)
         Me.__BuildControl__control138(ctrl.ClientSideEvents)
         Return ctrl
     End Function
