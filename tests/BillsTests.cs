@@ -20,6 +20,8 @@ namespace Tests
                 var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
                 d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
             }
+            foreach (Match m in Regex.Matches(html, "<select name=\"([^\"]+)\""))
+                if (!d.ContainsKey(m.Groups[1].Value)) d[m.Groups[1].Value] = "";
             return d;
         }
 
@@ -29,6 +31,13 @@ namespace Tests
         static string Owner(Dictionary<string, string> f, string id) =>
             f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
                   .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
+
+        // UniqueID of a control that posts nothing itself, from a posted sibling's name.
+        static string Sibling(Dictionary<string, string> f, string posted, string id)
+        {
+            string n = Name(f, posted);
+            return n.Substring(0, n.Length - posted.Length) + id;
+        }
 
         static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
         {
@@ -78,12 +87,11 @@ namespace Tests
                 const string page = "/pages/add_offer.aspx?t=8&id=0";
                 var f = Inputs(s.Get(page));
                 Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
-                Callback(s, page, f, Owner(f, "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag });
+                Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag });
                 string id = Site.Scalar($"select id from bills2 where remarks='عرض {tag}' and tr_type=8").ToString();
                 Assert.Equal(130m, Site.Scalar($"select amount from bills2 where id={id}"));
                 Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
-                var l = Inputs(s.Get("/pages/report_offer.aspx?t=8"));
-                Assert.Contains("عرض " + tag, s.Get("/pages/report_offer.aspx?t=8"));
+                Assert.Contains("عميل " + tag, s.Get("/pages/report_offer.aspx?t=8"));
                 Assert.True(IsPdf(s, "/pages/print_offer.aspx"));
             }
         }

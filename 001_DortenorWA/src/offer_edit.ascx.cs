@@ -58,6 +58,7 @@ public partial class userControls_offer_edit : dortenor.ControlBase
     int uid { get { return int.Parse(user_id); } }
     string sid { get { return Session["session_id"].ToString(); } }
     static decimal num(object v) { return v == null || v.ToString().Length == 0 ? 0 : Math.Abs(decimal.Parse(v.ToString())); }
+    static int to_int(object v, int def) { int i; return v != null && int.TryParse(v.ToString(), out i) ? i : def; }
     static object date_or_null(object v) { return v == null || v.ToString().Length == 0 ? (object)DBNull.Value : Convert.ToDateTime(v).Date; }
 
     bool edited_offer()
@@ -95,6 +96,7 @@ public partial class userControls_offer_edit : dortenor.ControlBase
         }
         if (Session["tr_type"] != null)
         {
+            VerifyPermission(Session["tr_type"].ToString() == "9" ? 30 : 13);
             hf_tr_type.Set("cbVal", Session["tr_type"]);
             hf_end_date.Set("cbVal", get_sys_conf("25"));
             hf_tax_id.Set("cbVal", get_def_tax());
@@ -167,7 +169,7 @@ from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a
     void set_doc_no()
     {
         object max_id = scalar("select max(COALESCE(bill_no2,0))+1 from bills2 where comp_id=@p0 and tr_type=@p1 and br_id=@p2",
-            int.Parse(comp_id), tr_type, int.Parse(br_name.Value.ToString()));
+            int.Parse(comp_id), tr_type, to_int(br_name.Value, int.Parse(br_id)));
         doc_ref_no.Text = max_id == null || max_id == DBNull.Value ? "1" : max_id.ToString();
     }
     void reset_fields(bool isNew)
@@ -198,7 +200,7 @@ from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a
     {
         if (NewValues["item_id"] == null || NewValues["unit_id"] == null
             || NewValues["qty"] == null || NewValues["item_price"] == null) return 0;
-        int tax_id = NewValues["tax_id"] == null ? 0 : int.Parse(NewValues["tax_id"].ToString());
+        int tax_id = to_int(NewValues["tax_id"], 0);
         return run(new object[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
 base_unit,tax_id,t_val,tax_type_id,e_date,user_id,session_id)
 select i.id,i.item_type_id,@p2,@p2,@p2,get_item_base_price(i.id,@p1,@p3),@p4,@p5,u.id,
@@ -206,20 +208,20 @@ select i.id,i.item_type_id,@p2,@p2,@p2,get_item_base_price(i.id,@p1,@p3),@p4,@p5
  get_tax_value(@p6,@p2*@p3),(select tax_type_id from tax where id=@p6),@p7,@p8,@p9
 from items i, units u where i.id=@p0 and u.name=@p1",
             int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
-            curr.Value == null ? 0 : int.Parse(curr.Value.ToString()), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
+            to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
             tax_id, date_or_null(NewValues["e_date"]), uid, sid });
     }
     int update_row(OrderedDictionary NewValues, OrderedDictionary Keys)
     {
         if (NewValues["item_id"] == null || NewValues["unit_id"] == null
             || NewValues["qty"] == null || NewValues["item_price"] == null) return 0;
-        int tax_id = NewValues["tax_id"] == null ? 0 : int.Parse(NewValues["tax_id"].ToString());
+        int tax_id = to_int(NewValues["tax_id"], 0);
         return run(new object[] { @"update items_temp set item_id=i.id,item_type_id=i.item_type_id,unit_id=u.id,qty=@p2,qty_t=@p2,qty_pr=@p2,
 price=get_item_base_price(i.id,@p1,@p3),remark=@p5,u_val=COALESCE((select u_val from unit_item where item_id=i.id and unit_id=u.id),1),
 curr_id=@p4,tax_id=@p6,t_val=get_tax_value(@p6,@p2*@p3),tax_type_id=(select tax_type_id from tax where id=@p6),e_date=@p7
 from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and items_temp.session_id=@p9 and items_temp.user_id=@p8",
             int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
-            curr.Value == null ? 0 : int.Parse(curr.Value.ToString()), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
+            to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
             tax_id, date_or_null(NewValues["e_date"]), uid, sid, int.Parse(Keys["id"].ToString()) });
     }
     int delete_row(OrderedDictionary Keys)
@@ -233,24 +235,24 @@ from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and 
     }
     void update_doc_total()
     {
-        int d_type = discount_type.Value == null ? 1 : int.Parse(discount_type.Value.ToString());
+        int d_type = to_int(discount_type.Value, 1);
         decimal d = num(discount.Text);
         string sql = d_type == 0
             ? "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2,(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4"
             : "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2/(select count(*)::numeric from items_temp where session_id=@p3 and user_id=@p4),(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4";
-        if (run(new object[] { sql, curr.Value == null ? 0 : int.Parse(curr.Value.ToString()), d_type, d, sid, uid }) > 0) refresh_gv();
+        if (run(new object[] { sql, to_int(curr.Value, 0), d_type, d, sid, uid }) > 0) refresh_gv();
     }
     void offer_save()
     {
         if (ASPxGridView1.VisibleRowCount == 0) return;
         object cus_id = DBNull.Value;
         string param2 = cus_name.Text;
-        if (cus_name.Value != null && is_number(cus_name.Value.ToString())) { cus_id = int.Parse(cus_name.Value.ToString()); param2 = null; }
-        int d_type = discount_type.Value == null ? 1 : int.Parse(discount_type.Value.ToString());
+        if (to_int(cus_name.Value, 0) != 0) { cus_id = to_int(cus_name.Value, 0); param2 = null; }
+        int d_type = to_int(discount_type.Value, 1);
         object[] hdr = {
-            tr_type, Convert.ToDateTime(date_.Value).Date, (decimal)GetTotalSummaryValue_total(), d_type, (decimal)(double)GetTotalSummaryValue3(),
+            tr_type, date_.Value == null ? DateTime.Now.Date : Convert.ToDateTime(date_.Value).Date, (decimal)GetTotalSummaryValue_total(), d_type, (decimal)(double)GetTotalSummaryValue3(),
             (decimal)Math.Abs((double)GetTotalSummaryValue2()), cus_id, num(doc_ref_no.Text), remarks.Text,
-            curr.Value == null ? 0 : int.Parse(curr.Value.ToString()), int.Parse(br_name.Value.ToString()), fund_name.Text,
+            to_int(curr.Value, 0), to_int(br_name.Value, int.Parse(br_id)), fund_name.Text,
             int.Parse(comp_id), uid, param2, 0 };
         string lines = @"insert into bill_transactions2(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,t_val,e_date)
 select @p0,item_id,qty,qty_pr,price,unit_id,u_val,t_val,e_date from items_temp where session_id=@p1 and user_id=@p2 order by no_";
