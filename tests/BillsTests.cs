@@ -75,6 +75,88 @@ namespace Tests
             return r.Length > 4 && System.Text.Encoding.ASCII.GetString(r, 0, 4) == "%PDF";
         }
 
+        // A purchase of 10 of the item into the main store, so that it has stock to sell.
+        static void Stock(string item, string tag)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,remarks) values({id},2,current_date,50,1,{id},0,1,1,0,'stock {tag}')");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({id},{item},10,10,5,1,1)");
+        }
+
+        // A saved sales bill of one line (2 x 50 of the item) written as the program saves it.
+        static string Bill(string item, string tag, string date)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,due_date,amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,param2,remarks,time_,cash_id) values({id},1,'{date}','{date}',100,1,{id},0,1,1,0,'زبون {tag}','فاتورة {tag}','10:00:00',-3)");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,tax_id) values({id},{item},2,2,50,1,1,0)");
+            return id;
+        }
+
+        [Fact]
+        public void Sales_bill_lines_totals_stock_check_and_licence_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Item("صنف بيع " + tag), b = Item("صنف ثان " + tag);
+            Stock(a, tag); Stock(b, tag);
+            string tax = Site.Scalar($"insert into tax(name,tax_type_id,per) values('ضريبة {tag}',1,15) returning id").ToString();
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_bill.aspx?t=1&id=0";
+                var f = Inputs(s.Get(page));
+                string grid = Owner(f, "ASPxGridView1"), panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
+                // more than the store holds: refused
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 50, 50) + "]}");
+                Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
+                // two lines, one taxed at 15%, and a discount of 10
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
+                Assert.Equal(130m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({a},{b})"));
+                Assert.Equal(15m, Site.Scalar($"select sum(t_val) from items_temp where item_id in ({a},{b})"));
+                string answer = Callback(s, page, f, panel, "2", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                Assert.Equal(10m, Site.Scalar($"select sum(d_val) from items_temp where item_id in ({a},{b})"));
+                Assert.Contains("135", answer);
+                // the save is behind the licence gate
+                answer = Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                Assert.Contains("/pages/contact_us.aspx", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bill_transactions t join bills b on b.id=t.bill_id where t.item_id={a} and b.tr_type=1"));
+            }
+        }
+
+        [Fact]
+        public void Bills_list_opens_and_prints_a_bill()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Item("صنف فاتورة " + tag);
+            string id = Bill(a, tag, "2099-01-01");
+            using (var s = new Site())
+            {
+                Login(s);
+                const string list = "/pages/report_bills.aspx?t=1";
+                string html = s.Get(list);
+                Assert.Contains("زبون " + tag, html);
+                Assert.DoesNotContain("زبون " + tag, s.Get("/pages/report_bills.aspx?t=2"));
+                var l = Inputs(s.Get(list));
+                string grid = Owner(l, "ASPxGridView1");
+                Assert.Contains("add_bill.aspx?t=1", Callback(s, list, l, grid, "CUSTOM|1"));
+                Assert.Contains("فاتورة " + tag, s.Get("/pages/add_bill.aspx?t=1"));
+                Assert.Contains("print_bill.aspx", Callback(s, list, l, grid, "TOOLBAR|Print"));
+                Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
+            }
+        }
+
+        [Fact]
+        public void Thermal_receipt_json_fresh_and_expired()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name) values(0,'t','{{\"bill_no\":\"{tag}\"}}','{tag}1')");
+            Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name,date_) values(0,'t','{{\"bill_no\":\"old{tag}\"}}','{tag}2',now()-interval '5 minutes')");
+            using (var s = new Site())
+            {
+                Assert.Contains("\"bill_no\":\"" + tag + "\"", s.Get("/pages/download_.aspx?print=" + tag + "1"));
+                Assert.DoesNotContain("old" + tag, s.Get("/pages/download_.aspx?print=" + tag + "2"));
+            }
+        }
+
         [Fact]
         public void Offer_saved_listed_and_printed()
         {

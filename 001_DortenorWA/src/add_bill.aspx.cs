@@ -48,11 +48,11 @@ public partial class pages_add_bill : PageBase
             }
             if (!IsPostBack)
             {
-                Page.RegisterAsyncTask(new PageAsyncTask(uc_bill_edit.BindDataAsync));
+                Page.RegisterAsyncTask(PageAsyncTasks.Of(uc_bill_edit.BindDataAsync));
                 var addItemControl = uc_bill_edit.FindControl("ASPxCallbackPanel1").FindControl("add_item") as userControls_add_item;
                 if (addItemControl != null)
                 {
-                    Page.RegisterAsyncTask(new PageAsyncTask(addItemControl.BindDataSync));
+                    Page.RegisterAsyncTask(PageAsyncTasks.Of(addItemControl.BindDataSync));
                 }
             }
         }

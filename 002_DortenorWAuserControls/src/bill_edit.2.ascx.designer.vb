@@ -7,42 +7,6 @@ Namespace Global.ASP
 Partial Public Class usercontrols_bill_edit_ascx
     Inherits Global.userControls_bill_edit
 
-    '''<summary>
-    '''tr_id control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents tr_id As Global.DevExpress.Web.Bootstrap.BootstrapTextBox
-
-    '''<summary>
-    '''h_item_id control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents h_item_id As Global.DevExpress.Web.ASPxHiddenField
-
-    '''<summary>
-    '''ASPxHint1 control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents ASPxHint1 As Global.DevExpress.Web.ASPxHint
-
-    '''<summary>
-    '''item_help control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents item_help As Global.DevExpress.Web.Bootstrap.BootstrapGridViewCommandColumnCustomButton
-
     <System.Diagnostics.DebuggerNonUserCode>
     Private Sub __BuildControl__control78(ByVal __ctrl As DevExpress.Web.ContentControlCollection)
         Dim c As DevExpress.Web.ContentControl = __BuildControl__control79()
