@@ -20,8 +20,11 @@ namespace Tests
                 var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
                 d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
             }
-            foreach (Match m in Regex.Matches(html, "<select name=\"([^\"]+)\""))
-                if (!d.ContainsKey(m.Groups[1].Value)) d[m.Groups[1].Value] = "";
+            foreach (Match m in Regex.Matches(html, "<select name=\"([^\"]+)\"(.*?)</select>", RegexOptions.Singleline))
+            {
+                var sel = Regex.Match(m.Groups[2].Value, "<option value=\"([^\"]*)\" selected");
+                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = sel.Success ? System.Net.WebUtility.HtmlDecode(sel.Groups[1].Value) : "";
+            }
             return d;
         }
 
@@ -106,7 +109,7 @@ namespace Tests
                 var f = Inputs(s.Get(page));
                 string grid = Owner(f, "ASPxGridView1"), panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
                 // more than the store holds: refused
-                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 50, 50) + "]}");
+                Assert.Contains("الكمية المتاحة", Callback(s, page, f, grid, "INSERT|" + Line(a, 50, 50)));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 // two lines, one taxed at 15%, and a discount of 10
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
@@ -127,7 +130,7 @@ namespace Tests
         {
             string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
             string a = Item("صنف فاتورة " + tag);
-            string id = Bill(a, tag, "2099-01-01");
+            string id = Bill(a, tag, Site.Scalar("select (greatest(max(date_),current_date)+1)::text from bills where tr_type=1").ToString());
             using (var s = new Site())
             {
                 Login(s);
@@ -137,8 +140,10 @@ namespace Tests
                 Assert.DoesNotContain("زبون " + tag, s.Get("/pages/report_bills.aspx?t=2"));
                 var l = Inputs(s.Get(list));
                 string grid = Owner(l, "ASPxGridView1");
+                l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}"; // the first row (the newest bill) focused
                 Assert.Contains("add_bill.aspx?t=1", Callback(s, list, l, grid, "CUSTOM|1"));
-                Assert.Contains("فاتورة " + tag, s.Get("/pages/add_bill.aspx?t=1"));
+                s.Get("/pages/add_bill.aspx?t=1");
+                Assert.Equal(1L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 Assert.Contains("print_bill.aspx", Callback(s, list, l, grid, "TOOLBAR|Print"));
                 Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
             }
@@ -169,7 +174,7 @@ namespace Tests
                 const string page = "/pages/add_offer.aspx?t=8&id=0";
                 var f = Inputs(s.Get(page));
                 Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
-                Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag });
+                Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag, ["date_"] = "2099-01-02" });
                 string id = Site.Scalar($"select id from bills2 where remarks='عرض {tag}' and tr_type=8").ToString();
                 Assert.Equal(130m, Site.Scalar($"select amount from bills2 where id={id}"));
                 Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
