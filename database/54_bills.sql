@@ -1,5 +1,6 @@
 -- Bills (issue 14): bill_edit asks for the balances of all items of the store at once (item 0);
 -- get_item_qty_e_date then answers every item of the store's company. Idempotent.
+-- ($3 is p_br_id: inside the branches query the name would read the column branches.p_br_id.)
 CREATE OR REPLACE FUNCTION get_item_qty_e_date(p_bill_id integer, p_item_id integer, p_br_id integer, p_tr_type integer,
   p_is_back boolean, p_show_all boolean, p_user_id integer, p_session_id text)
 RETURNS TABLE (br_id integer, item_name integer, item_qty numeric, item_date date)
@@ -7,7 +8,7 @@ LANGUAGE sql STABLE AS $$
   SELECT x.br_id, x.item_id, sum(x.qty), x.e_date
   FROM (SELECT m.br_id, m.item_id, m.qty, m.e_date
           FROM item_moves(COALESCE((SELECT i.comp_id FROM items i WHERE i.id = p_item_id),
-                                   (SELECT b.comp_id FROM branches b WHERE b.id = p_br_id))) m
+                                   (SELECT b.comp_id FROM branches b WHERE b.id = $3))) m
          WHERE (p_item_id = 0 OR m.item_id = p_item_id) AND m.bill_id IS DISTINCT FROM p_bill_id
         UNION ALL
         SELECT p_br_id, t.item_id, -COALESCE(t.qty_pr, t.qty, 0) * COALESCE(NULLIF(t.u_val, 0), 1), t.e_date
