@@ -95,10 +95,13 @@ namespace Tests
             Site.Scalar("insert into role_privilege(role_id,page_priv_id) select " + role + ",id from page_privilege where page_id=14");
             using (var s = Login("admin", "admin"))
             {
-                string html = s.Get("/Test.aspx");
-                Callback(s, "/Test.aspx", html, Uid(html, "grid", P + "uc_test$grid"),
-                    "INSERT|{\"name\":\"" + name + "\",\"username\":\"" + name + "\",\"pw\":\"secret1\",\"is_active\":1,\"role_id\":" + role
-                    + ",\"comp_id\":1,\"br_id\":1,\"all_br\":0,\"admin_br\":0}");
+                // the grid's new-row form: its check boxes are templates of integer values (is_active 1)
+                string html = s.Get("/Test.aspx"), grid = Uid(html, "grid", P + "uc_test$grid");
+                string form = EditForm(Callback(s, "/Test.aspx", html, grid, "ADDNEW"));
+                var f = Fields(form);
+                f[grid + "$DXED$DXEIT_is_active$is_active"] = "C";
+                Callback(s, "/Test.aspx", html, grid, "UPDATEEDIT|{\"name\":\"" + name + "\",\"username\":\"" + name
+                    + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}", f);
             }
             Assert.Equal(Str(Site.Scalar("select md5('secret1')")), Str(Site.Scalar("select pw from users where username='" + name + "'")));
             using (var s = Login(name, "secret1"))
@@ -111,6 +114,53 @@ namespace Tests
         }
 
         [Fact]
+        public void Role_privileges_changed_and_seen_at_next_log_in()
+        {
+            string name = "r" + DateTime.Now.Ticks % 1000000;
+            string role = Str(Site.Scalar("insert into roles(name) values('role " + name + "') returning id"));
+            Site.Scalar("insert into users(name,username,pw,is_active,role_id,br_id,all_br,admin_br) values('" + name + "','" + name + "',md5('secret1'),1," + role + ",1,0,0)");
+            using (var s = Login(name, "secret1"))
+            {
+                s.Get("/pages/currency.aspx");
+                Assert.Contains("/Account/Login.aspx", s.Last.RequestMessage.RequestUri.AbsoluteUri);
+            }
+            using (var s = Login("admin", "admin"))
+            {
+                // the role focused in the roles list, its privileges opened, reading and adding of page 14 ticked
+                string html = s.Get("/pages/users.aspx");
+                string roles = Uid(html, "roles2\\$BootstrapGridView1", P + "uc_test$roles2$BootstrapGridView1");
+                var focus = RolesFocused(html, role);
+                Callback(s, "/pages/users.aspx", html, roles.Replace("BootstrapGridView1", "ASPxCallbackPanel1"), "0", focus);
+                Callback(s, "/pages/users.aspx", html, roles.Replace("BootstrapGridView1", "ASPxGridView1"),
+                    "BATCH|{\"update\":[{\"key\":\"14\",\"values\":{\"p1\":true,\"p2\":true}}]}", focus);
+            }
+            Assert.Equal("2", Str(Site.Scalar("select count(*) from role_privilege e join page_privilege d on d.id=e.page_priv_id where d.page_id=14 and e.role_id=" + role)));
+            using (var s = Login(name, "secret1"))
+            {
+                Assert.Contains("ASPxGridView1", s.Get("/pages/currency.aspx"));
+                Assert.DoesNotContain("/Account/Login.aspx", s.Last.RequestMessage.RequestUri.AbsoluteUri);
+            }
+        }
+
+        // The edit form in a grid callback's answer (the html of its JSON envelope).
+        static string EditForm(string answer)
+        {
+            var m = Regex.Match(answer, "\"html\":\"((?:[^\"\\\\]|\\\\.)*)\"");
+            return Regex.Unescape(m.Groups[1].Value);
+        }
+
+        // users.aspx posts the roles list's state with the given role focused (the first row when none):
+        // its Page_Load reads the focused role's name.
+        static Dictionary<string, string> RolesFocused(string html, string role = null)
+        {
+            string uid = Uid(html, "roles2\\$BootstrapGridView1", P + "uc_test$roles2$BootstrapGridView1");
+            int at = html.IndexOf("roles2_BootstrapGridView1", StringComparison.Ordinal);
+            var m = Regex.Match(html.Substring(Math.Max(at, 0)), "data-visible-index=\"(\\d+)\" data-key=\"" + (role ?? "\\d+") + "\"");
+            Assert.True(m.Success || role == null, "role " + role + " not listed");
+            return new Dictionary<string, string> { { uid, "{\"f\":" + (m.Success ? m.Groups[1].Value : "0") + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}" } };
+        }
+
+        [Fact]
         public void Company_and_branch_added()
         {
             string name = "comp" + DateTime.Now.Ticks % 1000000;
@@ -119,12 +169,12 @@ namespace Tests
                 string html = s.Get("/pages/users.aspx");
                 string uid = Regex.Match(html, "name=\"([^\"]*\\$comp_branch\\$)grid_comp\"").Groups[1].Value;
                 Assert.NotEqual("", uid);
-                Callback(s, "/pages/users.aspx", html, uid + "grid_comp", "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"tax_no\":\"2\"}");
+                Callback(s, "/pages/users.aspx", html, uid + "grid_comp", "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"tax_no\":\"2\"}", RolesFocused(html));
                 string comp = Str(Site.Scalar("select id from companies where name='" + name + "'"));
                 Assert.NotNull(comp);
                 Assert.Equal("4", Str(Site.Scalar("select count(*) from customers where comp_id=" + comp + " and id<0")));
                 html = s.Get("/pages/users.aspx");
-                Callback(s, "/pages/users.aspx", html, uid + "grid_br", "INSERT|{\"name\":\"br " + name + "\",\"comp_id\":" + comp + "}");
+                Callback(s, "/pages/users.aspx", html, uid + "grid_br", "INSERT|{\"name\":\"br " + name + "\",\"comp_id\":" + comp + "}", RolesFocused(html));
                 Assert.Equal(comp, Str(Site.Scalar("select comp_id from branches where name='br " + name + "'")));
             }
         }

@@ -143,7 +143,7 @@ id as acc_id, name as acc_name, parent_id::text,
         and role_id<>0", x[0], x[1], i);
                 // Only a value of exactly 1 grants the action; 0, and -1 for an action the page
                 // lacks, both end in a delete.
-                if ((int)x[i + 1] == 1)
+                if (Convert.ToInt32(x[i + 1], CultureInfo.InvariantCulture) == 1)
                 {
                     y[1] = String.Format(CultureInfo.InvariantCulture, @"insert into role_privilege(role_id,page_priv_id)
                 values({1} ,(select id from page_privilege where page_id={0} and priv_id={2}))", x[0], x[1], i);
