@@ -196,11 +196,17 @@ namespace Tests
         }
 
         [Fact]
-        public void Backup_through_the_api_restores_into_a_new_database()
+        public void Backup_through_the_page_and_the_api_restores_into_a_new_database()
         {
             using (var s = Login("admin", "admin"))
             {
                 Assert.Contains("true", s.Get("/api/session/status"));
+                // the page's save button answers with the dump as a download
+                string html = s.Get("/pages/backup_db.aspx");
+                var f = Fields(html);
+                f[Regex.Match(html, "name=\"([^\"]*btn_save)\"").Groups[1].Value] = "save";
+                var page = s.Http.PostAsync(Site.Root + "/pages/backup_db.aspx", new System.Net.Http.FormUrlEncodedContent(f)).Result;
+                Assert.Equal("PGDMP", System.Text.Encoding.ASCII.GetString(page.Content.ReadAsByteArrayAsync().Result, 0, 5));
                 var r = s.Http.GetAsync(Site.Root + "/api/session/backup").Result;
                 byte[] dump = r.Content.ReadAsByteArrayAsync().Result;
                 Assert.Equal("PGDMP", System.Text.Encoding.ASCII.GetString(dump, 0, 5));
