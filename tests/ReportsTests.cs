@@ -57,7 +57,7 @@ namespace Tests
             Regex.Match(html, "<tr[^>]*data-visible-index[^>]*>(?:(?!</tr>).)*" + Regex.Escape(name) + ".*?</tr>", RegexOptions.Singleline).Value;
 
         static string Account(string name, int tree) =>
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',{tree},{tree}000+(random()*99999)::int,1) returning id").ToString();
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',{tree},get_acc_no({tree},1),1) returning id").ToString();
 
         static void Line(long p, string acc, int sign, int amount, string date) =>
             Site.Scalar($@"insert into transactions(p_id,cus_id,out,""in"",curr_id,p_curr_id,bill_id,tr_type,date_,p_date,comp_id,user_id,r_user_id)
