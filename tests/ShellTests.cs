@@ -109,6 +109,10 @@ namespace Tests
                 string body = s.Get("/");
                 foreach (string group in new[] { "المبيعات", "المشتريات", "عمليات مخزنية", "الأصناف", "الحسابات", "قبض/صرف", "التقارير", "إعدادات النظام", "نسخة إحتياطية" })
                     Assert.Contains(group, body);
+                // Each group's sub-menu (its SideMenu.sitemap node) lists its pages as links into the frame.
+                Assert.Contains("فواتير المبيعات", body);
+                Assert.Matches("menu_item_click2\\(\\s*'/pages/report_bills\\.aspx\\?t=1'\\)", body);
+                Assert.Matches("menu_item_click2\\(\\s*'/pages/account_tree2\\.aspx'\\)", body);
             }
         }
 

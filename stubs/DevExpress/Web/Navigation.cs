@@ -78,12 +78,12 @@ namespace DevExpress.Web
         public string ItemClick { get => GetEventHandler("ItemClick"); set => SetEventHandler("ItemClick", value); }
     }
 
-    /// <summary>Template container of a menu item (Eval reads the item's bound data).</summary>
+    /// <summary>Template container of a menu item (Eval reads the MenuItem itself: Text, NavigateUrl, Name...).</summary>
     public class MenuItemTemplateContainer : Control, IDataItemContainer
     {
         public MenuItemTemplateContainer(MenuItem item) { Item = item; }
         public MenuItem Item { get; }
-        public object DataItem => Item.DataItem;
+        public object DataItem => Item;
         int IDataItemContainer.DataItemIndex => Item.Index;
         int IDataItemContainer.DisplayIndex => Item.Index;
     }
@@ -152,8 +152,44 @@ namespace DevExpress.Web
             RequiresDataBinding = false;
             var data = DxHierarchy.Select(this, DataSource, DataSourceID);
             if (data != null) { Items.Clear(); Fill(Items, data); }
+            BuildTemplates();
             base.DataBind(false);
             OnDataBound(EventArgs.Empty);
+        }
+
+        // ItemTextTemplate for every item, SubMenuTemplate for every item without child items: one container each,
+        // bound with the item as its data item (built when the menu is bound, or at PreRender for unbound items).
+        readonly Dictionary<MenuItem, MenuItemTemplateContainer> textTemplates = new Dictionary<MenuItem, MenuItemTemplateContainer>();
+        readonly Dictionary<MenuItem, MenuItemTemplateContainer> subMenus = new Dictionary<MenuItem, MenuItemTemplateContainer>();
+        bool templatesBuilt;
+        void BuildTemplates()
+        {
+            Controls.Clear(); textTemplates.Clear(); subMenus.Clear();
+            AddTemplates(Items);
+            templatesBuilt = true;
+        }
+        void AddTemplates(MenuItemCollection list)
+        {
+            foreach (var item in list)
+            {
+                if (ItemTextTemplate != null) textTemplates[item] = Instantiate(ItemTextTemplate, item);
+                if (item.HasItems) AddTemplates(item.Items);
+                else if (SubMenuTemplate != null) subMenus[item] = Instantiate(SubMenuTemplate, item);
+            }
+        }
+        MenuItemTemplateContainer Instantiate(ITemplate template, MenuItem item)
+        {
+            var c = new MenuItemTemplateContainer(item);
+            template.InstantiateIn(c);
+            Controls.Add(c);
+            return c;
+        }
+        protected override void OnPreRender(EventArgs e)
+        {
+            base.OnPreRender(e);
+            if (templatesBuilt || (ItemTextTemplate == null && SubMenuTemplate == null)) return;
+            BuildTemplates();
+            foreach (Control c in Controls) c.DataBind();
         }
         void Fill(MenuItemCollection target, IHierarchicalEnumerable data)
         {
@@ -199,8 +235,10 @@ namespace DevExpress.Web
                 string p = path.Length == 0 ? i.ToString() : path + ":" + i;
                 if (!item.ClientVisible) w.AddStyleAttribute(HtmlTextWriterStyle.Display, "none");
                 w.RenderBeginTag(HtmlTextWriterTag.Li);
-                DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target.Length > 0 ? item.Target : Target, HasItemClick ? p : null);
+                textTemplates.TryGetValue(item, out var text);
+                DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target.Length > 0 ? item.Target : Target, HasItemClick ? p : null, text);
                 if (item.HasItems) RenderItems(w, item.Items, p);
+                else if (subMenus.TryGetValue(item, out var sub)) sub.RenderControl(w);
                 w.RenderEndTag();
             }
             w.RenderEndTag();
@@ -212,14 +250,15 @@ namespace DevExpress.Web
     internal static class DxLinks
     {
         /// <summary>&lt;a href=NavigateUrl target=..&gt; or, with a postback argument, a postback link.</summary>
-        internal static void Render(HtmlTextWriter w, Control owner, string text, string url, string target, string postBackArgument)
+        internal static void Render(HtmlTextWriter w, Control owner, string text, string url, string target, string postBackArgument, Control content = null)
         {
             if (!string.IsNullOrEmpty(url)) w.AddAttribute(HtmlTextWriterAttribute.Href, owner.ResolveClientUrl(url));
             else if (postBackArgument != null && owner.Page != null)
                 w.AddAttribute(HtmlTextWriterAttribute.Href, owner.Page.ClientScript.GetPostBackClientHyperlink(owner, postBackArgument));
             if (!string.IsNullOrEmpty(target)) w.AddAttribute(HtmlTextWriterAttribute.Target, target);
             w.RenderBeginTag(HtmlTextWriterTag.A);
-            w.WriteEncodedText(text ?? "");
+            if (content != null) content.RenderControl(w);
+            else w.WriteEncodedText(text ?? "");
             w.RenderEndTag();
         }
     }

@@ -197,8 +197,8 @@ namespace DevExpress.Web
     /// <summary>Site map data source (System.Web's SiteMapDataSource: SiteMapProvider, StartingNodeUrl).</summary>
     public class ASPxSiteMapDataSource : SiteMapDataSource { }
 
-    /// <summary>Site map: the top nodes of its data source, each through NodeTemplate (instantiated when bound) or
-    /// as a link with its child nodes.</summary>
+    /// <summary>Site map: the nodes of its data source, each (with its child nodes after it) through NodeTemplate
+    /// (instantiated when bound) or as a link with its child nodes.</summary>
     public class ASPxSiteMapControl : ASPxDataWebControlBase
     {
         public ITemplate NodeTemplate { get; set; }
@@ -217,15 +217,20 @@ namespace DevExpress.Web
             topNodes = (DxHierarchy.Select(this, DataSource, DataSourceID)?.Cast<object>() ?? Enumerable.Empty<object>())
                 .Select(n => (n as IHierarchyData)?.Item ?? n).OfType<SiteMapNode>().ToList();
             Controls.Clear();
-            if (NodeTemplate != null)
-                for (int i = 0; i < topNodes.Count; i++)
-                {
-                    var c = new NodeTemplateContainer(topNodes[i], i);
-                    NodeTemplate.InstantiateIn(c);
-                    Controls.Add(c);
-                }
+            if (NodeTemplate != null) AddNodes(topNodes);
             base.DataBind(false);
             OnDataBound(EventArgs.Empty);
+        }
+        /// <summary>NodeTemplate for every node, each level after its parent (the template is common to all levels).</summary>
+        void AddNodes(IEnumerable<SiteMapNode> nodes)
+        {
+            foreach (var n in nodes)
+            {
+                var c = new NodeTemplateContainer(n, Controls.Count);
+                NodeTemplate.InstantiateIn(c);
+                Controls.Add(c);
+                if (n.HasChildNodes) AddNodes(n.ChildNodes.Cast<SiteMapNode>());
+            }
         }
         protected override void RenderContents(HtmlTextWriter w)
         {
