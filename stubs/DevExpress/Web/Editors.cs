@@ -310,7 +310,8 @@ namespace DevExpress.Web
         public override object Value
         {
             get => ValueCheckedString == null ? (object)Checked : DxData.Convert(Checked ? ValueCheckedString : ValueUncheckedString, ValueType);
-            set => Checked = value is bool b ? b : ValueCheckedString != null && DxRender.ToStr(value) == ValueCheckedString;
+            set => Checked = value is bool b ? b : ValueCheckedString != null ? DxRender.ToStr(value) == ValueCheckedString
+                : DxData.Convert(DxRender.ToStr(value), typeof(bool)) as bool? ?? false;
         }
         protected override bool LoadPostData(NameValueCollection post)
         {

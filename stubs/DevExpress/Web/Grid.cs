@@ -45,10 +45,21 @@ namespace DevExpress.Web
         protected override void PerformDataBinding(IEnumerable data)
         {
             rows = data == null ? new List<object>() : data.Cast<object>().ToList();
+            schema = (data as System.Data.DataView)?.Table;
             bound = true; implicitEarlyBind = false;
             OnRowsBound();
         }
         internal virtual void OnRowsBound() { }
+
+        System.Data.DataTable schema;
+        /// <summary>The type of a bound field: the data table's column type, else that of the first non-null value.</summary>
+        internal Type FieldType(string field)
+        {
+            EnsureRows();
+            if (schema != null && schema.Columns.Contains(field)) return schema.Columns[field].DataType;
+            foreach (var r in rows) { var v = DxData.GetValue(r, field); if (v != null && !(v is DBNull)) return v.GetType(); }
+            return null;
+        }
 
         /// <summary>Binds when the rows were not bound in this request (postbacks and callbacks re-read the data source).</summary>
         internal void EnsureRows()

@@ -92,7 +92,7 @@ namespace DevExpress.Web
         }
 
         /// <summary>Converts a value coming from a callback (JSON) to the column's value type.</summary>
-        internal object ParseValue(object value)
+        internal virtual object ParseValue(object value)
         {
             var t = ValueType;
             if (value == null || t == null || t == typeof(object) || t.IsInstanceOfType(value)) return value;
@@ -142,6 +142,17 @@ namespace DevExpress.Web
         protected virtual CheckBoxProperties CreateCheckProperties() => new CheckBoxProperties();
         internal override EditPropertiesBase EditProperties => PropertiesCheckEdit;
         internal override Type ValueType => typeof(bool);
+
+        /// <summary>A check value keeps the bound field's type: 1 / 0 for a numeric field, otherwise bool.</summary>
+        internal override object ParseValue(object value)
+        {
+            if (value == null || value is DBNull) return value;
+            bool on = value is bool b ? b : DxData.Convert(DxRender.ToStr(value), typeof(bool)) as bool? ?? false;
+            var t = Grid?.FieldType(FieldName);
+            t = t == null ? null : Nullable.GetUnderlyingType(t) ?? t;
+            var code = t == null ? TypeCode.Empty : Type.GetTypeCode(t);
+            return code >= TypeCode.SByte && code <= TypeCode.Decimal ? Convert.ChangeType(on ? 1 : 0, t) : (object)on;
+        }
     }
 
     public class GridViewBandColumn : GridViewColumn { }
