@@ -130,6 +130,25 @@ namespace Tests
         }
 
         [Fact]
+        public void Branch_on_the_stores_page_saved_active_then_inactive()
+        {
+            string name = "br" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            using (var s = Login("admin", "admin"))
+            {
+                string html = s.Get("/pages/add_stock.aspx");
+                string grid = Uid(html, "ASPxGridView1", P + "uc_test$ASPxGridView1");
+                // branches.is_active is an integer: the check column's value is saved as 1 / 0.
+                Callback(s, "/pages/add_stock.aspx", html, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":true}");
+                string id = Str(Site.Scalar("select id from branches where name='" + name + "'"));
+                Assert.NotNull(id);
+                Assert.Equal("1", Str(Site.Scalar("select is_active from branches where id=" + id)));
+                html = s.Get("/pages/add_stock.aspx");
+                Callback(s, "/pages/add_stock.aspx", html, grid, "UPDATE|" + id + "|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":false,\"p_br_id2\":" + id + "}");
+                Assert.Equal("0", Str(Site.Scalar("select is_active from branches where id=" + id)));
+            }
+        }
+
+        [Fact]
         public void Setting_saved_and_read_back()
         {
             Site.Scalar("update sys_conf set value_='0' where id=12");
