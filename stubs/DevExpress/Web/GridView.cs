@@ -314,7 +314,7 @@ namespace DevExpress.Web
 
         internal string ClientStateJson() => DxRender.Json.Serialize(new Dictionary<string, object>
         {
-            ["f"] = (int?)ViewState["FocusedRowIndex"] ?? -1, ["p"] = PageIndex, ["s"] = Selection.Keys,
+            ["f"] = FocusedRowIndex, ["p"] = PageIndex, ["s"] = Selection.Keys,
             ["n"] = IsNewRowEditing, ["e"] = ViewState["EditingKey"],
         });
 
