@@ -17,6 +17,8 @@ namespace Tests
             {
                 var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
                 if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
+                // a check box or radio posts only when checked (a check box's hidden "U" stays otherwise)
+                if (Regex.IsMatch(m.Value, "type=\"(checkbox|radio)\"") && !m.Value.Contains("checked")) continue;
                 var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
                 d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
             }
