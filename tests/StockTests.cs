@@ -65,5 +65,23 @@ namespace Tests
                 Assert.Contains("مخزن " + tag, answer);
             }
         }
+
+        [Fact]
+        public void Transfer_list_shows_and_deletes_its_documents()
+        {
+            int no = new Random().Next(100000, 999999);
+            object id = Site.Scalar("select coalesce(max(id),0)+1 from bills");
+            Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,to_br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2) values({id},3,1,1,1,1,1,1,0,current_date,0,{no})");
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/report_move.aspx";
+                string html = s.Get(page);
+                Assert.Contains(no.ToString(), html);
+                var f = Inputs(html);
+                Callback(s, page, f, Owner(f, "ASPxGridView1"), "DELETE|" + id + "|3");
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills where id={id}"));
+            }
+        }
     }
 }
