@@ -111,7 +111,7 @@ namespace Tests
                 var f = Inputs(s.Get(page));
                 string grid = Owner(f, "ASPxGridView1"), panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
                 // more than the store holds: refused
-                Assert.Contains("الكمية المتاحة", Callback(s, page, f, grid, "INSERT|" + Line(a, 50, 50)));
+                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(a, 50, 50)));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 // two lines, one taxed at 15%, and a discount of 10
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
@@ -182,6 +182,62 @@ namespace Tests
                 Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
                 Assert.Contains("عميل " + tag, s.Get("/pages/report_offer.aspx?t=8"));
                 Assert.True(IsPdf(s, "/pages/print_offer.aspx"));
+            }
+        }
+
+        // A product design (bills3 tr_type 41) of one piece of the product from 2 of one component and 1 of another.
+        static string Design(string product, string c1, string c2, string tag)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills3").ToString();
+            Site.Scalar($"insert into bills3(id,tr_type,date_,item_id,qty,unit_id,u_val,cost_t,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,status,remarks) values({id},41,current_date,{product},1,1,1,5,1,{id},0,1,1,0,0,'تصميم {tag}')");
+            Site.Scalar($"insert into bill_transactions3(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val,curr_id) values({id},{c1},2,2,3,1,1,0),({id},{c2},1,1,4,1,1,0)");
+            return id;
+        }
+
+        [Fact]
+        public void Production_order_takes_the_design_components_and_is_refused_by_the_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
+            string design = Design(product, c1, c2, tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                string page = "/pages/add_manu.aspx?t=42&id=0&r=" + design;
+                var f = Inputs(s.Get(page));
+                Assert.Equal(design, f[Name(f, "order_id")]);
+                // three of the product: the design's components times three
+                string panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
+                Callback(s, page, f, panel, "-500", new Dictionary<string, string> { ["tr_qty"] = "3" });
+                Assert.Equal(6m, Site.Scalar($"select sum(qty) from items_temp where item_id={c1}"));
+                Assert.Equal(3m, Site.Scalar($"select sum(qty) from items_temp where item_id={c2}"));
+                // the save is behind the licence gate
+                Assert.Contains("/pages/contact_us.aspx", Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["tr_qty"] = "3" }));
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where tr_type=42 and item_id={product}"));
+            }
+        }
+
+        [Fact]
+        public void Production_cost_report_over_written_rows()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج تكلفة " + tag);
+            // an order of 10 with 20 of running costs, and the receipt of 5 made under it, costing 100
+            string order = Site.Scalar("select COALESCE(max(id),0)+1 from bills3").ToString();
+            Site.Scalar($"insert into bills3(id,tr_type,date_,item_id,qty,unit_id,u_val,cost_t,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,status) values({order},42,current_date,{product},10,1,1,20,1,{order},0,1,1,0,3)");
+            string bill = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,amount,order_id,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,remarks) values({bill},211,current_date,100,{order},1,{bill},0,1,1,0,'توريد {tag}')");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({bill},{product},5,5,20,1,1)");
+            using (var s = new Site())
+            {
+                Login(s);
+                string html = s.Get("/pages/report_manu.aspx?t=42");
+                var row = Regex.Match(html, "<tr[^>]*data-key=\"" + bill + "\\|211\"[^>]*>(.*?)</tr>", RegexOptions.Singleline);
+                Assert.True(row.Success);
+                var cells = Regex.Matches(row.Groups[1].Value, "<td>(.*?)</td>").Cast<Match>().Select(m => m.Groups[1].Value.Trim()).ToList();
+                Assert.Contains("توريد " + tag, cells);
+                // quantity received, ordered, materials (100 - 20 x 10/5), running costs, total
+                Assert.Equal(new[] { "5", "10", "60", "40", "100" }, cells.Skip(cells.Count - 5));
             }
         }
     }
