@@ -240,5 +240,27 @@ namespace Tests
                 Assert.Equal(new[] { "5", "10", "60", "40", "100" }, cells.Skip(cells.Count - 5));
             }
         }
+
+        [Fact]
+        public void Design_components_entered_and_save_refused_by_the_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج تصميم " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
+            Design(Item("منتج سابق " + tag), c1, c2, tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                Assert.Contains("تصميم " + tag, s.Get("/pages/report_design.aspx?t=41"));
+                const string page = "/pages/add_design.aspx?t=41&id=0";
+                var f = Inputs(s.Get(page));
+                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(c1, 2, 3) + "," + Line(c2, 1, 4) + "]}");
+                Assert.Equal(2, Regex.Matches(answer, "dxgvDataRow").Count);
+                Assert.Equal(10m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({c1},{c2})"));
+                // the product and its components saved: behind the licence gate
+                answer = Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["cus_name"] = product });
+                Assert.Contains("/pages/contact_us.aspx", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where item_id={product}"));
+            }
+        }
     }
 }
