@@ -231,6 +231,7 @@ namespace Tests
             using (var s = new Site())
             {
                 Login(s);
+                Assert.Contains("منتج تكلفة " + tag, s.Get("/pages/report_design.aspx?t=42")); // the orders list
                 string html = s.Get("/pages/report_manu.aspx?t=42");
                 var row = Regex.Match(html, "<tr[^>]*data-key=\"" + bill + "\\|211\"[^>]*>(.*?)</tr>", RegexOptions.Singleline);
                 Assert.True(row.Success);
