@@ -10,6 +10,11 @@ public class CustomUser : IUser<string>
     public string pw { get; set; }
     public string comp_id { get; set; }
     public string br_id { get; set; }
+    public string Email { get; set; }
+    public bool EmailConfirmed { get; set; }
+    public string PhoneNumber { get; set; }
+    public bool PhoneNumberConfirmed { get; set; }
+    public string SecurityStamp { get; set; }
 }
 
 

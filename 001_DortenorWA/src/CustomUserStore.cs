@@ -9,7 +9,8 @@ using Dortenor;
 
 
 public class CustomUserStore
-: IUserStore<CustomUser>, IUserStore<CustomUser, string>, IUserPasswordStore<CustomUser>
+: IUserStore<CustomUser>, IUserStore<CustomUser, string>, IUserPasswordStore<CustomUser>,
+  IUserEmailStore<CustomUser>, IUserPhoneNumberStore<CustomUser>, IUserSecurityStampStore<CustomUser>
 {
     CustomDbContext database;
 
@@ -23,9 +24,15 @@ public class CustomUserStore
         database.Dispose();
     }
 
+    // A self-registered user (~/Account/Register.aspx): active, in the first active branch, with no
+    // role until the administrator gives one on the users screen.
     public Task CreateAsync(CustomUser user)
     {
-        throw new NotImplementedException();
+        user.Id = trs_sql.scalar(new DB.fun().get_conn_string(),
+            @"insert into users(name, username, pw, email, is_active, br_id, all_br, admin_br, email_confirmed, security_stamp)
+              values (@username, @username, @pw, @email, 1, (select min(id) from branches where coalesce(is_active,1)=1), 0, 0, 0, @stamp) returning id",
+            trs_sql.p("username", user.UserName), trs_sql.p("pw", user.pw), trs_sql.p("email", user.Email), trs_sql.p("stamp", user.SecurityStamp));
+        return Task.FromResult(0);
     }
 
     public async Task<CustomUser> FindByIdAsync(string userId)
@@ -40,19 +47,33 @@ public class CustomUserStore
 
  
 
+    // What the identity classes change: the password, the e-mail, the phone, their confirmation and the stamp.
     public Task UpdateAsync(CustomUser user)
     {
-        // Only the password is changed through the identity classes.
-        using (var conn = new Npgsql.NpgsqlConnection(new DB.fun().get_conn_string()))
-        using (var cmd = new Npgsql.NpgsqlCommand("update users set pw=@pw where id=@id::int", conn))
-        {
-            cmd.Parameters.AddWithValue("pw", user.pw);
-            cmd.Parameters.AddWithValue("id", user.Id);
-            conn.Open();
-            cmd.ExecuteNonQuery();
-        }
+        trs_sql.exec(new DB.fun().get_conn_string(), new[] { @"update users set pw=@pw, email=@email, email_confirmed=@email_confirmed,
+            phone=@phone, phone_confirmed=@phone_confirmed, security_stamp=@stamp where id=@id::int" },
+            trs_sql.p("pw", user.pw), trs_sql.p("email", user.Email), trs_sql.p("email_confirmed", user.EmailConfirmed ? 1 : 0),
+            trs_sql.p("phone", user.PhoneNumber), trs_sql.p("phone_confirmed", user.PhoneNumberConfirmed ? 1 : 0),
+            trs_sql.p("stamp", user.SecurityStamp), trs_sql.p("id", user.Id));
         return Task.FromResult(0);
     }
+
+    public Task SetEmailAsync(CustomUser user, string email) { user.Email = email; return Task.FromResult(0); }
+    public Task<string> GetEmailAsync(CustomUser user) { return Task.FromResult(user.Email); }
+    public Task<bool> GetEmailConfirmedAsync(CustomUser user) { return Task.FromResult(user.EmailConfirmed); }
+    public Task SetEmailConfirmedAsync(CustomUser user, bool confirmed) { user.EmailConfirmed = confirmed; return Task.FromResult(0); }
+    public Task<CustomUser> FindByEmailAsync(string email)
+    {
+        return Task.FromResult(database.CustomUsers.FirstOrDefault(c => c.Email != null && string.Equals(c.Email.Trim(), (email ?? "").Trim(), StringComparison.OrdinalIgnoreCase)));
+    }
+
+    public Task SetPhoneNumberAsync(CustomUser user, string phoneNumber) { user.PhoneNumber = phoneNumber; return Task.FromResult(0); }
+    public Task<string> GetPhoneNumberAsync(CustomUser user) { return Task.FromResult(user.PhoneNumber); }
+    public Task<bool> GetPhoneNumberConfirmedAsync(CustomUser user) { return Task.FromResult(user.PhoneNumberConfirmed); }
+    public Task SetPhoneNumberConfirmedAsync(CustomUser user, bool confirmed) { user.PhoneNumberConfirmed = confirmed; return Task.FromResult(0); }
+
+    public Task SetSecurityStampAsync(CustomUser user, string stamp) { user.SecurityStamp = stamp; return Task.FromResult(0); }
+    public Task<string> GetSecurityStampAsync(CustomUser user) { return Task.FromResult(user.SecurityStamp ?? ""); }
 
     public Task SetPasswordHashAsync(CustomUser user, string passwordHash) { user.pw = passwordHash; return Task.FromResult(0); }
     public Task<string> GetPasswordHashAsync(CustomUser user) { return Task.FromResult(user.pw); }
