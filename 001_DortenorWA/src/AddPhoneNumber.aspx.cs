@@ -21,12 +21,8 @@ public partial class AddPhoneNumber : System.Web.UI.Page
 
     protected void PhoneNumber_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         string phone = (PhoneNumber.Text ?? "").Trim();
-        if (phone.Length == 0)
-        {
-            ErrorMessage.Text = "The PhoneNumber field is required.";
-            return;
-        }
         var manager = Context.GetOwinContext().GetUserManager<CustomUserManager>();
         string code = manager.GenerateChangePhoneNumberTokenAsync(User.Identity.GetUserId(), phone).GetAwaiter().GetResult();
         manager.SmsService.SendAsync(new IdentityMessage { Destination = phone, Body = "Your security code is " + code }).GetAwaiter().GetResult();

@@ -17,6 +17,7 @@ public partial class ForgotPassword : System.Web.UI.Page
 
     protected void Forgot(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         var manager = Context.GetOwinContext().GetUserManager<CustomUserManager>();
         CustomUser user = manager.FindByEmailAsync((Email.Text ?? "").Trim()).GetAwaiter().GetResult();
         if (user == null)

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Web;
+using System.Web.UI.WebControls;
 using Microsoft.AspNet.Identity;
 using Microsoft.AspNet.Identity.Owin;
 
@@ -23,6 +24,19 @@ public partial class ManageLogins : System.Web.UI.Page
             return;
         }
         CanRemoveExternalLogins = manager.HasPassword(User.Identity.GetUserId()) || GetLogins().Count > 1;
+    }
+
+    protected void loginsList_Load(object sender, EventArgs e)
+    {
+        var list = (ListView)sender;
+        list.DataSource = GetLogins();
+        list.DataBind();
+    }
+
+    protected void loginsList_ItemDeleting(object sender, ListViewDeleteEventArgs e)
+    {
+        RemoveLogin(Convert.ToString(e.Keys["LoginProvider"]), Convert.ToString(e.Keys["ProviderKey"]));
+        e.Cancel = true;
     }
 
     public IList<UserLoginInfo> GetLogins()

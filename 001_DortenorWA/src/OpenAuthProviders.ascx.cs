@@ -15,6 +15,8 @@ public partial class OpenAuthProviders : System.Web.UI.UserControl
 
     protected void Page_Load(object sender, EventArgs e)
     {
+        providerDetails.DataSource = GetProviderNames();
+        providerDetails.DataBind();
         string provider = IsPostBack ? Request.Form["provider"] : null;
         if (provider == null || !GetProviderNames().Contains(provider)) return;
         string redirectUrl = ResolveUrl("~/Account/RegisterExternalLogin.aspx?ProviderName=" + HttpUtility.UrlEncode(provider)

@@ -19,6 +19,7 @@ public partial class Register : System.Web.UI.Page
     // The identity calls complete on this thread (the store reads through HttpContext.Current).
     protected void btnCreateUser_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         string name = (tbUserName.Text ?? "").Trim();
         if (tbPassword.Text != tbConfirmPassword.Text)
         {

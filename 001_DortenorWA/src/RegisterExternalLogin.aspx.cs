@@ -31,10 +31,12 @@ public partial class RegisterExternalLogin : System.Web.UI.Page
 
     protected void LogIn_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         ExternalLoginInfo info = Context.GetOwinContext().Authentication.GetExternalLoginInfoAsync().GetAwaiter().GetResult();
         if (info == null || !manager.SupportsUserLogin)
         {
-            ModelState.AddModelError("", "External logins are not kept for this site.");
+            email.IsValid = false;
+            email.ErrorText = "External logins are not kept for this site.";
             return;
         }
         var user = new CustomUser { UserName = email.Text, Email = email.Text };
@@ -42,7 +44,8 @@ public partial class RegisterExternalLogin : System.Web.UI.Page
         if (result.Succeeded) result = manager.AddLoginAsync(user.Id, info.Login).GetAwaiter().GetResult();
         if (!result.Succeeded)
         {
-            foreach (string error in result.Errors) ModelState.AddModelError("", error);
+            email.IsValid = false;
+            email.ErrorText = string.Join(" ", result.Errors);
             return;
         }
         Context.GetOwinContext().Get<CustomSignInManager>().SignInAsync(user, false, false).GetAwaiter().GetResult();

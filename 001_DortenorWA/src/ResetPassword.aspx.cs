@@ -17,6 +17,7 @@ public partial class ResetPassword : System.Web.UI.Page
 
     protected void Reset_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         string code = Request.QueryString["code"];
         if (code == null)
         {

@@ -53,6 +53,7 @@ public partial class TwoFactorAuthenticationSignIn : System.Web.UI.Page
 
     protected void CodeSubmit_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         SignInStatus status = signInManager.TwoFactorSignInAsync(Convert.ToString(HiddenField["Provider"]), (Code.Text ?? "").Trim(), false, RememberBrowser.Checked).GetAwaiter().GetResult();
         if (status == SignInStatus.Success)
         {

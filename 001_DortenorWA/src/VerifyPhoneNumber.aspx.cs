@@ -26,6 +26,7 @@ public partial class VerifyPhoneNumber : System.Web.UI.Page
 
     protected void Code_Click(object sender, EventArgs e)
     {
+        if (!IsValid) return;
         var manager = Context.GetOwinContext().GetUserManager<CustomUserManager>();
         IdentityResult result = manager.ChangePhoneNumberAsync(User.Identity.GetUserId(), Convert.ToString(HiddenField["PhoneNumber"]), (Code.Text ?? "").Trim()).GetAwaiter().GetResult();
         if (result.Succeeded)

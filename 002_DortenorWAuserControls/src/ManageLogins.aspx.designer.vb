@@ -122,9 +122,10 @@ Public Class account_managelogins_aspx
         loginsList.ApplyStyleSheetSkin(Me)
         loginsList.LayoutTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControlLayoutTemplate))
         loginsList.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControlItemTemplate), Nothing)
-        loginsList.ItemType = "Microsoft.AspNet.Identity.UserLoginInfo"
-        loginsList.SelectMethod = "GetLogins"
-        loginsList.DeleteMethod = "RemoveLogin"
+        ' Mono's System.Web has no model binding (ItemType, SelectMethod, DeleteMethod): the base class
+        ' binds GetLogins and deletes through RemoveLogin.
+        AddHandler loginsList.Load, AddressOf MyBase.loginsList_Load
+        AddHandler loginsList.ItemDeleting, AddressOf MyBase.loginsList_ItemDeleting
         Dim keyNames As String() = New String(1) {}
         keyNames(0) = "LoginProvider"
         keyNames(1) = "ProviderKey"

@@ -83,8 +83,7 @@ Public Class account_openauthproviders_ascx
         list.ItemTemplate = New Global.System.Web.UI.CompiledBindableTemplateBuilder(New Global.System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control2), Nothing)
         list.EmptyDataTemplate = New Global.System.Web.UI.CompiledTemplateBuilder(New Global.System.Web.UI.BuildTemplateMethod(AddressOf Me.__BuildControl__control4))
         list.ID = "providerDetails"
-        list.ItemType = "System.String"
-        list.SelectMethod = "GetProviderNames"
+        ' Mono's System.Web has no model binding (ItemType, SelectMethod): the base class binds GetProviderNames.
         list.ViewStateMode = Global.System.Web.UI.ViewStateMode.Disabled
         Return list
     End Function

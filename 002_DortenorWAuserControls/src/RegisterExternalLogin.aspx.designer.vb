@@ -55,7 +55,7 @@ Public Class account_registerexternallogin_aspx
         Dim ctrl As New System.Web.UI.WebControls.ValidationSummary()
         ctrl.TemplateControl = Me
         ctrl.ApplyStyleSheetSkin(Me)
-        ctrl.ShowModelStateErrors = True
+        ' ShowModelStateErrors left out: Mono's System.Web has no model state; the summary shows the validators' errors.
         Return ctrl
     End Function
 
