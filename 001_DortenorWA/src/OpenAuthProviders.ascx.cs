@@ -13,6 +13,13 @@ public partial class OpenAuthProviders : System.Web.UI.UserControl
 
     public string ReturnUrl { get; set; }
 
+    protected override void OnInit(EventArgs e)
+    {
+        base.OnInit(e);
+        // Mono's ListView needs a layout holding an item placeholder (the .NET Framework's does without).
+        providerDetails.LayoutTemplate = new System.Web.UI.CompiledTemplateBuilder(c => c.Controls.Add(new PlaceHolder { ID = "itemPlaceholder" }));
+    }
+
     protected void Page_Load(object sender, EventArgs e)
     {
         providerDetails.DataSource = GetProviderNames();
