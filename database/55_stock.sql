@@ -1,6 +1,7 @@
 -- Stock balances for the stock editors (transfer, adjustment, issue, stocktake): the callers ask
 -- get_item_qty_e_date for every item of a branch with p_item_id = 0 (update_item_qty_balance(.., 0, ..)),
 -- so 0 means all items of the branch's company. Otherwise as in 02_functions.sql.
+-- (branches has its own p_br_id column, hence the qualified parameter name.)
 CREATE OR REPLACE FUNCTION get_item_qty_e_date(p_bill_id integer, p_item_id integer, p_br_id integer, p_tr_type integer,
   p_is_back boolean, p_show_all boolean, p_user_id integer, p_session_id text)
 RETURNS TABLE (br_id integer, item_name integer, item_qty numeric, item_date date)
@@ -8,7 +9,7 @@ LANGUAGE sql STABLE AS $$
   SELECT x.br_id, x.item_id, sum(x.qty), x.e_date
   FROM (SELECT m.br_id, m.item_id, m.qty, m.e_date
           FROM item_moves(COALESCE((SELECT i.comp_id FROM items i WHERE i.id = p_item_id),
-                                   (SELECT b.comp_id FROM branches b WHERE b.id = p_br_id))) m
+                                   (SELECT b.comp_id FROM branches b WHERE b.id = get_item_qty_e_date.p_br_id))) m
          WHERE (m.item_id = p_item_id OR COALESCE(p_item_id, 0) = 0) AND m.bill_id IS DISTINCT FROM p_bill_id
         UNION ALL
         SELECT p_br_id, t.item_id, -COALESCE(t.qty_pr, t.qty, 0) * COALESCE(NULLIF(t.u_val, 0), 1), t.e_date
