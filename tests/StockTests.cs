@@ -83,5 +83,131 @@ namespace Tests
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bills where id={id}"));
             }
         }
+
+        // A form's posted fields: inputs and the selected option of each select.
+        static Dictionary<string, string> Form(string html)
+        {
+            var f = Inputs(html);
+            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
+            {
+                var o = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
+                f[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = o.Success ? System.Net.WebUtility.HtmlDecode(o.Groups[1].Value + o.Groups[2].Value) : "";
+            }
+            return f;
+        }
+
+        // The callback panel's UniqueID (it renders no input of its own): beside the hidden field hf.
+        static string Panel(Dictionary<string, string> f)
+        {
+            string hf = Name(f, "hf");
+            return hf.Substring(0, hf.LastIndexOf('$') + 1) + "ASPxCallbackPanel1";
+        }
+
+        // A new item (base unit حبة) and, when qty > 0, that many in the main store through an
+        // increase adjustment written directly.
+        static int NewItem(string name, int qty)
+        {
+            int id = Convert.ToInt32(Site.Scalar($"insert into items(name,comp_id,is_active,item_type_id,unit_id) values('{name}',1,1,1,1) returning id"));
+            Site.Scalar($"insert into unit_item(item_id,unit_id,u_val) values({id},1,1)");
+            if (qty > 0)
+            {
+                object bill = Site.Scalar("select coalesce(max(id),0)+1 from bills");
+                Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2,adj_id) values({bill},4,0,1,1,1,1,0,current_date,0,{bill},2)");
+                Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,u_val,unit_id,cost_price) values({bill},{id},{qty},{qty},1,1,5)");
+            }
+            return id;
+        }
+
+        static string Line(int item, int qty) =>
+            "{\"item_id\":" + item + ",\"unit_id\":\"حبة\",\"qty\":" + qty + ",\"item_price\":5,\"tax_id\":-1}";
+
+        [Fact]
+        public void Adjustment_of_10_shows_in_the_item_balance_and_movement_reports()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            int item = NewItem("صنف " + tag, 0);
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_adj.aspx";
+                var f = Form(s.Get(page));
+                f[Name(f, "ASPxRadioButtonList2")] = "2";
+                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 10) + "]}");
+                Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "adj " + tag }));
+                Assert.Equal(10m, Site.Scalar($"select sum(t.qty) from bills b join bill_transactions t on t.bill_id=b.id where b.tr_type=4 and b.adj_id=2 and b.remarks='adj {tag}' and t.item_id={item}"));
+
+                const string report = "/pages/report_items_balance.aspx";
+                string html = s.Get(report);
+                var row = Regex.Match(html, "<tr[^>]*data-visible-index=\"(\\d+)\" data-key=\"" + item + "\\|1\">(.*?)</tr>", RegexOptions.Singleline);
+                Assert.True(row.Success);
+                Assert.Matches("<td>10 </td>", row.Groups[2].Value);
+                f = Inputs(html);
+                string grid = Owner(f, "ASPxGridView1");
+                f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                Assert.Contains("report_items_details.aspx", Callback(s, report, f, grid, "CUSTOM|1"));
+                Assert.Contains("تسوية مخزنية", s.Get("/pages/report_items_details.aspx"));
+            }
+        }
+
+        [Fact]
+        public void Stocktake_saved_printed_and_matched_against_stock()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            int item = NewItem("صنف " + tag, 10);
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_inv.aspx";
+                var f = Form(s.Get(page));
+                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 7) + "]}");
+                Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "inv " + tag }));
+                object inv = Site.Scalar($"select b.id from bills2 b join bill_transactions2 t on t.bill_id=b.id where b.tr_type=7 and b.remarks='inv {tag}' and t.item_id={item} and t.qty=7");
+                Assert.NotNull(inv);
+
+                const string list = "/pages/report_inv.aspx";
+                string html = s.Get(list);
+                var row = Regex.Match(html, "data-visible-index=\"(\\d+)\" data-key=\"" + inv + "\"");
+                Assert.True(row.Success);
+                f = Inputs(html);
+                string grid = Owner(f, "ASPxGridView1");
+                f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                Assert.Contains("print_inv.aspx", Callback(s, list, f, grid, "TOOLBAR|Print"));
+                s.Get("/pages/print_inv.aspx");
+                Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
+
+                const string check = "/pages/add_inv_check.aspx";
+                f = Form(s.Get(check));
+                f[Name(f, "f_bill_no")] = inv.ToString();
+                f[Name(f, "t_bill_no")] = inv.ToString();
+                string answer = Callback(s, check, f, Panel(f), "5");
+                Assert.Contains("print_inv_check.aspx", answer);
+                Assert.Matches("data-key=\"" + item + "\\|\">\\s*<td>صنف " + tag + "</td><td>حبة</td><td>7 </td><td>10 </td><td>\\(3", answer);
+                s.Get("/pages/print_inv_check.aspx");
+                Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
+            }
+        }
+
+        // Transfer (move_edit) and issue t=11 (adj2_edit): a line beyond the store's balance is
+        // refused, one within it taken; the save meets the licence gate.
+        [Theory]
+        [InlineData("/pages/add_move.aspx")]
+        [InlineData("/pages/add_adj2.aspx?t=11")]
+        public void Stock_out_lines_checked_against_the_balance_and_the_save_gated(string page)
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            int item = NewItem("صنف " + tag, 10);
+            using (var s = new Site())
+            {
+                Login(s);
+                var f = Form(s.Get(page));
+                System.Threading.Thread.Sleep(1500); // the page works out the store's balances on a thread
+                string grid = Owner(f, "ASPxGridView1");
+                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(item, 11)));
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(item, 4) + "]}");
+                Assert.Equal(4m, Site.Scalar($"select sum(qty) from items_temp where item_id={item}"));
+                Assert.Contains("\"redirect\":\"/pages/contact_us.aspx\"", Callback(s, page, f, Panel(f), "1"));
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills b join bill_transactions t on t.bill_id=b.id where t.item_id={item} and b.tr_type<>4"));
+            }
+        }
     }
 }
