@@ -166,7 +166,7 @@ namespace Tests
 
                 const string list = "/pages/report_inv.aspx";
                 string html = s.Get(list);
-                var row = Regex.Match(html, "data-visible-index=\"(\\d+)\" data-key=\"" + inv + "\"");
+                var row = Regex.Match(html, "data-visible-index=\"(\\d+)\" data-key=\"" + inv + "\\|7\"");
                 Assert.True(row.Success);
                 f = Inputs(html);
                 string grid = Owner(f, "ASPxGridView1");
