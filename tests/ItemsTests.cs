@@ -62,8 +62,11 @@ namespace Tests
                 string page = s.Get("/pages/items.aspx");
                 string answer = Callback(s, "/pages/items.aspx", page, "ASPxGridView1",
                     "INSERT|{\"name\":\"" + name + "\",\"item_type_id\":\"" + ItemType() + "\",\"unit_id\":\"1\",\"sls_u_price\":12.5,\"is_active\":true}");
-                Assert.Contains(name, answer);
                 int id = Int("select id from items where name='" + name + "'");
+                // listed on the grid's page that holds it (10 rows a page, in id order; other tests add items too)
+                int row = Int("select count(*) from items where comp_id=1 and id<=" + id) - 1;
+                if (row >= 10) answer = Callback(s, "/pages/items.aspx", s.Get("/pages/items.aspx"), "ASPxGridView1", "PAGE|" + row / 10);
+                Assert.Contains(name, answer);
                 Assert.Equal(1, Int("select count(*) from unit_item where item_id=" + id + " and unit_id=1 and u_val=1"));
                 Assert.Equal(12.5m, Convert.ToDecimal(Site.Scalar("select sls_u_price from item_price where item_id=" + id)));
             }
@@ -159,13 +162,15 @@ namespace Tests
                 string name = "سريع " + Guid.NewGuid().ToString("N").Substring(0, 6);
                 string page = s.Get("/pages/add_move.aspx");
                 var f = Form(page);
-                f[Name(page, "acc_name_add")] = name;
-                f[Name(page, "acc_parent_add")] = ItemType().ToString();
-                f["__CALLBACKID"] = Regex.Match(page, "name=\"([^\"]*add_item\\$ASPxCallbackPanel2)\"").Groups[1].Value;
+                f[Name(page, "add_item\\$acc_name_add")] = name;
+                f[Name(page, "add_item\\$acc_parent_add")] = ItemType().ToString();
+                f["__CALLBACKID"] = Name(page, "add_item\\$acc_name_add").Replace("acc_name_add", "ASPxCallbackPanel2");
                 f["__CALLBACKPARAM"] = "1";
                 s.Post("/pages/add_move.aspx", f);
                 Assert.Equal(1, Int("select count(*) from items where name='" + name + "' and comp_id=1"));
-                Assert.Contains(name, s.Get("/pages/add_move.aspx"));
+                // a new line of the entry form offers it in its item list
+                page = s.Get("/pages/add_move.aspx");
+                Assert.Contains(name, Callback(s, "/pages/add_move.aspx", page, "ASPxGridView1", "ADDNEW"));
             }
         }
     }

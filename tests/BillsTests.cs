@@ -1,0 +1,267 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace Tests
+{
+    // Bills, offers, thermal/e-invoice downloads, product design and production (issue 14), through the
+    // started program as the seeded admin.
+    public class BillsTests
+    {
+        static Dictionary<string, string> Inputs(string html)
+        {
+            var d = new Dictionary<string, string>();
+            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
+            {
+                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
+                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
+                // a check box or radio posts only when checked (a check box's hidden "U" stays otherwise)
+                if (Regex.IsMatch(m.Value, "type=\"(checkbox|radio)\"") && !m.Value.Contains("checked")) continue;
+                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
+                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
+            }
+            foreach (Match m in Regex.Matches(html, "<select name=\"([^\"]+)\"(.*?)</select>", RegexOptions.Singleline))
+            {
+                var sel = Regex.Match(m.Groups[2].Value, "<option value=\"([^\"]*)\" selected");
+                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = sel.Success ? System.Net.WebUtility.HtmlDecode(sel.Groups[1].Value) : "";
+            }
+            return d;
+        }
+
+        static string Name(Dictionary<string, string> f, string id) =>
+            f.Keys.First(k => k == id || k.EndsWith("$" + id));
+
+        static string Owner(Dictionary<string, string> f, string id) =>
+            f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
+                  .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
+
+        // UniqueID of a control that posts nothing itself, from a posted sibling's name.
+        static string Sibling(Dictionary<string, string> f, string posted, string id)
+        {
+            string n = Name(f, posted);
+            return n.Substring(0, n.Length - posted.Length) + id;
+        }
+
+        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
+        {
+            var post = new Dictionary<string, string>(f);
+            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
+            post["__CALLBACKID"] = target;
+            post["__CALLBACKPARAM"] = param;
+            return s.Post(path, post);
+        }
+
+        static void Login(Site s)
+        {
+            string html = s.Get("/Account/Login.aspx");
+            var f = Inputs(html);
+            f[Name(f, "tbUserName")] = "admin";
+            f[Name(f, "tbPassword")] = "admin";
+            f[Regex.Match(html, "name=\"([^\"]*btnLogin)\"").Groups[1].Value] = "login";
+            s.Post("/Account/Login.aspx", f);
+        }
+
+        // An item sold by the piece (unit 1).
+        static string Item(string name)
+        {
+            string id = Site.Scalar($"insert into items(name,comp_id,item_type_id,unit_id) values('{name}',1,1,1) returning id").ToString();
+            Site.Scalar($"insert into unit_item(item_id,unit_id,u_val) values({id},1,1)");
+            return id;
+        }
+
+        static string Line(string item, int qty, int price, string tax = "0") =>
+            $"{{\"item_id\":{item},\"unit_id\":\"حبة\",\"qty\":{qty},\"item_price\":{price},\"tax_id\":{tax}}}";
+
+        static bool IsPdf(Site s, string path)
+        {
+            var r = s.Http.GetAsync(Site.Root + path).Result.Content.ReadAsByteArrayAsync().Result;
+            return r.Length > 4 && System.Text.Encoding.ASCII.GetString(r, 0, 4) == "%PDF";
+        }
+
+        // A purchase of 10 of the item into the main store, so that it has stock to sell.
+        static void Stock(string item, string tag)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,remarks) values({id},2,current_date,50,1,{id},0,1,1,0,'stock {tag}')");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({id},{item},10,10,5,1,1)");
+        }
+
+        // A saved sales bill of one line (2 x 50 of the item) written as the program saves it.
+        static string Bill(string item, string tag, string date)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,due_date,amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,param2,remarks,time_,cash_id) values({id},1,'{date}','{date}',100,1,{id},0,1,1,0,'زبون {tag}','فاتورة {tag}','10:00:00',-3)");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,tax_id) values({id},{item},2,2,50,1,1,0)");
+            return id;
+        }
+
+        [Fact]
+        public void Sales_bill_lines_totals_stock_check_and_licence_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Item("صنف بيع " + tag), b = Item("صنف ثان " + tag);
+            Stock(a, tag); Stock(b, tag);
+            string tax = Site.Scalar($"insert into tax(name,tax_type_id,per) values('ضريبة {tag}',1,15) returning id").ToString();
+            using (var s = new Site())
+            {
+                Login(s);
+                const string page = "/pages/add_bill.aspx?t=1&id=0";
+                var f = Inputs(s.Get(page));
+                string grid = Owner(f, "ASPxGridView1"), panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
+                // more than the store holds: refused
+                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(a, 50, 50)));
+                Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
+                // two lines, one taxed at 15%, and a discount of 10
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
+                Assert.Equal(130m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({a},{b})"));
+                Assert.Equal(15m, Site.Scalar($"select sum(t_val) from items_temp where item_id in ({a},{b})"));
+                string answer = Callback(s, page, f, panel, "2", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                Assert.Equal(10m, Site.Scalar($"select sum(d_val) from items_temp where item_id in ({a},{b})"));
+                Assert.Contains("135", answer);
+                // the save is behind the licence gate
+                answer = Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                Assert.Contains("/pages/contact_us.aspx", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bill_transactions t join bills b on b.id=t.bill_id where t.item_id={a} and b.tr_type=1"));
+            }
+        }
+
+        [Fact]
+        public void Bills_list_opens_and_prints_a_bill()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Item("صنف فاتورة " + tag);
+            string id = Bill(a, tag, Site.Scalar("select (greatest(max(date_),current_date)+1)::text from bills where tr_type=1").ToString());
+            using (var s = new Site())
+            {
+                Login(s);
+                const string list = "/pages/report_bills.aspx?t=1";
+                string html = s.Get(list);
+                Assert.Contains("زبون " + tag, html);
+                Assert.DoesNotContain("زبون " + tag, s.Get("/pages/report_bills.aspx?t=2"));
+                var l = Inputs(s.Get(list));
+                string grid = Owner(l, "ASPxGridView1");
+                l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}"; // the first row (the newest bill) focused
+                Assert.Contains("add_bill.aspx?t=1", Callback(s, list, l, grid, "CUSTOM|1"));
+                s.Get("/pages/add_bill.aspx?t=1");
+                Assert.Equal(1L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
+                Assert.Contains("print_bill.aspx", Callback(s, list, l, grid, "TOOLBAR|Print"));
+                Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
+            }
+        }
+
+        [Fact]
+        public void Thermal_receipt_json_fresh_and_expired()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name) values(0,'t','{{\"bill_no\":\"{tag}\"}}','{tag}1')");
+            Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name,date_) values(0,'t','{{\"bill_no\":\"old{tag}\"}}','{tag}2',now()-interval '5 minutes')");
+            using (var s = new Site())
+            {
+                Assert.Contains("\"bill_no\":\"" + tag + "\"", s.Get("/pages/download_.aspx?print=" + tag + "1"));
+                Assert.DoesNotContain("old" + tag, s.Get("/pages/download_.aspx?print=" + tag + "2"));
+            }
+        }
+
+        [Fact]
+        public void Offer_saved_listed_and_printed()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string a = Item("صنف عرض " + tag), b = Item("صنف آخر " + tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                s.Get("/pages/report_offer.aspx?t=8");
+                const string page = "/pages/add_offer.aspx?t=8&id=0";
+                var f = Inputs(s.Get(page));
+                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
+                Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag, ["date_"] = "2099-01-02" });
+                string id = Site.Scalar($"select id from bills2 where remarks='عرض {tag}' and tr_type=8").ToString();
+                Assert.Equal(130m, Site.Scalar($"select amount from bills2 where id={id}"));
+                Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
+                Assert.Contains("عميل " + tag, s.Get("/pages/report_offer.aspx?t=8"));
+                Assert.True(IsPdf(s, "/pages/print_offer.aspx"));
+            }
+        }
+
+        // A product design (bills3 tr_type 41) of one piece of the product from 2 of one component and 1 of another.
+        static string Design(string product, string c1, string c2, string tag)
+        {
+            string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills3").ToString();
+            Site.Scalar($"insert into bills3(id,tr_type,date_,item_id,qty,unit_id,u_val,cost_t,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,status,remarks) values({id},41,current_date,{product},1,1,1,5,1,{id},0,1,1,0,0,'تصميم {tag}')");
+            Site.Scalar($"insert into bill_transactions3(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val,curr_id) values({id},{c1},2,2,3,1,1,0),({id},{c2},1,1,4,1,1,0)");
+            return id;
+        }
+
+        [Fact]
+        public void Production_order_takes_the_design_components_and_is_refused_by_the_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
+            string design = Design(product, c1, c2, tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                string page = "/pages/add_manu.aspx?t=42&id=0&r=" + design;
+                var f = Inputs(s.Get(page));
+                Assert.Equal(design, f[Name(f, "order_id")]);
+                // three of the product: the design's components times three
+                string panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
+                Callback(s, page, f, panel, "-500", new Dictionary<string, string> { ["tr_qty"] = "3" });
+                Assert.Equal(6m, Site.Scalar($"select sum(qty) from items_temp where item_id={c1}"));
+                Assert.Equal(3m, Site.Scalar($"select sum(qty) from items_temp where item_id={c2}"));
+                // the save is behind the licence gate
+                Assert.Contains("/pages/contact_us.aspx", Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["tr_qty"] = "3" }));
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where tr_type=42 and item_id={product}"));
+            }
+        }
+
+        [Fact]
+        public void Production_cost_report_over_written_rows()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج تكلفة " + tag);
+            // an order of 10 with 20 of running costs, and the receipt of 5 made under it, costing 100
+            string order = Site.Scalar("select COALESCE(max(id),0)+1 from bills3").ToString();
+            Site.Scalar($"insert into bills3(id,tr_type,date_,item_id,qty,unit_id,u_val,cost_t,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,status) values({order},42,current_date,{product},10,1,1,20,1,{order},0,1,1,0,3)");
+            string bill = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
+            Site.Scalar($"insert into bills(id,tr_type,date_,amount,order_id,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,remarks) values({bill},211,current_date,100,{order},1,{bill},0,1,1,0,'توريد {tag}')");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({bill},{product},5,5,20,1,1)");
+            using (var s = new Site())
+            {
+                Login(s);
+                Assert.Contains("منتج تكلفة " + tag, s.Get("/pages/report_design.aspx?t=42")); // the orders list
+                string html = s.Get("/pages/report_manu.aspx?t=42");
+                var row = Regex.Match(html, "<tr[^>]*data-key=\"" + bill + "\\|211\"[^>]*>(.*?)</tr>", RegexOptions.Singleline);
+                Assert.True(row.Success);
+                var cells = Regex.Matches(row.Groups[1].Value, "<td>(.*?)</td>").Cast<Match>().Select(m => m.Groups[1].Value.Trim()).ToList();
+                Assert.Contains("توريد " + tag, cells);
+                // quantity received, ordered, materials (100 - 20 x 10/5), running costs, total
+                Assert.Equal(new[] { "5", "10", "60", "40", "100" }, cells.Skip(cells.Count - 5));
+            }
+        }
+
+        [Fact]
+        public void Design_components_entered_and_save_refused_by_the_gate()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string product = Item("منتج تصميم " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
+            Design(Item("منتج سابق " + tag), c1, c2, tag);
+            using (var s = new Site())
+            {
+                Login(s);
+                Assert.Contains("تصميم " + tag, s.Get("/pages/report_design.aspx?t=41"));
+                const string page = "/pages/add_design.aspx?t=41&id=0";
+                var f = Inputs(s.Get(page));
+                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(c1, 2, 3) + "," + Line(c2, 1, 4) + "]}");
+                Assert.Equal(2, Regex.Matches(answer, "dxgvDataRow").Count);
+                Assert.Equal(10m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({c1},{c2})"));
+                // the product and its components saved: behind the licence gate
+                answer = Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["cus_name"] = product });
+                Assert.Contains("/pages/contact_us.aspx", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where item_id={product}"));
+            }
+        }
+    }
+}
