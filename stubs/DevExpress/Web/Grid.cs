@@ -269,11 +269,16 @@ namespace DevExpress.Web
                 e.UpdateValues.Add(new ASPxDataUpdateValues(keys, old, nv));
             }
             foreach (var k in deletes) e.DeleteValues.Add(new ASPxDataDeleteValues(KeysOf(k), RowValues(RowAt(FindVisibleIndexByKeyValue(k)))));
+            // Every inserted and updated row is validated first; a row with errors stops the batch.
+            foreach (var v in e.InsertValues)
+                if (!Validate(true, new OrderedDictionary(), new OrderedDictionary(), v.NewValues)) { Invalidate(); return; }
+            foreach (var u in e.UpdateValues)
+                if (!Validate(false, u.Keys, u.OldValues, u.NewValues)) { Invalidate(); return; }
             BatchUpdate?.Invoke(this, e);
             if (!e.Handled)
             {
-                foreach (var v in e.InsertValues) InsertRow(v.NewValues);
-                for (int i = 0; i < e.UpdateValues.Count; i++) UpdateRow(updates[i].Key, e.UpdateValues[i].NewValues);
+                foreach (var v in e.InsertValues) InsertRow(v.NewValues, false);
+                for (int i = 0; i < e.UpdateValues.Count; i++) UpdateRow(updates[i].Key, e.UpdateValues[i].NewValues, false);
                 foreach (var k in deletes) DeleteRow(k);
             }
             Invalidate();
