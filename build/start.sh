@@ -5,6 +5,7 @@
 set -e
 cd "$(dirname "$0")/.."
 ROOT=$(pwd); RUN=$ROOT/run; PORT=${SECURITY_PORT:-8085}; FCGI=$((PORT + 1000))
+build/stop.sh >/dev/null  # an instance this folder started before
 build/build.sh
 python3 build/layout.py
 mkdir -p $RUN
@@ -18,7 +19,7 @@ psql_ -tc "select 1 from pg_roles where rolname='dortenor'" | grep -q 1 || psql_
 [ "$FRESH_DB" = 1 ] && runuser -u postgres -- dropdb --if-exists --force "$PORT"
 psql_ -tc "select 1 from pg_database where datname='$PORT'" | grep -q 1 || runuser -u postgres -- createdb -O dortenor "$PORT"
 # The scripts are idempotent: a new database is created by them, an older one brought up to date.
-shopt -s nullglob; for f in database/*.sql; do PGPASSWORD=dortenor psql -h 127.0.0.1 -U dortenor -d "$PORT" -v ON_ERROR_STOP=1 -q -f "$f" >/dev/null; done
+shopt -s nullglob; for f in database/*.sql; do PGOPTIONS="-c client_min_messages=warning" PGPASSWORD=dortenor psql -h 127.0.0.1 -U dortenor -d "$PORT" -v ON_ERROR_STOP=1 -q -f "$f" >/dev/null; done
 # web server
 cat > $RUN/nginx.conf <<NG
 daemon off;
