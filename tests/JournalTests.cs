@@ -46,8 +46,8 @@ namespace Tests
             var f = Inputs(s.Get("/Account/Login.aspx"));
             f[Name(f, "tbUserName")] = "admin";
             f[Name(f, "tbPassword")] = "admin";
-            var post = new Dictionary<string, string>(f) { ["__EVENTTARGET"] = Owner(f, "btnLogin") };
-            s.Post("/Account/Login.aspx", post);
+            f["ctl00$MainContent$btnLogin"] = "";
+            s.Post("/Account/Login.aspx", f);
         }
 
         static string Account(string name) =>

@@ -1437,8 +1437,8 @@ Namespace Global.ASP
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Private Function __BuildControladd_account() As Global.usercontrols_add_account_ascx
-            Dim userControl As Global.usercontrols_add_account_ascx = New Global.usercontrols_add_account_ascx()
+        Private Function __BuildControladd_account() As usercontrols_add_account_ascx
+            Dim userControl As usercontrols_add_account_ascx = New usercontrols_add_account_ascx()
             add_account = userControl
             userControl.InitializeAsUserControl(Me.Page)
             userControl.ID = "add_account"
@@ -1446,8 +1446,8 @@ Namespace Global.ASP
         End Function
 
         <System.Diagnostics.DebuggerNonUserCode()>
-        Private Function __BuildControladd_curr_price() As Global.usercontrols_add_curr_price_ascx
-            Dim userControl As Global.usercontrols_add_curr_price_ascx = New Global.usercontrols_add_curr_price_ascx()
+        Private Function __BuildControladd_curr_price() As usercontrols_add_curr_price_ascx
+            Dim userControl As usercontrols_add_curr_price_ascx = New usercontrols_add_curr_price_ascx()
             add_curr_price = userControl
             userControl.InitializeAsUserControl(Me.Page)
             userControl.ID = "add_curr_price"
@@ -1469,10 +1469,10 @@ Namespace Global.ASP
             Dim popup As DevExpress.Web.Bootstrap.BootstrapPopupControl = Me.__BuildControlASPxPopupControl1()
             parser.AddParsedSubObject(popup)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "   <br />" & vbCrLf))
-            Dim addAccountControl As Global.usercontrols_add_account_ascx = Me.__BuildControladd_account()
+            Dim addAccountControl As usercontrols_add_account_ascx = Me.__BuildControladd_account()
             parser.AddParsedSubObject(addAccountControl)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & "                <br />" & vbCrLf))
-            Dim addCurrPriceControl As Global.usercontrols_add_curr_price_ascx = Me.__BuildControladd_curr_price()
+            Dim addCurrPriceControl As usercontrols_add_curr_price_ascx = Me.__BuildControladd_curr_price()
             parser.AddParsedSubObject(addCurrPriceControl)
             parser.AddParsedSubObject(New System.Web.UI.LiteralControl(vbCrLf & vbCrLf & "                        "))
             Return content
