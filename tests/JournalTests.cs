@@ -32,6 +32,13 @@ namespace Tests
             f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
                   .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
 
+        // UniqueID of a control that posts nothing itself (a callback panel), beside a posted one.
+        static string Beside(Dictionary<string, string> f, string posted, string id)
+        {
+            string n = Name(f, posted);
+            return n.Substring(0, n.Length - posted.Length) + id;
+        }
+
         static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
         {
             var post = new Dictionary<string, string>(f);
@@ -65,7 +72,7 @@ namespace Tests
                 Login(s);
                 const string page = "/pages/add_daily.aspx?id=0";
                 var f = Inputs(s.Get(page));
-                string grid = Owner(f, "ASPxGridView1"), panel = Owner(f, "ASPxCallbackPanel1");
+                string grid = Owner(f, "ASPxGridView1"), panel = Beside(f, "h_comp_id", "ASPxCallbackPanel1");
                 // two lines, and one with no account, which the code refuses
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" +
                     $"{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"cr_amount\":100}}," +
@@ -74,7 +81,7 @@ namespace Tests
                 Assert.Equal(2L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id in ({a},{b})"));
                 Assert.Equal(0m, Site.Scalar($"select COALESCE(sum(curr_price),0) from tr_p_temps where cus_id={a}"));
                 // the rate pop-up: the currency has no rate for the date; after it, the line takes it
-                string popup = Owner(f, "ASPxCallbackPanel_add_curr");
+                string popup = Beside(f, "curr_name_", "ASPxCallbackPanel_add_curr");
                 Callback(s, page, f, popup, "1", new Dictionary<string, string> {
                     ["curr_name_"] = "عملة " + tag, ["curr_price_date_"] = DateTime.Today.ToString("yyyy-MM-dd"), ["curr_price_value"] = "2.5" });
                 Assert.Equal(2.5m, Site.Scalar($"select curr_price from tr_p_temps where bill_id=-2 and cus_id={a}"));

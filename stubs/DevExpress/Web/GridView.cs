@@ -451,6 +451,7 @@ namespace DevExpress.Web
             foreach (var kv in json)
             {
                 var col = cols.FirstOrDefault(c => c.FieldName == kv.Key);
+                (col?.EditProperties as ComboBoxProperties)?.EnsureItems(this); // handlers read the column's items by value
                 object v = col != null ? col.ParseValue(kv.Value) : kv.Value;
                 d[kv.Key] = ParseFieldValue(kv.Key, v, key);
             }
