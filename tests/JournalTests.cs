@@ -18,8 +18,15 @@ namespace Tests
             {
                 var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
                 if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
+                if (Regex.IsMatch(m.Value, "type=\"(radio|checkbox)\"") && !m.Value.Contains("checked")) continue;
                 var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
                 d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
+            }
+            // combo boxes: a select posts its selected option
+            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
+            {
+                var v = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
+                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = System.Net.WebUtility.HtmlDecode(v.Groups[1].Value + v.Groups[2].Value);
             }
             return d;
         }
@@ -108,14 +115,17 @@ namespace Tests
                 const string page = "/pages/add_open_tr.aspx";
                 var f = Inputs(s.Get(page));
                 f[Name(f, "hf")] = "{\"cbVal\":\"رأس مال " + tag + "\"}";
-                Callback(s, page, f, Owner(f, "ASPxCallbackPanel1"), "1",
+                Callback(s, page, f, Beside(f, "hf", "ASPxCallbackPanel1"), "1",
                     new Dictionary<string, string> { ["acc_name"] = a, ["amount"] = "250" });
                 Assert.Equal(250m, Site.Scalar($"select out from transactions where bill_id=-1 and cus_id={a}"));
-                // reopened from the opening list (its first row is the newest entry)
-                var l = Inputs(s.Get("/pages/report_opening.aspx"));
-                string answer = Callback(s, "/pages/report_opening.aspx", l, Owner(l, "ASPxGridView1"), "CUSTOM|1");
-                Assert.Contains("add_open_tr.aspx", answer);
-                Assert.Contains("250", s.Get(page));
+                // reopened from the account statement: its first row is the opening line
+                const string st = "/pages/report_customer_details.aspx";
+                var l = Inputs(s.Get(st));
+                string grid = Owner(l, "ASPxGridView1");
+                l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                string answer = Callback(s, st, l, grid, "CUSTOM|1", new Dictionary<string, string> { ["inp_cus_name_"] = a });
+                Assert.Contains("\"redirect\":\"/pages/add_open_tr.aspx\"", answer);
+                Assert.Matches("name=\"[^\"]*amount\"[^>]*value=\"250\"", s.Get(page));
             }
         }
 
@@ -132,8 +142,8 @@ namespace Tests
                 string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"),
                     $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":40}},{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":60}}]}}");
                 Assert.Equal(100m, Site.Scalar($"select sum(out) from tr_p_temps where bill_id=-3 and cus_id={a}"));
-                Assert.Contains("100", answer);
-                answer = Callback(s, page, f, Owner(f, "ASPxCallbackPanel1"), "1");
+                Assert.Contains("labelSum\\\"\\u003e100 ", answer);
+                answer = Callback(s, page, f, Beside(f, "hf", "ASPxCallbackPanel1"), "1");
                 Assert.Contains("/pages/contact_us.aspx", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from transactions where cus_id={a}"));
             }
