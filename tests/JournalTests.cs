@@ -80,11 +80,13 @@ namespace Tests
                 const string page = "/pages/add_daily.aspx?id=0";
                 var f = Inputs(s.Get(page));
                 string grid = Owner(f, "ASPxGridView1"), panel = Beside(f, "h_comp_id", "ASPxCallbackPanel1");
-                // two lines, and one with no account, which the code refuses
+                // a line with no account is refused (the batch is not written), then two lines
+                string answer = Callback(s, page, f, grid, $"BATCH|{{\"insert\":[{{\"curr_name\":{cur},\"cr_amount\":7}}]}}");
+                Assert.Contains("*Required", answer);
+                Assert.Equal(0L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and curr_id={cur}"));
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" +
                     $"{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"cr_amount\":100}}," +
-                    $"{{\"cus_name\":\"{b}\",\"curr_name\":{cur},\"db_amount\":100}}," +
-                    $"{{\"curr_name\":{cur},\"cr_amount\":7}}]}}");
+                    $"{{\"cus_name\":\"{b}\",\"curr_name\":{cur},\"db_amount\":100}}]}}");
                 Assert.Equal(2L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id in ({a},{b})"));
                 Assert.Equal(0m, Site.Scalar($"select COALESCE(sum(curr_price),0) from tr_p_temps where cus_id={a}"));
                 // the rate pop-up: the currency has no rate for the date; after it, the line takes it
