@@ -65,7 +65,7 @@ namespace Tests
         }
 
         static string Account(string name) =>
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',123,123000+(random()*99999)::int,1) returning id").ToString();
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',123,get_acc_no(123,1),1) returning id").ToString();
 
         [Fact]
         public void Journal_entry_saved_listed_printed_and_rate_added()
@@ -110,7 +110,7 @@ namespace Tests
         {
             string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
             string a = Account("افتتاحي " + tag);
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('رأس مال {tag}',211,211900,1)");
+            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('رأس مال {tag}',211,get_acc_no(211,1),1)");
             using (var s = new Site())
             {
                 Login(s);
