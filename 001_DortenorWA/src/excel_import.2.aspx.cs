@@ -3,7 +3,7 @@ using System.Linq;
 using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
-using ExcelDataReader;
+using Excel = Microsoft.Office.Interop.Excel;
 using System.IO;
 using DevExpress.Web;
 using dortenor;
@@ -54,7 +54,6 @@ f7 text,f8 text,user_id integer,error text)";
 
         string urlPath = UploadDirectory + fileName;
         string serverFileName = MapPath(urlPath);
-        Directory.CreateDirectory(MapPath(UploadDirectory));
         e.UploadedFile.SaveAs(serverFileName);
 
         string sourceFileName = e.UploadedFile.FileName;
@@ -72,26 +71,28 @@ f7 text,f8 text,user_id integer,error text)";
         comp_id = Session["comp_id"].ToString();
         user_id = Session["user_id"].ToString();
 
-        // The first sheet of the upload is read with ExcelDataReader (Office is not on the server);
-        // row 1 holds the captions.
-        using (FileStream stream = File.Open(file_name, FileMode.Open, FileAccess.Read))
-        using (IExcelDataReader reader = ExcelReaderFactory.CreateReader(stream))
+        Excel.Application xlApp = new Excel.Application();
+
+        if (xlApp != null)
         {
-            int colCount = reader.FieldCount;
+            Excel.Workbook xlWorkbook = xlApp.Workbooks.Open(file_name, 0, true, 5, "", "", true, Excel.XlPlatform.xlWindows, "\t", false, false, 0, true, 1, 0);
+            Excel.Worksheet xlWorksheet = (Excel.Worksheet)xlWorkbook.Sheets[1];
+            Excel.Range xlRange = xlWorksheet.UsedRange;
+            int rowCount = xlRange.Rows.Count;
+            int colCount = xlRange.Columns.Count;
              DB.fun db= define_db();
             db.excute_query_update_del("delete from excel_log where user_id="+user_id);
             
-            reader.Read();
-            while (reader.Read())
+            for (int i = 2; i <= rowCount; i=i+1)
             {
                 string[] fs = new string[10];
                 fs[2] = "0";
                 fs[3] = "0";
                 fs[9] = user_id;
-                for (int j = 1; j <= colCount && j <= 9; j++)
+                for (int j = 1; j <= colCount; j++)
                 {
-                    object cellValue = reader.GetValue(j - 1);
-                    string sa = cellValue == null ? "" : cellValue.ToString().Trim();
+                    Excel.Range cellValue = xlWorksheet.Cells[i, j] as Excel.Range;
+                    string sa = cellValue.Value == null ? "" : cellValue.Value.ToString().Trim();
                       fs[j-1]= sa.Replace("'", "''");
                 }
                 string qq = @"insert into excel_log(f1,f2,f3,f4,f5,f6,f7,f8,f9,user_id) values('{0}',
@@ -100,6 +101,11 @@ f7 text,f8 text,user_id integer,error text)";
 
                db.excute_query_update_del(q);
             }
+
+
+            xlWorkbook.Close();
+            xlApp.Quit();
+
         }
     }
 
