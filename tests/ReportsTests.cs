@@ -143,19 +143,19 @@ namespace Tests
                     string h = s.Get(R(pair[1]));
                     Assert.True(s.Last.IsSuccessStatusCode && Rows(h) > 0, "drill-down " + pair[1]);
                 }
-                // print_table: the PDF item of report 11 hands its rows over; an empty range prints fewer
-                Assert.Contains("print_table.aspx", Callback(s, R("11"), "TOOLBAR|ExportToPDF"));
-                var pdf = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
-                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf, 0, 4));
+                // the PDF item exports the rows shown; an empty range exports fewer
+                string pdf = Callback(s, R("11"), "TOOLBAR|ExportToPDF");
+                Assert.StartsWith("%PDF", pdf);
                 var f = Inputs(s.Get(R("11")));
                 string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
                 f[f.Keys.First(k => k.EndsWith("$f_date_"))] = "1900-01-01";
                 f[f.Keys.First(k => k.EndsWith("$t_date"))] = "1900-01-02";
                 f["__CALLBACKID"] = grid; f["__CALLBACKPARAM"] = "TOOLBAR|ExportToPDF";
-                s.Post(R("11"), f);
-                var empty = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
-                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(empty, 0, 4));
-                Assert.True(pdf.Length > empty.Length);
+                Assert.True(pdf.Length > s.Post(R("11"), f).Length);
+                // print_table prints the table the chart of accounts' print item hands over
+                Assert.Contains("print_table.aspx", Callback(s, "/pages/account_tree2.aspx", "TOOLBAR|Print"));
+                var table = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
+                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(table, 0, 4));
             }
         }
     }

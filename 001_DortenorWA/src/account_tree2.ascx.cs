@@ -129,6 +129,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     {
         if (((GridToolbarItem)e.Item).Name != "Print") return;
         DataTable dt = account_tree_sql.chart(get_conn_string(), cc, company());
+        dt.TableName = "inp_table";  // table_print takes an unnamed table for no input
         Session["inp_table"] = dt;
         Session["inp_title"] = cc ? "مراكز التكلفة" : "دليل الحسابات";
         ASPxGridView1.JSProperties["cp_redirect"] = true;

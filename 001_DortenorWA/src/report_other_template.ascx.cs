@@ -1287,9 +1287,8 @@ from items_cost_calc a,tran_type b,items c,branches d
         switch (e.Item.Name)
         {
             case "ExportToPDF":
-                // The rows shown go to print_table.aspx through the session, which prints them.
-                print_input();
-                ASPxWebControl.RedirectOnCallback("print_table.aspx");
+                db = new DB.fun();
+                db.export_pdf(this, ASPxGridView1, filename_);
                 break;
             case "ExportToXLS":
                 new DB.fun().export_xls(ASPxGridView1, filename_);
