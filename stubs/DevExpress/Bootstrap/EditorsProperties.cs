@@ -93,6 +93,10 @@ namespace DevExpress.Web.Bootstrap
         protected override ListEditItemCollection CreateItems() => new BootstrapListEditItemCollection();
         public BootstrapListBoxFieldCollection Fields { get; } = new BootstrapListBoxFieldCollection();
         protected internal override IList<string> GetFieldNames() => Fields.Names;
+        internal override void CopyFields(ComboBoxProperties source)
+        {
+            if (source is BootstrapComboBoxProperties b) foreach (var f in b.Fields) Fields.Add(f.FieldName, f.SettingsMultiColumn.Caption);
+        }
         public new BootstrapEditButtonCollection Buttons => (BootstrapEditButtonCollection)base.Buttons;
         protected override EditButtonCollection CreateButtons() => new BootstrapEditButtonCollection();
         public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;

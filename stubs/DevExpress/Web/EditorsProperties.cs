@@ -243,6 +243,8 @@ namespace DevExpress.Web
         }
 
         protected internal virtual IList<string> GetFieldNames() => null;
+        /// <summary>Takes over the multi-column fields of another list (a grid column's, for its row editor).</summary>
+        internal virtual void CopyFields(ComboBoxProperties source) { }
 
         public override string GetDisplayText(object value)
         {

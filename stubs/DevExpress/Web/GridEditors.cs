@@ -17,6 +17,7 @@ namespace DevExpress.Web
                     combo.DataSource = p.DataSource; combo.DataSourceID = p.DataSourceID;
                     combo.TextField = p.TextField; combo.ValueField = p.ValueField;
                     combo.ValueType = p.ValueType; combo.TextFormatString = p.TextFormatString;
+                    combo.ListProperties.CopyFields(p);
                     if (p.DataSource == null && string.IsNullOrEmpty(p.DataSourceID))
                         foreach (var i in p.Items) combo.Items.Add(new ListEditItem(i.Text, i.Value));
                     return combo;
