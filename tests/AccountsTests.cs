@@ -15,12 +15,7 @@ namespace Tests
         static Site LoggedIn()
         {
             var s = new Site();
-            string page = s.Get("/Account/Login.aspx");
-            var f = Form(page);
-            f[Name(page, "tbUserName")] = "admin";
-            f[Name(page, "tbPassword")] = "admin";
-            f[Name(page, "btnLogin")] = "";
-            s.Post("/Account/Login.aspx", f);
+            s.LogIn();
             return s;
         }
 

@@ -47,13 +47,7 @@ namespace Tests
         static Site Login(string user, string pw)
         {
             var s = new Site();
-            string html = s.Get("/Account/Login.aspx");
-            var f = Fields(html);
-            string prefix = Regex.Match(html, "name=\"([^\"]*)tbUserName\"").Groups[1].Value;
-            f[prefix + "tbUserName"] = user;
-            f[prefix + "tbPassword"] = pw;
-            f[prefix + "btnLogin"] = "login";
-            s.Post("/Account/Login.aspx", f);
+            s.LogIn(user, pw);
             return s;
         }
 

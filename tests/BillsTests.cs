@@ -10,59 +10,6 @@ namespace Tests
     // started program as the seeded admin.
     public class BillsTests
     {
-        static Dictionary<string, string> Inputs(string html)
-        {
-            var d = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
-            {
-                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
-                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
-                // a check box or radio posts only when checked (a check box's hidden "U" stays otherwise)
-                if (Regex.IsMatch(m.Value, "type=\"(checkbox|radio)\"") && !m.Value.Contains("checked")) continue;
-                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
-                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
-            }
-            foreach (Match m in Regex.Matches(html, "<select name=\"([^\"]+)\"(.*?)</select>", RegexOptions.Singleline))
-            {
-                var sel = Regex.Match(m.Groups[2].Value, "<option value=\"([^\"]*)\" selected");
-                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = sel.Success ? System.Net.WebUtility.HtmlDecode(sel.Groups[1].Value) : "";
-            }
-            return d;
-        }
-
-        static string Name(Dictionary<string, string> f, string id) =>
-            f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
-        static string Owner(Dictionary<string, string> f, string id) =>
-            f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
-                  .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
-
-        // UniqueID of a control that posts nothing itself, from a posted sibling's name.
-        static string Sibling(Dictionary<string, string> f, string posted, string id)
-        {
-            string n = Name(f, posted);
-            return n.Substring(0, n.Length - posted.Length) + id;
-        }
-
-        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
-        {
-            var post = new Dictionary<string, string>(f);
-            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
-            post["__CALLBACKID"] = target;
-            post["__CALLBACKPARAM"] = param;
-            return s.Post(path, post);
-        }
-
-        static void Login(Site s)
-        {
-            string html = s.Get("/Account/Login.aspx");
-            var f = Inputs(html);
-            f[Name(f, "tbUserName")] = "admin";
-            f[Name(f, "tbPassword")] = "admin";
-            f[Regex.Match(html, "name=\"([^\"]*btnLogin)\"").Groups[1].Value] = "login";
-            s.Post("/Account/Login.aspx", f);
-        }
-
         // An item sold by the piece (unit 1).
         static string Item(string name)
         {
@@ -106,22 +53,22 @@ namespace Tests
             string tax = Site.Scalar($"insert into tax(name,tax_type_id,per) values('ضريبة {tag}',1,15) returning id").ToString();
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_bill.aspx?t=1&id=0";
-                var f = Inputs(s.Get(page));
-                string grid = Owner(f, "ASPxGridView1"), panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
+                var f = Site.Inputs(s.Get(page));
+                string grid = Site.Owner(f, "ASPxGridView1"), panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
                 // more than the store holds: refused
-                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(a, 50, 50)));
+                Assert.Contains("الكمية المتاحة : 10", s.Callback(page, f, grid, "INSERT|" + Line(a, 50, 50)));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 // two lines, one taxed at 15%, and a discount of 10
-                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
+                s.Callback(page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
                 Assert.Equal(130m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({a},{b})"));
                 Assert.Equal(15m, Site.Scalar($"select sum(t_val) from items_temp where item_id in ({a},{b})"));
-                string answer = Callback(s, page, f, panel, "2", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                string answer = s.Callback(page, f, panel, "2", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
                 Assert.Equal(10m, Site.Scalar($"select sum(d_val) from items_temp where item_id in ({a},{b})"));
                 Assert.Contains("135", answer);
                 // the save is behind the licence gate
-                answer = Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
+                answer = s.Callback(page, f, panel, "1", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
                 Assert.Contains("/pages/contact_us.aspx", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bill_transactions t join bills b on b.id=t.bill_id where t.item_id={a} and b.tr_type=1"));
             }
@@ -135,18 +82,18 @@ namespace Tests
             string id = Bill(a, tag, Site.Scalar("select (greatest(max(date_),current_date)+1)::text from bills where tr_type=1").ToString());
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string list = "/pages/report_bills.aspx?t=1";
                 string html = s.Get(list);
                 Assert.Contains("زبون " + tag, html);
                 Assert.DoesNotContain("زبون " + tag, s.Get("/pages/report_bills.aspx?t=2"));
-                var l = Inputs(s.Get(list));
-                string grid = Owner(l, "ASPxGridView1");
+                var l = Site.Inputs(s.Get(list));
+                string grid = Site.Owner(l, "ASPxGridView1");
                 l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}"; // the first row (the newest bill) focused
-                Assert.Contains("add_bill.aspx?t=1", Callback(s, list, l, grid, "CUSTOM|1"));
+                Assert.Contains("add_bill.aspx?t=1", s.Callback(list, l, grid, "CUSTOM|1"));
                 s.Get("/pages/add_bill.aspx?t=1");
                 Assert.Equal(1L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
-                Assert.Contains("print_bill.aspx", Callback(s, list, l, grid, "TOOLBAR|Print"));
+                Assert.Contains("print_bill.aspx", s.Callback(list, l, grid, "TOOLBAR|Print"));
                 Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
             }
         }
@@ -171,12 +118,12 @@ namespace Tests
             string a = Item("صنف عرض " + tag), b = Item("صنف آخر " + tag);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 s.Get("/pages/report_offer.aspx?t=8");
                 const string page = "/pages/add_offer.aspx?t=8&id=0";
-                var f = Inputs(s.Get(page));
-                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
-                Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag, ["date_"] = "2099-01-02" });
+                var f = Site.Inputs(s.Get(page));
+                s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
+                s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag, ["date_"] = "2099-01-02" });
                 string id = Site.Scalar($"select id from bills2 where remarks='عرض {tag}' and tr_type=8").ToString();
                 Assert.Equal(130m, Site.Scalar($"select amount from bills2 where id={id}"));
                 Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
@@ -202,17 +149,17 @@ namespace Tests
             string design = Design(product, c1, c2, tag);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 string page = "/pages/add_manu.aspx?t=42&id=0&r=" + design;
-                var f = Inputs(s.Get(page));
-                Assert.Equal(design, f[Name(f, "order_id")]);
+                var f = Site.Inputs(s.Get(page));
+                Assert.Equal(design, f[Site.Name(f, "order_id")]);
                 // three of the product: the design's components times three
-                string panel = Sibling(f, "h_comp_id", "ASPxCallbackPanel1");
-                Callback(s, page, f, panel, "-500", new Dictionary<string, string> { ["tr_qty"] = "3" });
+                string panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
+                s.Callback(page, f, panel, "-500", new Dictionary<string, string> { ["tr_qty"] = "3" });
                 Assert.Equal(6m, Site.Scalar($"select sum(qty) from items_temp where item_id={c1}"));
                 Assert.Equal(3m, Site.Scalar($"select sum(qty) from items_temp where item_id={c2}"));
                 // the save is behind the licence gate
-                Assert.Contains("/pages/contact_us.aspx", Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["tr_qty"] = "3" }));
+                Assert.Contains("/pages/contact_us.aspx", s.Callback(page, f, panel, "1", new Dictionary<string, string> { ["tr_qty"] = "3" }));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where tr_type=42 and item_id={product}"));
             }
         }
@@ -230,7 +177,7 @@ namespace Tests
             Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({bill},{product},5,5,20,1,1)");
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 Assert.Contains("منتج تكلفة " + tag, s.Get("/pages/report_design.aspx?t=42")); // the orders list
                 string html = s.Get("/pages/report_manu.aspx?t=42");
                 var row = Regex.Match(html, "<tr[^>]*data-key=\"" + bill + "\\|211\"[^>]*>(.*?)</tr>", RegexOptions.Singleline);
@@ -250,15 +197,15 @@ namespace Tests
             Design(Item("منتج سابق " + tag), c1, c2, tag);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 Assert.Contains("تصميم " + tag, s.Get("/pages/report_design.aspx?t=41"));
                 const string page = "/pages/add_design.aspx?t=41&id=0";
-                var f = Inputs(s.Get(page));
-                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(c1, 2, 3) + "," + Line(c2, 1, 4) + "]}");
+                var f = Site.Inputs(s.Get(page));
+                string answer = s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(c1, 2, 3) + "," + Line(c2, 1, 4) + "]}");
                 Assert.Equal(2, Regex.Matches(answer, "dxgvDataRow").Count);
                 Assert.Equal(10m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({c1},{c2})"));
                 // the product and its components saved: behind the licence gate
-                answer = Callback(s, page, f, Sibling(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["cus_name"] = product });
+                answer = s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["cus_name"] = product });
                 Assert.Contains("/pages/contact_us.aspx", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bills3 where item_id={product}"));
             }

@@ -11,59 +11,6 @@ namespace Tests
     // started program as the seeded admin.
     public class JournalTests
     {
-        static Dictionary<string, string> Inputs(string html)
-        {
-            var d = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
-            {
-                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
-                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
-                if (Regex.IsMatch(m.Value, "type=\"(radio|checkbox)\"") && !m.Value.Contains("checked")) continue;
-                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
-                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
-            }
-            // combo boxes: a select posts its selected option
-            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
-            {
-                var v = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
-                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = System.Net.WebUtility.HtmlDecode(v.Groups[1].Value + v.Groups[2].Value);
-            }
-            return d;
-        }
-
-        static string Name(Dictionary<string, string> f, string id) =>
-            f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
-        // UniqueID of a control from the posted names of the controls it holds (or the one it is).
-        static string Owner(Dictionary<string, string> f, string id) =>
-            f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
-                  .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
-
-        // UniqueID of a control that posts nothing itself (a callback panel), beside a posted one.
-        static string Beside(Dictionary<string, string> f, string posted, string id)
-        {
-            string n = Name(f, posted);
-            return n.Substring(0, n.Length - posted.Length) + id;
-        }
-
-        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
-        {
-            var post = new Dictionary<string, string>(f);
-            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
-            post["__CALLBACKID"] = target;
-            post["__CALLBACKPARAM"] = param;
-            return s.Post(path, post);
-        }
-
-        static void Login(Site s)
-        {
-            var f = Inputs(s.Get("/Account/Login.aspx"));
-            f[Name(f, "tbUserName")] = "admin";
-            f[Name(f, "tbPassword")] = "admin";
-            f["ctl00$MainContent$btnLogin"] = "";
-            s.Post("/Account/Login.aspx", f);
-        }
-
         static string Account(string name) =>
             Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',123,get_acc_no(123,1),1) returning id").ToString();
 
@@ -76,26 +23,26 @@ namespace Tests
             string cur = Site.Scalar($"select id from currency where name='عملة {tag}'").ToString();
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_daily.aspx?id=0";
-                var f = Inputs(s.Get(page));
-                string grid = Owner(f, "ASPxGridView1"), panel = Beside(f, "h_comp_id", "ASPxCallbackPanel1");
+                var f = Site.Inputs(s.Get(page));
+                string grid = Site.Owner(f, "ASPxGridView1"), panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
                 // a line with no account is refused (the batch is not written), then two lines
-                string answer = Callback(s, page, f, grid, $"BATCH|{{\"insert\":[{{\"curr_name\":{cur},\"cr_amount\":7}}]}}");
+                string answer = s.Callback(page, f, grid, $"BATCH|{{\"insert\":[{{\"curr_name\":{cur},\"cr_amount\":7}}]}}");
                 Assert.Contains("*Required", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and curr_id={cur}"));
-                Callback(s, page, f, grid, "BATCH|{\"insert\":[" +
+                s.Callback(page, f, grid, "BATCH|{\"insert\":[" +
                     $"{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"cr_amount\":100}}," +
                     $"{{\"cus_name\":\"{b}\",\"curr_name\":{cur},\"db_amount\":100}}]}}");
                 Assert.Equal(2L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id in ({a},{b})"));
                 Assert.Equal(0m, Site.Scalar($"select COALESCE(sum(curr_price),0) from tr_p_temps where cus_id={a}"));
                 // the rate pop-up: the currency has no rate for the date; after it, the line takes it
-                string popup = Beside(f, "curr_name_", "ASPxCallbackPanel_add_curr");
-                Callback(s, page, f, popup, "1", new Dictionary<string, string> {
+                string popup = Site.Beside(f, "curr_name_", "ASPxCallbackPanel_add_curr");
+                s.Callback(page, f, popup, "1", new Dictionary<string, string> {
                     ["curr_name_"] = "عملة " + tag, ["curr_price_date_"] = DateTime.Today.ToString("yyyy-MM-dd"), ["curr_price_value"] = "2.5" });
                 Assert.Equal(2.5m, Site.Scalar($"select curr_price from tr_p_temps where bill_id=-2 and cus_id={a}"));
                 // save
-                Callback(s, page, f, panel, "1", new Dictionary<string, string> { ["remarks"] = "قيد " + tag });
+                s.Callback(page, f, panel, "1", new Dictionary<string, string> { ["remarks"] = "قيد " + tag });
                 Assert.Equal(1, Site.Scalar($"select \"in\" from transactions where bill_id=-2 and cus_id={a}"));
                 Assert.Equal(-1, Site.Scalar($"select \"in\" from transactions where bill_id=-2 and cus_id={b}"));
                 Assert.Equal(0L, Site.Scalar("select count(*) from transactions where bill_id=-2 and out=7"));
@@ -113,19 +60,19 @@ namespace Tests
             Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('رأس مال {tag}',211,get_acc_no(211,1),1)");
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_open_tr.aspx";
-                var f = Inputs(s.Get(page));
-                f[Name(f, "hf")] = "{\"cbVal\":\"رأس مال " + tag + "\"}";
-                Callback(s, page, f, Beside(f, "hf", "ASPxCallbackPanel1"), "1",
+                var f = Site.Inputs(s.Get(page));
+                f[Site.Name(f, "hf")] = "{\"cbVal\":\"رأس مال " + tag + "\"}";
+                s.Callback(page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1",
                     new Dictionary<string, string> { ["acc_name"] = a, ["amount"] = "250" });
                 Assert.Equal(250m, Site.Scalar($"select out from transactions where bill_id=-1 and cus_id={a}"));
                 // reopened from the account statement: its first row is the opening line
                 const string st = "/pages/report_customer_details.aspx";
-                var l = Inputs(s.Get(st));
-                string grid = Owner(l, "ASPxGridView1");
+                var l = Site.Inputs(s.Get(st));
+                string grid = Site.Owner(l, "ASPxGridView1");
                 l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
-                string answer = Callback(s, st, l, grid, "CUSTOM|1", new Dictionary<string, string> { ["inp_cus_name_"] = a });
+                string answer = s.Callback(st, l, grid, "CUSTOM|1", new Dictionary<string, string> { ["inp_cus_name_"] = a });
                 Assert.Contains("\"redirect\":\"/pages/add_open_tr.aspx\"", answer);
                 Assert.Matches("name=\"[^\"]*amount\"[^>]*value=\"250\"", s.Get(page));
             }
@@ -138,14 +85,14 @@ namespace Tests
             string a = Account("عميل " + tag);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_doc.aspx?t=5&id=0";
-                var f = Inputs(s.Get(page));
-                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"),
+                var f = Site.Inputs(s.Get(page));
+                string answer = s.Callback(page, f, Site.Owner(f, "ASPxGridView1"),
                     $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":40}},{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":60}}]}}");
                 Assert.Equal(100m, Site.Scalar($"select sum(out) from tr_p_temps where bill_id=-3 and cus_id={a}"));
                 Assert.Contains("labelSum\\\"\\u003e100 ", answer);
-                answer = Callback(s, page, f, Beside(f, "hf", "ASPxCallbackPanel1"), "1");
+                answer = s.Callback(page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1");
                 Assert.Contains("/pages/contact_us.aspx", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from transactions where cus_id={a}"));
             }

@@ -12,65 +12,19 @@ namespace Tests
     // add_cash_account, through the started program as the seeded admin.
     public class PopupTests
     {
-        static Dictionary<string, string> Inputs(string html)
-        {
-            var d = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
-            {
-                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
-                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
-                if (Regex.IsMatch(m.Value, "type=\"(radio|checkbox)\"") && !m.Value.Contains("checked")) continue;
-                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
-                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
-            }
-            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
-            {
-                var v = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
-                d[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = System.Net.WebUtility.HtmlDecode(v.Groups[1].Value + v.Groups[2].Value);
-            }
-            return d;
-        }
-
-        static string Name(Dictionary<string, string> f, string id) => f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
-        // UniqueID of a control that posts nothing itself (a callback panel, a grid), beside a posted one.
-        static string Beside(Dictionary<string, string> f, string posted, string id)
-        {
-            string n = Name(f, posted);
-            return n.Substring(0, n.Length - posted.Length) + id;
-        }
-
-        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
-        {
-            var post = new Dictionary<string, string>(f);
-            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
-            post["__CALLBACKID"] = target;
-            post["__CALLBACKPARAM"] = param;
-            return s.Post(path, post);
-        }
-
-        static void Login(Site s)
-        {
-            var f = Inputs(s.Get("/Account/Login.aspx"));
-            f[Name(f, "tbUserName")] = "admin";
-            f[Name(f, "tbPassword")] = "admin";
-            f["ctl00$MainContent$btnLogin"] = "";
-            s.Post("/Account/Login.aspx", f);
-        }
-
         [Fact]
         public void Account_added_from_popup_is_taken_by_the_daily_entry()
         {
             string tag = Guid.NewGuid().ToString("N").Substring(0, 8), name = "حساب " + tag;
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_daily.aspx?id=0";
                 string html = s.Get(page);
-                var f = Inputs(html);
-                string panel = Beside(f, "h_comp_id", "ASPxCallbackPanel1");
+                var f = Site.Inputs(html);
+                string panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
                 // an unknown account typed on a line opens the pop-up, whose parent list holds the customers' node
-                Assert.Contains("\"cp_add_account\":\"" + name + "\"", Callback(s, page, f, panel, name));
+                Assert.Contains("\"cp_add_account\":\"" + name + "\"", s.Callback(page, f, panel, name));
                 Assert.Matches(new Regex("acc_parent_add\"[^>]*>((?!</select>).)*<option value=\"123\"", RegexOptions.Singleline), html);
                 // its add button calls the page method
                 string json = "{\"item_name_\":\"" + name + "\",\"item_type_\":\"123\"}";
@@ -79,12 +33,12 @@ namespace Tests
                 string id = Site.Scalar($"select id from customers where name='{name}' and acc_p_id=123 and acc_no>123000").ToString();
                 Assert.Equal("{\"d\":[\"" + id + "\",\"" + name + "\"]}", answer);
                 // the form now knows the account and takes it on a line
-                Assert.DoesNotContain("cp_add_account", Callback(s, page, f, panel, name));
-                Callback(s, page, f, Beside(f, "h_comp_id", "ASPxFormLayout1$ASPxGridView1"),
+                Assert.DoesNotContain("cp_add_account", s.Callback(page, f, panel, name));
+                s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxFormLayout1$ASPxGridView1"),
                     $"BATCH|{{\"insert\":[{{\"cus_name\":\"{id}\",\"curr_name\":0,\"cr_amount\":5}}]}}");
                 Assert.Equal(1L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id={id}"));
                 // the pop-up's own callback adds too and tells the form (AccountAdded)
-                Assert.Contains("\"cp_account_added\":\"" + name + " 2\"", Callback(s, page, f, Beside(f, "acc_name_add", "ASPxCallbackPanel2"), "1",
+                Assert.Contains("\"cp_account_added\":\"" + name + " 2\"", s.Callback(page, f, Site.Beside(f, "acc_name_add", "ASPxCallbackPanel2"), "1",
                     new Dictionary<string, string> { ["acc_name_add"] = name + " 2", ["acc_parent_add"] = "123" }));
                 Assert.Equal(1L, Site.Scalar($"select count(*) from customers where name='{name} 2' and acc_p_id=123"));
             }
@@ -97,18 +51,18 @@ namespace Tests
             string a = Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('عميل {tag}',123,get_acc_no(123,1),1) returning id").ToString();
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_doc.aspx?t=5&id=0";
-                var f = Inputs(s.Get(page));
-                Callback(s, page, f, Beside(f, "h_comp_id", "ASPxFormLayout1$ASPxGridView1"),
+                var f = Site.Inputs(s.Get(page));
+                s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxFormLayout1$ASPxGridView1"),
                     $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":0,\"amount\":40}}]}}");
                 // typed into the pop-up and added: a cash fund, listed and chosen there
-                string answer = Callback(s, page, f, Beside(f, "account_money", "ASPxCallbackPanel_add_cash"), "add",
+                string answer = s.Callback(page, f, Site.Beside(f, "account_money", "ASPxCallbackPanel_add_cash"), "add",
                     new Dictionary<string, string> { ["account_money"] = fund });
                 string id = Site.Scalar($"select id from customers where name='{fund}' and acc_p_id=121").ToString();
                 Assert.Matches("value=\\\\\"" + fund + "\\\\\" checked", answer);
                 // picked: the form's fund, and the voucher's lines are paid from it
-                Callback(s, page, f, Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "3",
+                s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "3",
                     new Dictionary<string, string> { ["fund_name"] = fund, ["hf"] = "{\"cbVal\":\"" + fund + "\"}" });
                 Assert.Equal(int.Parse(id), Site.Scalar($"select cash_id from tr_p_temps where bill_id=-3 and cus_id={a}"));
             }

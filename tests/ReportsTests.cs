@@ -10,35 +10,12 @@ namespace Tests
     // through the started program as the seeded admin, on rows the tests write.
     public class ReportsTests
     {
-        static Dictionary<string, string> Inputs(string html)
-        {
-            var d = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
-            {
-                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
-                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
-                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
-                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
-            }
-            return d;
-        }
-
         static string Key(Dictionary<string, string> f, string id) => f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
-        static void Login(Site s)
-        {
-            var f = Inputs(s.Get("/Account/Login.aspx"));
-            f[Key(f, "tbUserName")] = "admin";
-            f[Key(f, "tbPassword")] = "admin";
-            string user = Key(f, "tbUserName");
-            f["__EVENTTARGET"] = user.Substring(0, user.LastIndexOf('$') + 1) + "btnLogin";
-            s.Post("/Account/Login.aspx", f);
-        }
 
         // The page posted back with its date editors set ("%" leaves one out).
         static string Dated(Site s, string page, string from, string to)
         {
-            var f = Inputs(s.Get(page));
+            var f = Site.Inputs(s.Get(page));
             foreach (var k in f.Keys.ToList())
             {
                 if (k.EndsWith("$f_date_")) f[k] = from;
@@ -77,7 +54,7 @@ namespace Tests
             Line(p + 2, customer, 1, 200, d + "04"); Line(p + 2, sales, -1, 200, d + "04");
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 string tb = Dated(s, "/pages/report_trail_balance.aspx", from, to);
                 Assert.Equal(5, Rows(tb));
                 Assert.Contains(">250 <", Row(tb, "الصندوق"));
@@ -100,7 +77,7 @@ namespace Tests
 
         static string Callback(Site s, string page, string param, int focus = -1)
         {
-            var f = Inputs(s.Get(page));
+            var f = Site.Inputs(s.Get(page));
             string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
             f[grid] = "{\"f\":" + focus + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
             f["__CALLBACKID"] = grid;
@@ -127,7 +104,7 @@ namespace Tests
             Line(p, cus, 1, 40, date); Line(p, sup, -1, 40, date);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 string R(string q) => "/pages/report_other_template.aspx?id=" + q + "&name=" + Uri.EscapeDataString("تقرير " + tag);
                 foreach (var q in new[] { "1", "3", "4", "6&t=1", "6&t=2", "9&t=1", "9&t=2", "10", "11", "12", "14", "15", "16" })
                 {
@@ -146,7 +123,7 @@ namespace Tests
                 // the PDF item exports the rows shown; an empty range exports fewer
                 string pdf = Callback(s, R("11"), "TOOLBAR|ExportToPDF");
                 Assert.StartsWith("%PDF", pdf);
-                var f = Inputs(s.Get(R("11")));
+                var f = Site.Inputs(s.Get(R("11")));
                 string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
                 f[f.Keys.First(k => k.EndsWith("$f_date_"))] = "1900-01-01";
                 f[f.Keys.First(k => k.EndsWith("$t_date"))] = "1900-01-02";

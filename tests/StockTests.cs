@@ -10,45 +10,9 @@ namespace Tests
     // the started program as the seeded admin.
     public class StockTests
     {
-        static Dictionary<string, string> Inputs(string html)
-        {
-            var d = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*>"))
-            {
-                var n = Regex.Match(m.Value, "name=\"([^\"]+)\"");
-                if (!n.Success || Regex.IsMatch(m.Value, "type=\"(submit|button|image)\"")) continue;
-                var v = Regex.Match(m.Value, "value=\"([^\"]*)\"");
-                d[System.Net.WebUtility.HtmlDecode(n.Groups[1].Value)] = v.Success ? System.Net.WebUtility.HtmlDecode(v.Groups[1].Value) : "";
-            }
-            return d;
-        }
-
-        static string Name(Dictionary<string, string> f, string id) =>
-            f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
-        // UniqueID of a control from the posted names of the controls it holds (or the one it is).
-        static string Owner(Dictionary<string, string> f, string id) =>
-            f.Keys.Where(k => k.EndsWith("$" + id) || k.Contains("$" + id + "$"))
-                  .Select(k => k.Substring(0, k.IndexOf("$" + id) + id.Length + 1)).First();
-
         // A client callback; the answer's JSON envelope is returned decoded (Arabic text readable).
-        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null)
-        {
-            var post = new Dictionary<string, string>(f);
-            if (set != null) foreach (var kv in set) post[Name(f, kv.Key)] = kv.Value;
-            post["__CALLBACKID"] = target;
-            post["__CALLBACKPARAM"] = param;
-            return Regex.Unescape(s.Post(path, post));
-        }
-
-        static void Login(Site s)
-        {
-            var f = Inputs(s.Get("/Account/Login.aspx"));
-            f[Name(f, "tbUserName")] = "admin";
-            f[Name(f, "tbPassword")] = "admin";
-            f["__EVENTTARGET"] = Name(f, "tbUserName").Replace("tbUserName", "btnLogin");
-            s.Post("/Account/Login.aspx", f);
-        }
+        static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null) =>
+            Regex.Unescape(s.Callback(path, f, target, param, set));
 
         [Fact]
         public void Store_added_through_the_stores_grid()
@@ -56,10 +20,10 @@ namespace Tests
             string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_stock.aspx";
-                var f = Inputs(s.Get(page));
-                string answer = Callback(s, page, f, Owner(f, "ASPxGridView1"),
+                var f = Site.Inputs(s.Get(page));
+                string answer = Callback(s, page, f, Site.Owner(f, "ASPxGridView1"),
                     "INSERT|{\"name\":\"مخزن " + tag + "\",\"address\":\"شارع 1\",\"gsm\":\"0500\",\"p_br_id2\":1}");
                 Assert.Equal(1, Site.Scalar($"select is_active from branches where name='مخزن {tag}' and comp_id=1"));
                 Assert.Contains("مخزن " + tag, answer);
@@ -74,12 +38,12 @@ namespace Tests
             Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,to_br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2) values({id},3,1,1,1,1,1,1,0,current_date,0,{no})");
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/report_move.aspx";
                 string html = s.Get(page);
                 Assert.Contains(no.ToString(), html);
-                var f = Inputs(html);
-                Callback(s, page, f, Owner(f, "ASPxGridView1"), "DELETE|" + id + "|3");
+                var f = Site.Inputs(html);
+                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "DELETE|" + id + "|3");
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bills where id={id}"));
             }
         }
@@ -87,7 +51,7 @@ namespace Tests
         // A form's posted fields: inputs and the selected option of each select.
         static Dictionary<string, string> Form(string html)
         {
-            var f = Inputs(html);
+            var f = Site.Inputs(html);
             foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
             {
                 var o = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
@@ -99,7 +63,7 @@ namespace Tests
         // The callback panel's UniqueID (it renders no input of its own): beside the hidden field hf.
         static string Panel(Dictionary<string, string> f)
         {
-            string hf = Name(f, "hf");
+            string hf = Site.Name(f, "hf");
             return hf.Substring(0, hf.LastIndexOf('$') + 1) + "ASPxCallbackPanel1";
         }
 
@@ -128,11 +92,11 @@ namespace Tests
             int item = NewItem("صنف " + tag, 0);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_adj.aspx";
                 var f = Form(s.Get(page));
-                f[Name(f, "ASPxRadioButtonList2")] = "2";
-                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 10) + "]}");
+                f[Site.Name(f, "ASPxRadioButtonList2")] = "2";
+                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 10) + "]}");
                 Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "adj " + tag }));
                 Assert.Equal(10m, Site.Scalar($"select sum(t.qty) from bills b join bill_transactions t on t.bill_id=b.id where b.tr_type=4 and b.adj_id=2 and b.remarks='adj {tag}' and t.item_id={item}"));
 
@@ -141,8 +105,8 @@ namespace Tests
                 var row = Regex.Match(html, "<tr[^>]*data-visible-index=\"(\\d+)\" data-key=\"" + item + "\\|1\">(.*?)</tr>", RegexOptions.Singleline);
                 Assert.True(row.Success);
                 Assert.Matches("<td>10 </td>", row.Groups[2].Value);
-                f = Inputs(html);
-                string grid = Owner(f, "ASPxGridView1");
+                f = Site.Inputs(html);
+                string grid = Site.Owner(f, "ASPxGridView1");
                 f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
                 Assert.Contains("report_items_details.aspx", Callback(s, report, f, grid, "CUSTOM|1"));
                 Assert.Contains("تسوية مخزنية", s.Get("/pages/report_items_details.aspx"));
@@ -156,10 +120,10 @@ namespace Tests
             int item = NewItem("صنف " + tag, 10);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 const string page = "/pages/add_inv.aspx";
                 var f = Form(s.Get(page));
-                Callback(s, page, f, Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 7) + "]}");
+                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 7) + "]}");
                 Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "inv " + tag }));
                 object inv = Site.Scalar($"select b.id from bills2 b join bill_transactions2 t on t.bill_id=b.id where b.tr_type=7 and b.remarks='inv {tag}' and t.item_id={item} and t.qty=7");
                 Assert.NotNull(inv);
@@ -168,8 +132,8 @@ namespace Tests
                 string html = s.Get(list);
                 var row = Regex.Match(html, "data-visible-index=\"(\\d+)\" data-key=\"" + inv + "\\|7\"");
                 Assert.True(row.Success);
-                f = Inputs(html);
-                string grid = Owner(f, "ASPxGridView1");
+                f = Site.Inputs(html);
+                string grid = Site.Owner(f, "ASPxGridView1");
                 f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
                 Assert.Contains("print_inv.aspx", Callback(s, list, f, grid, "TOOLBAR|Print"));
                 s.Get("/pages/print_inv.aspx");
@@ -177,8 +141,8 @@ namespace Tests
 
                 const string check = "/pages/add_inv_check.aspx";
                 f = Form(s.Get(check));
-                f[Name(f, "f_bill_no")] = inv.ToString();
-                f[Name(f, "t_bill_no")] = inv.ToString();
+                f[Site.Name(f, "f_bill_no")] = inv.ToString();
+                f[Site.Name(f, "t_bill_no")] = inv.ToString();
                 string answer = Callback(s, check, f, Panel(f), "5");
                 Assert.Contains("print_inv_check.aspx", answer);
                 Assert.Matches("data-key=\"" + item + "\\|\">\\s*<td>صنف " + tag + "</td><td>حبة</td><td>7 </td><td>10 </td><td>\\(3", answer);
@@ -198,10 +162,10 @@ namespace Tests
             int item = NewItem("صنف " + tag, 10);
             using (var s = new Site())
             {
-                Login(s);
+                s.LogIn();
                 var f = Form(s.Get(page));
                 System.Threading.Thread.Sleep(1500); // the page works out the store's balances on a thread
-                string grid = Owner(f, "ASPxGridView1");
+                string grid = Site.Owner(f, "ASPxGridView1");
                 Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(item, 11)));
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(item, 4) + "]}");
                 Assert.Equal(4m, Site.Scalar($"select sum(qty) from items_temp where item_id={item}"));
