@@ -23,29 +23,9 @@ internal static class account_tree_sql
         return x;
     }
 
-
-    public static DataTable query(string conn_string, string sql, params NpgsqlParameter[] ps)
-    {
-        using (var conn = new NpgsqlConnection(conn_string))
-        using (var cmd = new NpgsqlCommand(sql, conn))
-        {
-            conn.Open();
-            cmd.Parameters.AddRange(ps);
-            var dt = new DataTable();
-            using (var r = cmd.ExecuteReader()) dt.Load(r);
-            return dt;
-        }
-    }
-
     static int exec(string conn_string, string sql, params NpgsqlParameter[] ps)
     {
-        using (var conn = new NpgsqlConnection(conn_string))
-        using (var cmd = new NpgsqlCommand(sql, conn))
-        {
-            conn.Open();
-            cmd.Parameters.AddRange(ps);
-            return cmd.ExecuteNonQuery();
-        }
+        return trs_sql.exec(conn_string, new[] { sql }, ps);
     }
 
     static string tree(bool cc) { return cc ? "cc_account_tree" : "account_tree"; }
@@ -61,14 +41,14 @@ internal static class account_tree_sql
         var c = big("c", comp_id); var p = big("p", parent);
         if (Convert.ToString(acc_type) == "0")
         {
-            if (query(conn_string, "select 1 from " + tree(cc) + " where name=@n" + comp_cond(cc), txt("n", n), big("c", comp_id)).Rows.Count > 0)
+            if (trs_sql.query(conn_string, "select 1 from " + tree(cc) + " where name=@n" + comp_cond(cc), txt("n", n), big("c", comp_id)).Rows.Count > 0)
                 return "الحساب موجود";
             exec(conn_string, "insert into " + tree(cc) + "(id,name,parent_id" + (cc ? ",comp_id" : "") + ") select COALESCE(max(id),COALESCE(@p,0)*10)+1,@n,@p"
                 + (cc ? ",@c" : "") + " from " + tree(cc) + " where parent_id is not distinct from @p", txt("n", n), p, c);
             return "";
         }
         if (p.Value == DBNull.Value) return "الحساب الرئيسي مطلوب";
-        if (query(conn_string, "select 1 from " + accounts(cc) + " where name=@n and comp_id=@c", txt("n", n), big("c", comp_id)).Rows.Count > 0)
+        if (trs_sql.query(conn_string, "select 1 from " + accounts(cc) + " where name=@n and comp_id=@c", txt("n", n), big("c", comp_id)).Rows.Count > 0)
             return "الحساب موجود";
         if (cc)
             exec(conn_string, "insert into cc_customers(name,acc_p_id,comp_id,gsm,email,address) values(@n,@p,@c,@g,@e,@a)",
@@ -109,7 +89,7 @@ and not exists(select 1 from bills b where b.cus_id=a.id and b.comp_id=a.comp_id
     // Tree-view children of a node ("" = the roots): name = id, text = name.
     public static DataTable children(string conn_string, bool cc, object comp_id, string node)
     {
-        return query(conn_string, "select a.id::text id,a.name,exists(select 1 from " + tree(cc) + " b where b.parent_id=a.id) has_children from "
+        return trs_sql.query(conn_string, "select a.id::text id,a.name,exists(select 1 from " + tree(cc) + " b where b.parent_id=a.id) has_children from "
             + tree(cc) + " a where a.parent_id is not distinct from @p" + comp_cond(cc) + " order by a.id::text",
             big("p", node), big("c", comp_id));
     }
@@ -117,23 +97,23 @@ and not exists(select 1 from bills b where b.cus_id=a.id and b.comp_id=a.comp_id
     // The whole chart for printing: code, name, parent.
     public static DataTable chart(string conn_string, bool cc, object comp_id)
     {
-        return query(conn_string, "select id::text \"رقم الحساب\",name \"إسم الحساب\",(select b.name from " + tree(cc) + " b where b.id=a.parent_id) \"الحساب الرئيسي\" from "
+        return trs_sql.query(conn_string, "select id::text \"رقم الحساب\",name \"إسم الحساب\",(select b.name from " + tree(cc) + " b where b.id=a.parent_id) \"الحساب الرئيسي\" from "
             + tree(cc) + " a where true" + comp_cond(cc) + " union all select " + (cc ? "id" : "acc_no") + "::text,name,(select b.name from " + tree(cc)
             + " b where b.id=a.acc_p_id) from " + accounts(cc) + " a where comp_id=@c order by 1", big("c", comp_id));
     }
 
     public static string node_id(string conn_string, bool cc, object comp_id, string name)
     {
-        DataTable dt = query(conn_string, "select id::text from " + tree(cc) + " where name=@n" + comp_cond(cc) + " order by id limit 1",
+        DataTable dt = trs_sql.query(conn_string, "select id::text from " + tree(cc) + " where name=@n" + comp_cond(cc) + " order by id limit 1",
             txt("n", name), big("c", comp_id));
         if (dt.Rows.Count > 0) return dt.Rows[0][0].ToString();
-        dt = query(conn_string, "select acc_p_id::text from " + accounts(cc) + " where name=@n and comp_id=@c limit 1", txt("n", name), big("c", comp_id));
+        dt = trs_sql.query(conn_string, "select acc_p_id::text from " + accounts(cc) + " where name=@n and comp_id=@c limit 1", txt("n", name), big("c", comp_id));
         return dt.Rows.Count > 0 ? dt.Rows[0][0].ToString() : null;
     }
 
     public static DataTable search(string conn_string, bool cc, object comp_id, string filter, int begin, int end)
     {
-        return query(conn_string, "select id acc_id,name acc_name,(select b.name from " + tree(cc) + " b where b.id=a.acc_p_id) acc_parent from "
+        return trs_sql.query(conn_string, "select id acc_id,name acc_name,(select b.name from " + tree(cc) + " b where b.id=a.acc_p_id) acc_parent from "
             + accounts(cc) + " a where a.comp_id=@c and a.name ilike '%'||@f||'%' order by a.name offset @o limit @l",
             big("c", comp_id), txt("f", filter), new NpgsqlParameter("o", Math.Max(begin, 0)), new NpgsqlParameter("l", Math.Max(end - begin + 1, 1)));
     }

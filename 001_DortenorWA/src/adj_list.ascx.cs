@@ -1,88 +1,15 @@
-using System;
-using System.Web.UI.WebControls;
-using DevExpress.Web;
-using dortenor;
-
 // List of stock adjustments (bills tr_type 4): new, edit, delete, print, export.
-public class userControls_adj_list : ControlBase
+public class userControls_adj_list : stock_doc_list
 {
-    protected DevExpress.Web.Bootstrap.BootstrapGridView ASPxGridView1;
-    protected ASPxGridViewExporter Exporter;
-    protected SqlDataSource SqlDataSource1;
-
-    protected void Page_Load(object sender, EventArgs e)
-    {
-        reset_sessions_info();
-        VerifyPermission(7);
-        if (!IsPostBack)
-        {
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("New") as GridToolbarItem).ClientVisible = pageAdd;
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("Edit") as GridToolbarItem).ClientVisible = pageEdit;
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("Delete") as GridToolbarItem).ClientVisible = pageDelete;
-            ASPxGridView1.DataBind();
-            Page.Title = "تسوية مخزنية";
-        }
-    }
-
-    protected void Page_Init(object sender, EventArgs e)
-    {
-        GridViewFeaturesHelper.SetupGlobalGridViewBehavior(ASPxGridView1, "", true);
-    }
-
-    private string focused_id()
-    {
-        return ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, new string[] { "id" }).ToString();
-    }
-
-    protected void Grid_ToolbarItemClick(object source, ASPxGridToolbarItemClickEventArgs e)
-    {
-        string title = "التسويات المخزنية";
-        switch (e.Item.Name)
-        {
-            case "ExportToPDF":
-                new DB.fun().export_pdf(this, ASPxGridView1, title);
-                break;
-            case "ExportToXLS":
-                new DB.fun().export_xls(ASPxGridView1, title);
-                break;
-            case "ExportToXLSX":
-                new DB.fun().export_xlsx(ASPxGridView1, title);
-                break;
-            case "New":
-                Session["adj_tr_id"] = "";
-                Response.Redirect("add_adj.aspx?id=0");
-                break;
-            case "Edit":
-                Session["adj_tr_id"] = focused_id();
-                Response.Redirect("add_adj.aspx");
-                break;
-            case "Print":
-                Session["adj_tr_id"] = focused_id();
-                Session["tr_type"] = 4;
-                ASPxGridView1.JSProperties["cp_redirect"] = true;
-                ASPxGridView1.JSProperties["cp_redirect_url"] = "print_adj.aspx";
-                break;
-        }
-    }
-
-    protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
-    {
-        if (e.Parameters == "1")
-        {
-            Session["adj_tr_id"] = focused_id();
-            ASPxWebControl.RedirectOnCallback("add_adj.aspx");
-        }
-    }
-
-    protected void ASPxGridView1_CustomColumnDisplayText(object sender, ASPxGridViewColumnDisplayTextEventArgs e)
-    {
-        if (e.Column.FieldName == "amount_")
-            e.DisplayText = format_number(e.Value);
-    }
-
-    protected void ASPxGridView1_RowDeleting(object sender, DevExpress.Web.Data.ASPxDataDeletingEventArgs e)
-    {
-        stock_docs.delete_doc(define_db(), "bills", "bill_transactions", e.Keys["id"], new[] { 4 }, Session["comp_id"], Session["user_id"]);
-        e.Cancel = true;
-    }
+    protected override int page_id { get { return 7; } }
+    protected override string title { get { return "تسوية مخزنية"; } }
+    protected override string list_title { get { return "التسويات المخزنية"; } }
+    protected override string session_key { get { return "adj_tr_id"; } }
+    protected override string edit_page { get { return "add_adj.aspx"; } }
+    protected override string print_page { get { return "print_adj.aspx"; } }
+    protected override int tr_type { get { return 4; } }
+    protected override string amount_field { get { return "amount_"; } }
+    protected override string bills { get { return "bills"; } }
+    protected override string lines { get { return "bill_transactions"; } }
+    protected override int[] tr_types { get { return new[] { 4 }; } }
 }

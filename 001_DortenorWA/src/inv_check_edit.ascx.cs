@@ -88,7 +88,7 @@ public class userControls_inv_check_edit : dortenor.ControlBase
     void bind_gv(bool bind)
     {
         ASPxGridView1.DataSource = Session["p_table"] != null && integer(br_name.Value) is int br
-            ? account_tree_sql.query(conn(), "select * from " + table() + " where br_id=@br order by item_name,e_date", trs_sql.p("br", br))
+            ? trs_sql.query(conn(), "select * from " + table() + " where br_id=@br order by item_name,e_date", trs_sql.p("br", br))
             : null;
         if (bind) ASPxGridView1.DataBind();
     }

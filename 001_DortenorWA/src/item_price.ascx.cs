@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 using DevExpress.Web;
 using DevExpress.Web.Data;
-using Npgsql;
 using dortenor;
 
 /// <summary>
@@ -140,23 +140,8 @@ public partial class userControls_item_price : ControlBase
     {
         try
         {
-            using (var conn = new NpgsqlConnection(define_db().conn_string))
-            {
-                conn.Open();
-                using (var tr = conn.BeginTransaction())
-                {
-                    int count = 0;
-                    foreach (string sql in sqls)
-                        using (var cmd = new NpgsqlCommand(sql, conn, tr))
-                        {
-                            foreach (var a in args)
-                                cmd.Parameters.AddWithValue(a.Key, a.Value == null || a.Value.ToString() == "" ? DBNull.Value : a.Value);
-                            count += cmd.ExecuteNonQuery();
-                        }
-                    tr.Commit();
-                    return count;
-                }
-            }
+            return trs_sql.exec(define_db().conn_string, sqls,
+                args.Select(a => trs_sql.p(a.Key, a.Value == null || a.Value.ToString() == "" ? null : a.Value)).ToArray());
         }
         catch (Exception ex)
         {

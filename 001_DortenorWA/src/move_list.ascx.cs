@@ -1,88 +1,15 @@
-using System;
-using System.Web.UI.WebControls;
-using DevExpress.Web;
-using dortenor;
-
 // List of stock transfers between stores (bills tr_type 3/31): new, edit, delete, print, export.
-public class userControls_move_list : ControlBase
+public class userControls_move_list : stock_doc_list
 {
-    protected DevExpress.Web.Bootstrap.BootstrapGridView ASPxGridView1;
-    protected ASPxGridViewExporter Exporter;
-    protected SqlDataSource SqlDataSource1;
-
-    protected void Page_Load(object sender, EventArgs e)
-    {
-        reset_sessions_info();
-        VerifyPermission(6);
-        if (!IsPostBack)
-        {
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("New") as GridToolbarItem).ClientVisible = pageAdd;
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("Edit") as GridToolbarItem).ClientVisible = pageEdit;
-            (ASPxGridView1.Toolbars.FindByName("toolbar").Items.FindByName("Delete") as GridToolbarItem).ClientVisible = pageDelete;
-            ASPxGridView1.DataBind();
-            Page.Title = "تحويل مخزني";
-        }
-    }
-
-    protected void Page_Init(object sender, EventArgs e)
-    {
-        GridViewFeaturesHelper.SetupGlobalGridViewBehavior(ASPxGridView1, "", true);
-    }
-
-    private string focused_id()
-    {
-        return ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, new string[] { "id" }).ToString();
-    }
-
-    protected void Grid_ToolbarItemClick(object source, ASPxGridToolbarItemClickEventArgs e)
-    {
-        string title = "التحويلات المخزنية";
-        switch (e.Item.Name)
-        {
-            case "ExportToPDF":
-                new DB.fun().export_pdf(this, ASPxGridView1, title);
-                break;
-            case "ExportToXLS":
-                new DB.fun().export_xls(ASPxGridView1, title);
-                break;
-            case "ExportToXLSX":
-                new DB.fun().export_xlsx(ASPxGridView1, title);
-                break;
-            case "New":
-                Session["move_tr_id"] = "";
-                Response.Redirect("add_move.aspx?id=0");
-                break;
-            case "Edit":
-                Session["move_tr_id"] = focused_id();
-                Response.Redirect("add_move.aspx");
-                break;
-            case "Print":
-                Session["move_tr_id"] = focused_id();
-                Session["tr_type"] = 3;
-                ASPxGridView1.JSProperties["cp_redirect"] = true;
-                ASPxGridView1.JSProperties["cp_redirect_url"] = "print_move.aspx";
-                break;
-        }
-    }
-
-    protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
-    {
-        if (e.Parameters == "1")
-        {
-            Session["move_tr_id"] = focused_id();
-            ASPxWebControl.RedirectOnCallback("add_move.aspx");
-        }
-    }
-
-    protected void ASPxGridView1_CustomColumnDisplayText(object sender, ASPxGridViewColumnDisplayTextEventArgs e)
-    {
-        if (e.Column.FieldName == "amount")
-            e.DisplayText = format_number(e.Value);
-    }
-
-    protected void ASPxGridView1_RowDeleting(object sender, DevExpress.Web.Data.ASPxDataDeletingEventArgs e)
-    {
-        stock_docs.delete_doc(define_db(), "bills", "bill_transactions", e.Keys["id"], new[] { 3, 31 }, Session["comp_id"], Session["user_id"]);
-        e.Cancel = true;
-    }
+    protected override int page_id { get { return 6; } }
+    protected override string title { get { return "تحويل مخزني"; } }
+    protected override string list_title { get { return "التحويلات المخزنية"; } }
+    protected override string session_key { get { return "move_tr_id"; } }
+    protected override string edit_page { get { return "add_move.aspx"; } }
+    protected override string print_page { get { return "print_move.aspx"; } }
+    protected override int tr_type { get { return 3; } }
+    protected override string amount_field { get { return "amount"; } }
+    protected override string bills { get { return "bills"; } }
+    protected override string lines { get { return "bill_transactions"; } }
+    protected override int[] tr_types { get { return new[] { 3, 31 }; } }
 }

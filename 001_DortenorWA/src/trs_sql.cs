@@ -1,8 +1,9 @@
 using System;
+using System.Data;
 using Npgsql;
 
-// Parameterised SQL for the journal, opening-balance and exchange-rate controls: every statement of one
-// call runs in one transaction with the same parameters.
+// Parameterised SQL for the controls this work added: every statement of one exec runs in one
+// transaction with the same parameters.
 internal static class trs_sql
 {
     public static NpgsqlParameter p(string name, object value)
@@ -41,6 +42,19 @@ internal static class trs_sql
                 object o = cmd.ExecuteScalar();
                 return o == null || o is DBNull ? null : o.ToString();
             }
+        }
+    }
+
+    public static DataTable query(string conn_string, string sql, params NpgsqlParameter[] ps)
+    {
+        using (NpgsqlConnection conn = new NpgsqlConnection(conn_string))
+        using (NpgsqlCommand cmd = new NpgsqlCommand(sql, conn))
+        {
+            conn.Open();
+            cmd.Parameters.AddRange(ps);
+            DataTable dt = new DataTable();
+            using (NpgsqlDataReader r = cmd.ExecuteReader()) dt.Load(r);
+            return dt;
         }
     }
 }
