@@ -36,6 +36,8 @@ namespace Tests
                     $"{{\"cus_name\":\"{b}\",\"curr_name\":{cur},\"db_amount\":100}}]}}");
                 Assert.Equal(2L, Site.Scalar($"select count(*) from tr_p_temps where bill_id=-2 and cus_id in ({a},{b})"));
                 Assert.Equal(0m, Site.Scalar($"select COALESCE(sum(curr_price),0) from tr_p_temps where cus_id={a}"));
+                // saving asks for the missing rate
+                Assert.Contains("\"cp_add_curr\":\"عملة " + tag, s.Callback(page, f, panel, "1"));
                 // the rate pop-up: the currency has no rate for the date; after it, the line takes it
                 string popup = Site.Beside(f, "curr_name_", "ASPxCallbackPanel_add_curr");
                 s.Callback(page, f, popup, "1", new Dictionary<string, string> {
@@ -95,6 +97,10 @@ namespace Tests
                 answer = s.Callback(page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1");
                 Assert.Contains("/pages/contact_us.aspx", answer);
                 Assert.Equal(0L, Site.Scalar($"select count(*) from transactions where cus_id={a}"));
+                // a line in a currency with no rate: saving asks for the rate
+                var cur = Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}') returning id");
+                s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"amount\":20}}]}}");
+                Assert.Contains("\"cp_add_curr\":\"عملة " + tag, s.Callback(page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1"));
             }
         }
     }

@@ -228,7 +228,9 @@ namespace DevExpress.Web
         internal void RaiseCustomFiltering(object sender, ListEditCustomFilteringEventArgs e) => CustomFiltering?.Invoke(sender, e);
 
         ListEditItemCollection items;
-        public ListEditItemCollection Items => items ?? (items = CreateItems());
+        /// <summary>The grid of the column these settings belong to: its items are bound from the data source when read.</summary>
+        internal Func<Control> Owner;
+        public ListEditItemCollection Items { get { if (Owner?.Invoke() is Control o) EnsureItems(o); return items ?? (items = CreateItems()); } }
         protected virtual ListEditItemCollection CreateItems() => new ListEditItemCollection();
         public new ComboBoxClientSideEvents ClientSideEvents => (ComboBoxClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new ComboBoxClientSideEvents();

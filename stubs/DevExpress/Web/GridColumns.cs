@@ -120,7 +120,7 @@ namespace DevExpress.Web
     public class GridViewDataComboBoxColumn : BootstrapGridViewDataColumn
     {
         ComboBoxProperties properties;
-        public ComboBoxProperties PropertiesComboBox => properties ?? (properties = CreateComboProperties());
+        public ComboBoxProperties PropertiesComboBox { get { if (properties == null) { properties = CreateComboProperties(); properties.Owner = () => Grid; } return properties; } }
         protected virtual ComboBoxProperties CreateComboProperties() => new ComboBoxProperties();
         internal override EditPropertiesBase EditProperties => PropertiesComboBox;
         internal override Type ValueType => PropertiesComboBox.ValueType;
