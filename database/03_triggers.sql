@@ -1,5 +1,6 @@
--- Triggers the application relies on (PostgreSQL 15): tr_p_temps re-reads exchange rates from
--- currency_price; an update of bills.cost2/d_amount spreads them over the bill's lines.
+-- Triggers the application relies on (PostgreSQL 15): a new rate closes its currency's earlier open
+-- one; tr_p_temps re-reads exchange rates from currency_price; an update of bills.cost2/d_amount
+-- spreads them over the bill's lines.
 -- Re-applied by DB.fun.upgrade_db(): CREATE OR REPLACE FUNCTION / DROP TRIGGER IF EXISTS.
 SET client_min_messages = warning;
 
@@ -9,6 +10,16 @@ CREATE OR REPLACE FUNCTION curr_rate(p_curr_id integer, p_date date) RETURNS num
     COALESCE((SELECT price FROM currency_price WHERE curr_id = p_curr_id AND price > 0
                AND COALESCE(p_date, current_date) BETWEEN f_date AND COALESCE(t_date, COALESCE(p_date, current_date))
              ORDER BY f_date DESC, id DESC LIMIT 1), 0) END $$;
+
+-- a new rate closes its currency's earlier open-ended rate (t_date null) the day before its own f_date
+CREATE OR REPLACE FUNCTION currency_price_close() RETURNS trigger LANGUAGE plpgsql AS $$
+BEGIN
+  UPDATE currency_price SET t_date = NEW.f_date - 1
+   WHERE curr_id = NEW.curr_id AND t_date IS NULL AND f_date < NEW.f_date AND id <> NEW.id;
+  RETURN NULL;
+END $$;
+DROP TRIGGER IF EXISTS currency_price_close ON currency_price;
+CREATE TRIGGER currency_price_close AFTER INSERT ON currency_price FOR EACH ROW EXECUTE FUNCTION currency_price_close();
 
 -- voucher lines: rates follow currency_price unless edited by hand (curr_mod = 1)
 CREATE OR REPLACE FUNCTION tr_p_temps_rate() RETURNS trigger LANGUAGE plpgsql AS $$

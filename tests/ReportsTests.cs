@@ -36,9 +36,9 @@ namespace Tests
         static string Account(string name, int tree) =>
             Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',{tree},get_acc_no({tree},1),1) returning id").ToString();
 
-        static void Line(long p, string acc, int sign, int amount, string date) =>
-            Site.Scalar($@"insert into transactions(p_id,cus_id,out,""in"",curr_id,p_curr_id,bill_id,tr_type,date_,p_date,comp_id,user_id,r_user_id)
-                values({p},{acc},{amount},{sign},0,0,-2,-2,'{date}','{date}',1,1,1)");
+        static void Line(long p, string acc, int sign, int amount, string date, string curr = "0", string rate = "0") =>
+            Site.Scalar($@"insert into transactions(p_id,cus_id,out,""in"",curr_id,curr_price,p_curr_id,bill_id,tr_type,date_,p_date,comp_id,user_id,r_user_id)
+                values({p},{acc},{amount},{sign},{curr},{rate},0,-2,-2,'{date}','{date}',1,1,1)");
 
         [Fact]
         public void Trial_balance_income_statement_and_balance_sheet_from_journal_lines()
@@ -72,6 +72,28 @@ namespace Tests
                 Assert.Equal(2, sides.Length);
                 Assert.Equal(sides[0], sides[1]);
                 Assert.Equal(0, Rows(Dated(s, "/pages/report_balance_sheet.aspx", "%", "1900-01-01")));
+            }
+        }
+
+        [Fact]
+        public void Exchange_rate_differences_at_the_later_of_two_rates()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string acc = Account("فرق عملة " + tag, 123);
+            string cur = Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}') returning id").ToString();
+            string D(int days) => DateTime.Today.AddDays(days).ToString("yyyy-MM-dd");
+            long p = 700000000L + new Random().Next(99999999);
+            Line(p, acc, 1, 20, D(-2), cur, "3.75"); Line(p, "-3", -1, 75, D(-2));
+            using (var s = new Site())
+            {
+                s.LogIn();
+                // two open-ended rates through the entry form's rate pop-up: the later one closes the first
+                const string page = "/pages/add_daily.aspx?id=0";
+                var f = Site.Inputs(s.Get(page));
+                foreach (var r in new[] { new[] { D(-2), "3.75" }, new[] { D(-1), "4" } })
+                    s.Callback(page, f, Site.Beside(f, "curr_name_", "ASPxCallbackPanel_add_curr"), "1", new Dictionary<string, string> {
+                        ["curr_name_"] = "عملة " + tag, ["curr_price_date_"] = r[0], ["curr_price_value"] = r[1] });
+                Assert.Contains("(5.00)", Row(s.Get("/pages/report_other_template.aspx?id=5"), "فرق عملة " + tag));
             }
         }
 
