@@ -148,6 +148,12 @@ namespace Tests
                 Assert.Matches("data-key=\"" + item + "\\|\">\\s*<td>صنف " + tag + "</td><td>حبة</td><td>7 </td><td>10 </td><td>\\(3", answer);
                 s.Get("/pages/print_inv_check.aspx");
                 Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
+
+                // the difference posted as an adjustment, nothing is left to print: the page says so
+                Assert.Contains("cp_bill_succ", Callback(s, check, f, Panel(f), "1"));
+                answer = Callback(s, check, f, Panel(f), "5");
+                Assert.Contains("لا توجد فروقات للطباعة", answer);
+                Assert.DoesNotContain("print_inv_check.aspx", answer);
             }
         }
 

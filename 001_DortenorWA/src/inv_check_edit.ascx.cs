@@ -165,6 +165,13 @@ select @id,a.item_id,i.item_type_id,abs(a.diff_qty),abs(a.diff_qty),abs(a.diff_q
         {
             compare();
             if (Session["p_table"] == null) return;
+            // the print leaves out the rows without a difference and needs one row at least
+            if (trs_sql.scalar(conn(), "select count(*) from " + table() + " where br_id=@br and round(diff_qty,7)<>0",
+                trs_sql.p("br", integer(br_name.Value))) == "0")
+            {
+                error_label.Text = "لا توجد فروقات للطباعة";
+                return;
+            }
             Session["p_br_id"] = integer(br_name.Value).ToString();
             Session["p_date"] = date().ToString("yyyy-MM-dd");
             Session["p_f_bill_no"] = f_bill_no.Text;
