@@ -78,25 +78,32 @@ LANGUAGE sql STABLE AS $$
 
 -- Items by branch between two dates: f2/f7 in qty/value, f4/f9 out qty/value, f3 opening qty,
 -- f5 available qty, f6 average unit cost, f8 balance value, f10 base unit; _id branch name, f1 item name.
+-- Values from items_cost_calc (the item movement report): each row's change of the running value n_t,
+-- so that opening value + in value - out value = balance value.
 CREATE OR REPLACE FUNCTION get_items_det(p_comp_id integer, p_f_date text, p_t_date text)
 RETURNS TABLE (id integer, br_id integer, _id text, f1 text, f2 numeric, f3 numeric, f4 numeric, f5 numeric,
                f6 numeric, f7 numeric, f8 numeric, f9 numeric, f10 text)
 LANGUAGE sql STABLE AS $$
   WITH m AS (SELECT * FROM item_moves(p_comp_id) WHERE date_bound(p_t_date) IS NULL OR date_ <= date_bound(p_t_date)),
-  c AS (SELECT item_id, COALESCE(sum(qty * cost) / NULLIF(sum(qty), 0), 0) AS u_cost
-          FROM m WHERE qty > 0 AND tr_type IN (0, 2, 21, 211) GROUP BY item_id),
+  k AS (SELECT k.*, k.n_t - COALESCE(lag(k.n_t) OVER (PARTITION BY k.item_id, k.br_id ORDER BY k.rowid), 0) AS dv,
+               (date_bound(p_f_date) IS NULL OR k.date_ >= date_bound(p_f_date)) AS p
+          FROM items_cost_calc k WHERE date_bound(p_t_date) IS NULL OR k.date_ <= date_bound(p_t_date)),
+  c AS (SELECT k.item_id, k.br_id, (array_agg(k.n_u ORDER BY k.rowid DESC))[1] AS u_cost,
+               (array_agg(k.n_t ORDER BY k.rowid DESC))[1] AS vb,
+               sum(CASE WHEN k.p AND k.i_q > 0 THEN k.dv ELSE 0 END) AS vi,
+               sum(CASE WHEN k.p AND k.o_q > 0 THEN -k.dv ELSE 0 END) AS vo
+          FROM k GROUP BY k.item_id, k.br_id),
   s AS (SELECT m.item_id, m.br_id,
           sum(CASE WHEN date_bound(p_f_date) IS NOT NULL AND m.date_ < date_bound(p_f_date) THEN m.qty ELSE 0 END) AS q0,
           sum(CASE WHEN (date_bound(p_f_date) IS NULL OR m.date_ >= date_bound(p_f_date)) AND m.qty > 0 THEN m.qty ELSE 0 END) AS qi,
-          sum(CASE WHEN (date_bound(p_f_date) IS NULL OR m.date_ >= date_bound(p_f_date)) AND m.qty > 0 THEN m.qty * m.cost ELSE 0 END) AS vi,
           sum(CASE WHEN (date_bound(p_f_date) IS NULL OR m.date_ >= date_bound(p_f_date)) AND m.qty < 0 THEN -m.qty ELSE 0 END) AS qo
         FROM m GROUP BY m.item_id, m.br_id)
-  SELECT i.id, s.br_id, br.name, i.name, s.qi, s.q0, s.qo, s.q0 + s.qi - s.qo, COALESCE(c.u_cost, 0), s.vi,
-         (s.q0 + s.qi - s.qo) * COALESCE(c.u_cost, 0), s.qo * COALESCE(c.u_cost, 0), u.name
+  SELECT i.id, s.br_id, br.name, i.name, s.qi, s.q0, s.qo, s.q0 + s.qi - s.qo, COALESCE(c.u_cost, 0), COALESCE(c.vi, 0),
+         COALESCE(c.vb, 0), COALESCE(c.vo, 0), u.name
   FROM s JOIN items i ON i.id = s.item_id
   LEFT JOIN branches br ON br.id = s.br_id
   LEFT JOIN units u ON u.id = i.unit_id
-  LEFT JOIN c ON c.item_id = s.item_id
+  LEFT JOIN c ON c.item_id = s.item_id AND c.br_id = s.br_id
   ORDER BY br.name, i.name $$;
 
 -- the same by expiry date: f11 expiry date (text), f2 in, f4 out, f5 available

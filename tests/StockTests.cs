@@ -73,13 +73,16 @@ namespace Tests
         {
             int id = Convert.ToInt32(Site.Scalar($"insert into items(name,comp_id,is_active,item_type_id,unit_id) values('{name}',1,1,1,1) returning id"));
             Site.Scalar($"insert into unit_item(item_id,unit_id,u_val) values({id},1,1)");
-            if (qty > 0)
-            {
-                object bill = Site.Scalar("select coalesce(max(id),0)+1 from bills");
-                Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2,adj_id) values({bill},4,0,1,1,1,1,0,current_date,0,{bill},2)");
-                Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,u_val,unit_id,cost_price) values({bill},{id},{qty},{qty},1,1,5)");
-            }
+            if (qty > 0) Move(4, 1, "null", id, qty, 5);
             return id;
+        }
+
+        // A stock document of one line written directly: type tr_type from store br (to store to), an adjustment being an increase.
+        static void Move(int type, object br, string to, int item, int qty, int cost)
+        {
+            object bill = Site.Scalar("select coalesce(max(id),0)+1 from bills");
+            Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,to_br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2,adj_id) values({bill},{type},0,{br},{to},1,1,1,0,current_date,0,{bill},2)");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,u_val,unit_id,cost_price) values({bill},{item},{qty},{qty},1,1,{cost})");
         }
 
         static string Line(int item, int qty) =>
@@ -154,6 +157,28 @@ namespace Tests
                 answer = Callback(s, check, f, Panel(f), "5");
                 Assert.Contains("لا توجد فروقات للطباعة", answer);
                 Assert.DoesNotContain("print_inv_check.aspx", answer);
+            }
+        }
+
+        // Item balances are valued as the movement report runs them: a transfer comes in at the
+        // sending store's average cost, and per store in value - out value = balance value.
+        [Fact]
+        public void Item_balance_values_agree_with_the_movement_report()
+        {
+            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            int item = NewItem("صنف " + tag, 0);
+            object br = Site.Scalar($"insert into branches(name,is_active,comp_id) values('مخزن {tag}',1,1) returning id");
+            Move(2, br, "null", item, 10, 6);
+            Move(3, br, "1", item, 6, 5);
+            Move(2, br, "null", item, 4, 9);
+            using (var s = new Site())
+            {
+                s.LogIn();
+                string html = s.Get("/pages/report_items_balance.aspx");
+                // in qty, in value, out qty, out value, available, unit cost, balance value
+                string row = "data-key=\"" + item + "\\|{0}\">\\s*(<td>[^<]*</td>){{3}}";
+                Assert.Matches(string.Format(row, 1) + "<td>6 </td><td>36 </td><td>0 </td><td>0 </td><td>6 </td><td>6 </td><td>36 </td>", html);
+                Assert.Matches(string.Format(row, br) + "<td>14 </td><td>96 </td><td>6 </td><td>36 </td><td>8 </td><td>7.5</td><td>60 </td>", html);
             }
         }
 

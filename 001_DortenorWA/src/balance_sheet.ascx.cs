@@ -25,6 +25,7 @@ public partial class userControls_balance_sheet : dortenor.ControlBase
         if (!IsPostBack)
         {
             this.Page.Title = "الميزانية العمومية";
+            define_db().recreate_items_calc(); // the stock value is read from it
         }
         bind_gv();
     }

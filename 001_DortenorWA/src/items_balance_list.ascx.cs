@@ -3,7 +3,7 @@ using DevExpress.Web;
 using DevExpress.Web.Bootstrap;
 
 // Item balances per store between two dates (get_items_det): in, out, opening and available
-// quantities with their value. A row opens the item's movements (report_items_details.aspx).
+// quantities with their value (from items_cost_calc, rebuilt on opening). A row opens the item's movements (report_items_details.aspx).
 public partial class userControls_items_balance_list : dortenor.ControlBase
 {
     private ASPxDateEdit f_date_, t_date_;
@@ -17,7 +17,10 @@ public partial class userControls_items_balance_list : dortenor.ControlBase
         reset_sessions_info();
         VerifyPermission(2);
         if (!IsPostBack)
+        {
             Page.Title = "أرصدة الأصناف";
+            define_db().recreate_items_calc();
+        }
         bind_gv();
     }
 
