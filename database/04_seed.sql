@@ -61,6 +61,7 @@ INSERT INTO discount_type(id, name) VALUES (0, 'نسبة'), (1, 'مبلغ') ON C
 INSERT INTO tax_type(id, name) VALUES (0, 'بدون'), (1, 'مضافة'), (-1, 'مخصومة') ON CONFLICT DO NOTHING;
 INSERT INTO tax(id, name, tax_type_id, per, is_active, is_default) VALUES (0, 'بدون ضريبة', 0, 0, 1, 1) ON CONFLICT DO NOTHING;
 INSERT INTO units(id, name, code) VALUES (1, 'حبة', 'PCE') ON CONFLICT DO NOTHING;
+INSERT INTO item_type(id, name, comp_id) VALUES (1, 'عام', 1) ON CONFLICT DO NOTHING;
 
 -- serial counters past the seeded ids
 SELECT setval(pg_get_serial_sequence('companies', 'id'), max(id)) FROM companies HAVING max(id) > 0;
@@ -68,5 +69,6 @@ SELECT setval(pg_get_serial_sequence('branches', 'id'), max(id)) FROM branches H
 SELECT setval(pg_get_serial_sequence('currency', 'id'), max(id)) FROM currency HAVING max(id) > 0;
 SELECT setval(pg_get_serial_sequence('tax', 'id'), max(id)) FROM tax HAVING max(id) > 0;
 SELECT setval(pg_get_serial_sequence('units', 'id'), max(id)) FROM units HAVING max(id) > 0;
+SELECT setval(pg_get_serial_sequence('item_type', 'id'), max(id)) FROM item_type HAVING max(id) > 0;
 SELECT setval(pg_get_serial_sequence('roles', 'id'), max(id)) FROM roles HAVING max(id) > 0;
 SELECT setval(pg_get_serial_sequence('users', 'id'), max(id)) FROM users HAVING max(id) > 0;

@@ -42,11 +42,8 @@ namespace Tests
 
         static int Int(string sql) => Convert.ToInt32(Site.Scalar(sql));
 
-        static int ItemType()
-        {
-            Site.Scalar("insert into item_type(name,comp_id) select 'عام',1 where not exists (select 1 from item_type where comp_id=1)");
-            return Int("select min(id) from item_type where comp_id=1");
-        }
+        // the item group seeded with the database
+        static int ItemType() => Int("select min(id) from item_type where comp_id=1 and name='عام'");
 
         [Fact]
         public void Item_added_with_unit_and_price_is_listed()
@@ -146,6 +143,21 @@ namespace Tests
                 Assert.Contains("cpFailure", answer);
                 Assert.Equal(0, Int("select count(*) from items where name='" + a + " ج'"));
                 Assert.Equal("qty", Site.Scalar("select error from excel_log where f1='" + a + " ج'"));
+            }
+        }
+
+        // A fresh database offers its seeded item group to the bill's add-item pop-up, whose page method adds to it.
+        [Fact]
+        public void Seeded_item_group_offered_by_the_add_item_popup()
+        {
+            using (var s = LoggedIn())
+            {
+                string name = "مجموعة " + Guid.NewGuid().ToString("N").Substring(0, 6);
+                string group = Regex.Match(s.Get("/pages/add_bill.aspx?t=1"), "add_item\\$acc_parent_add\"((?!</select>).)*<option value=\"(\\d+)\">\\s*عام\\s*<",
+                    RegexOptions.Singleline).Groups[2].Value;
+                s.Http.PostAsync(Site.Root + "/pages/add_bill.aspx/ProcessRequest_add_item", new StringContent(
+                    "{\"item_name_\":\"" + name + "\",\"item_type_\":\"" + group + "\"}", Encoding.UTF8, "application/json")).Wait();
+                Assert.Equal(1, Int("select count(*) from items i join item_type t on t.id=i.item_type_id where t.name='عام' and i.name='" + name + "'"));
             }
         }
 
