@@ -68,7 +68,9 @@ namespace Tests
             using (var s = LoggedIn())
             {
                 string main = "مركز " + Tag(), sub = main + " فرعي", page = s.Get("/pages/account_tree2_cc.aspx");
-                Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(main, null, "0"));
+                // the grid requires a main centre's parent: one is seeded
+                string root = Site.Scalar("insert into cc_account_tree(id,name,comp_id) select coalesce(max(id),0)+1,'جذر " + main + "',1 from cc_account_tree returning id::text").ToString();
+                Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(main, root, "0"));
                 string id = Site.Scalar("select id::text from cc_account_tree where name='" + main + "'").ToString();
                 Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "CUSTOM|" + main);
                 string answer = Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(sub, null, "1"));

@@ -182,7 +182,7 @@ namespace Tests
                 string html = s.Get("/pages/add_stock.aspx");
                 string grid = Uid(html, "ASPxGridView1", P + "uc_test$ASPxGridView1");
                 // branches.is_active is an integer: the check column's value is saved as 1 / 0.
-                Callback(s, "/pages/add_stock.aspx", html, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":true}");
+                Callback(s, "/pages/add_stock.aspx", html, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":true,\"p_br_id2\":1}");
                 string id = Str(Site.Scalar("select id from branches where name='" + name + "'"));
                 Assert.NotNull(id);
                 Assert.Equal("1", Str(Site.Scalar("select is_active from branches where id=" + id)));

@@ -93,6 +93,21 @@ namespace Tests
             }
         }
 
+        [Fact]
+        public void Required_columns_refused_with_or_without_a_validating_handler()
+        {
+            using (var s = LoggedIn())
+            {
+                string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+                // the items grid has no RowValidating handler, the stores grid has one
+                Assert.Contains("إسم الصنف:", Callback(s, "/pages/items.aspx", s.Get("/pages/items.aspx"), "ASPxGridView1",
+                    "INSERT|{\"name\":\"\",\"barcode\":\"" + tag + "\",\"item_type_id\":\"" + ItemType() + "\",\"unit_id\":\"1\"}"));
+                Assert.Contains("إسم المخزن:", Callback(s, "/pages/add_stock.aspx", s.Get("/pages/add_stock.aspx"), "ASPxGridView1",
+                    "INSERT|{\"name\":\"\",\"address\":\"" + tag + "\",\"p_br_id2\":1}"));
+                Assert.Equal(0, Int("select count(*) from items where barcode='" + tag + "'") + Int("select count(*) from branches where address='" + tag + "'"));
+            }
+        }
+
         // A one-sheet .xlsx: a caption row, then the rows (name, group, opening qty, unit cost).
         static byte[] Xlsx(params string[][] rows)
         {

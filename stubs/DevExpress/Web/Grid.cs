@@ -186,13 +186,15 @@ namespace DevExpress.Web
         }
 
         internal virtual void OnValidationErrors(ASPxDataValidationEventArgs e) { }
+        /// <summary>The errors of the editors' own settings (required columns), into e.EditorPropertiesErrors.</summary>
+        internal virtual void ValidateEditors(ASPxDataValidationEventArgs e) { }
 
-        /// <summary>RowValidating; true when there is no error.</summary>
+        /// <summary>The editors' settings, then RowValidating; true when there is no error.</summary>
         internal bool Validate(bool isNew, OrderedDictionary keys, OrderedDictionary oldValues, OrderedDictionary newValues)
         {
-            if (RowValidating == null) return true;
             var e = new ASPxDataValidationEventArgs(isNew, keys, oldValues, newValues);
-            RowValidating(this, e);
+            ValidateEditors(e);
+            RowValidating?.Invoke(this, e);
             if (e.HasErrors) { OnValidationErrors(e); return false; }
             return true;
         }

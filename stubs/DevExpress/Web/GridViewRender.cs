@@ -31,6 +31,19 @@ namespace DevExpress.Web
                 validationErrors.Add((kv.Key?.HeaderText ?? "") + ": " + kv.Value);
         }
 
+        /// <summary>An edit cell (a visible column's unless EditFormSettings.Visible) whose editor is required and whose new value is empty is in error.</summary>
+        internal override void ValidateEditors(Data.ASPxDataValidationEventArgs e)
+        {
+            foreach (var c in EditColumns().Where(c => (c.Visible || c.EditFormSettings.Visible == DefaultBoolean.True)
+                && !c.ReadOnly && c.EditItemTemplate == null && c.EditProperties != null))
+            {
+                var vs = c.EditProperties.ValidationSettings;
+                if (vs.RequiredField.IsRequired && DxRender.ToStr(e.NewValues[c.FieldName]).Length == 0)
+                    e.EditorPropertiesErrors[c] = vs.RequiredField.ErrorText.Length > 0 ? vs.RequiredField.ErrorText
+                        : vs.ErrorText.Length > 0 ? vs.ErrorText : "Required field";
+            }
+        }
+
         protected override void CreateChildControls()
         {
             Controls.Clear();
