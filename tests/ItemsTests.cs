@@ -108,6 +108,25 @@ namespace Tests
             }
         }
 
+        [Fact]
+        public void Items_export_writes_the_group_name_not_its_id()
+        {
+            using (var s = LoggedIn())
+            {
+                string group = "مجموعة " + Guid.NewGuid().ToString("N").Substring(0, 6);
+                int type = Int("insert into item_type(name,comp_id) values('" + group + "',1) returning id");
+                Site.Scalar("insert into items(name,comp_id,item_type_id,unit_id,is_active) values('صنف تصدير',1," + type + ",1,1)");
+                string page = s.Get("/pages/items.aspx");
+                var f = Form(page);
+                f["__CALLBACKID"] = Name(page, "ASPxGridView1");
+                f["__CALLBACKPARAM"] = "TOOLBAR|ExportToXLSX";
+                var xlsx = s.Http.PostAsync(Site.Root + "/pages/items.aspx", new FormUrlEncodedContent(f)).Result.Content.ReadAsByteArrayAsync().Result;
+                using (var z = new ZipArchive(new MemoryStream(xlsx)))
+                using (var r = new StreamReader(z.GetEntry("xl/sharedStrings.xml").Open()))
+                    Assert.Contains(group, r.ReadToEnd());
+            }
+        }
+
         // A one-sheet .xlsx: a caption row, then the rows (name, group, opening qty, unit cost).
         static byte[] Xlsx(params string[][] rows)
         {

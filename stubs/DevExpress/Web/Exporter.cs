@@ -62,8 +62,8 @@ namespace DevExpress.Web
                 {
                     var v = DxData.GetValue(row, c.FieldName);
                     var text = grid.DisplayText(c, i, row, out _);
-                    // numbers stay numbers unless the page's display text changed them
-                    return IsNumber(v) && text == c.FormatValue(v) ? v : (object)text;
+                    // numbers stay numbers when the grid shows the number (not a list item's text or the page's own text)
+                    return IsNumber(v) && text == DxRender.ToStr(v, c.EditProperties?.DisplayFormatString) ? v : (object)text;
                 }).ToArray());
             }
             if (grid.TotalSummary.Count > 0)
