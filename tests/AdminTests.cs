@@ -89,11 +89,9 @@ namespace Tests
             Site.Scalar("insert into role_privilege(role_id,page_priv_id) select " + role + ",id from page_privilege where page_id=14");
             using (var s = Login("admin", "admin"))
             {
-                // the grid's new-row form: its check boxes are templates of integer values (is_active 1)
+                // the grid's new-row form posted as shown: its "active" box starts ticked (InitNewRow's is_active 1)
                 string html = s.Get("/Test.aspx"), grid = Uid(html, "grid", P + "uc_test$grid");
-                string form = EditForm(Callback(s, "/Test.aspx", html, grid, "ADDNEW"));
-                var f = Fields(form);
-                f[grid + "$DXED$DXEIT_is_active$is_active"] = "C";
+                var f = Fields(EditForm(Callback(s, "/Test.aspx", html, grid, "ADDNEW")));
                 Callback(s, "/Test.aspx", html, grid, "UPDATEEDIT|{\"name\":\"" + name + "\",\"username\":\"" + name
                     + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}", f);
             }

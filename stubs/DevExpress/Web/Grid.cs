@@ -61,6 +61,17 @@ namespace DevExpress.Web
             return null;
         }
 
+        /// <summary>A new row's values as a row of the bound table, for the edit form's templates (null when not bound to a table).</summary>
+        internal object NewRowItem(OrderedDictionary values)
+        {
+            if (schema == null) return null;
+            var t = schema.Clone();
+            var r = t.NewRow();
+            foreach (DictionaryEntry d in values) if (t.Columns.Contains((string)d.Key)) r[(string)d.Key] = d.Value ?? DBNull.Value;
+            t.Rows.Add(r);
+            return t.DefaultView[0];
+        }
+
         /// <summary>Binds when the rows were not bound in this request (postbacks and callbacks re-read the data source).</summary>
         internal void EnsureRows()
         {

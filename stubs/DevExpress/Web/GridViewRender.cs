@@ -104,6 +104,7 @@ namespace DevExpress.Web
             object row = null; int vi = -1; object key = null;
             if (!IsNewRowEditing) { EnsureRows(); vi = EditingRowVisibleIndex; row = RowAt(vi); key = KeyOf(row); }
             var values = IsNewRowEditing ? (NewRowValues ?? (NewRowValues = RaiseInitNewRow())) : RowValues(row);
+            if (IsNewRowEditing) { EnsureRows(); row = NewRowItem(values); }
             if (Templates.EditForm != null)
             {
                 editForm = new GridViewEditFormTemplateContainer(this, vi, row) { ID = "DXEF" };
