@@ -89,11 +89,9 @@ namespace Tests
             Site.Scalar("insert into role_privilege(role_id,page_priv_id) select " + role + ",id from page_privilege where page_id=14");
             using (var s = Login("admin", "admin"))
             {
-                // the grid's new-row form: its check boxes are templates of integer values (is_active 1)
+                // the grid's new-row form posted as shown: its "active" box starts ticked (InitNewRow's is_active 1)
                 string html = s.Get("/Test.aspx"), grid = Uid(html, "grid", P + "uc_test$grid");
-                string form = EditForm(Callback(s, "/Test.aspx", html, grid, "ADDNEW"));
-                var f = Fields(form);
-                f[grid + "$DXED$DXEIT_is_active$is_active"] = "C";
+                var f = Fields(EditForm(Callback(s, "/Test.aspx", html, grid, "ADDNEW")));
                 Callback(s, "/Test.aspx", html, grid, "UPDATEEDIT|{\"name\":\"" + name + "\",\"username\":\"" + name
                     + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}", f);
             }
@@ -182,7 +180,7 @@ namespace Tests
                 string html = s.Get("/pages/add_stock.aspx");
                 string grid = Uid(html, "ASPxGridView1", P + "uc_test$ASPxGridView1");
                 // branches.is_active is an integer: the check column's value is saved as 1 / 0.
-                Callback(s, "/pages/add_stock.aspx", html, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":true}");
+                Callback(s, "/pages/add_stock.aspx", html, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"a\",\"gsm\":\"1\",\"is_active\":true,\"p_br_id2\":1}");
                 string id = Str(Site.Scalar("select id from branches where name='" + name + "'"));
                 Assert.NotNull(id);
                 Assert.Equal("1", Str(Site.Scalar("select is_active from branches where id=" + id)));

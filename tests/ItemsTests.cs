@@ -90,6 +90,40 @@ namespace Tests
             }
         }
 
+        [Fact]
+        public void Required_columns_refused_with_or_without_a_validating_handler()
+        {
+            using (var s = LoggedIn())
+            {
+                string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+                // the items grid has no RowValidating handler, the stores grid has one
+                Assert.Contains("إسم الصنف:", Callback(s, "/pages/items.aspx", s.Get("/pages/items.aspx"), "ASPxGridView1",
+                    "INSERT|{\"name\":\"\",\"barcode\":\"" + tag + "\",\"item_type_id\":\"" + ItemType() + "\",\"unit_id\":\"1\"}"));
+                Assert.Contains("إسم المخزن:", Callback(s, "/pages/add_stock.aspx", s.Get("/pages/add_stock.aspx"), "ASPxGridView1",
+                    "INSERT|{\"name\":\"\",\"address\":\"" + tag + "\",\"p_br_id2\":1}"));
+                Assert.Equal(0, Int("select count(*) from items where barcode='" + tag + "'") + Int("select count(*) from branches where address='" + tag + "'"));
+            }
+        }
+
+        [Fact]
+        public void Items_export_writes_the_group_name_not_its_id()
+        {
+            using (var s = LoggedIn())
+            {
+                string group = "مجموعة " + Guid.NewGuid().ToString("N").Substring(0, 6);
+                int type = Int("insert into item_type(name,comp_id) values('" + group + "',1) returning id");
+                Site.Scalar("insert into items(name,comp_id,item_type_id,unit_id,is_active) values('صنف تصدير',1," + type + ",1,1)");
+                string page = s.Get("/pages/items.aspx");
+                var f = Form(page);
+                f["__CALLBACKID"] = Name(page, "ASPxGridView1");
+                f["__CALLBACKPARAM"] = "TOOLBAR|ExportToXLSX";
+                var xlsx = s.Http.PostAsync(Site.Root + "/pages/items.aspx", new FormUrlEncodedContent(f)).Result.Content.ReadAsByteArrayAsync().Result;
+                using (var z = new ZipArchive(new MemoryStream(xlsx)))
+                using (var r = new StreamReader(z.GetEntry("xl/sharedStrings.xml").Open()))
+                    Assert.Contains(group, r.ReadToEnd());
+            }
+        }
+
         // A one-sheet .xlsx: a caption row, then the rows (name, group, opening qty, unit cost).
         static byte[] Xlsx(params string[][] rows)
         {

@@ -61,6 +61,17 @@ namespace DevExpress.Web
             return null;
         }
 
+        /// <summary>A new row's values as a row of the bound table, for the edit form's templates (null when not bound to a table).</summary>
+        internal object NewRowItem(OrderedDictionary values)
+        {
+            if (schema == null) return null;
+            var t = schema.Clone();
+            var r = t.NewRow();
+            foreach (DictionaryEntry d in values) if (t.Columns.Contains((string)d.Key)) r[(string)d.Key] = d.Value ?? DBNull.Value;
+            t.Rows.Add(r);
+            return t.DefaultView[0];
+        }
+
         /// <summary>Binds when the rows were not bound in this request (postbacks and callbacks re-read the data source).</summary>
         internal void EnsureRows()
         {
@@ -186,13 +197,15 @@ namespace DevExpress.Web
         }
 
         internal virtual void OnValidationErrors(ASPxDataValidationEventArgs e) { }
+        /// <summary>The errors of the editors' own settings (required columns), into e.EditorPropertiesErrors.</summary>
+        internal virtual void ValidateEditors(ASPxDataValidationEventArgs e) { }
 
-        /// <summary>RowValidating; true when there is no error.</summary>
+        /// <summary>The editors' settings, then RowValidating; true when there is no error.</summary>
         internal bool Validate(bool isNew, OrderedDictionary keys, OrderedDictionary oldValues, OrderedDictionary newValues)
         {
-            if (RowValidating == null) return true;
             var e = new ASPxDataValidationEventArgs(isNew, keys, oldValues, newValues);
-            RowValidating(this, e);
+            ValidateEditors(e);
+            RowValidating?.Invoke(this, e);
             if (e.HasErrors) { OnValidationErrors(e); return false; }
             return true;
         }
