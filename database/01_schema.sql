@@ -24,11 +24,14 @@ CREATE TABLE IF NOT EXISTS sys_conf (id integer PRIMARY KEY, value_ text);
 
 -- accounts and cost centres
 CREATE TABLE IF NOT EXISTS account_tree (id bigint PRIMARY KEY, name text, parent_id bigint);
--- id is the account id within a company (fixed negative ids per company), id_no the row key
+-- id is the account id within a company (fixed negative ids per company), id_no the row key: negative,
+-- so that no tree node id (positive) meets it where the chart lists both under one key
 CREATE SEQUENCE IF NOT EXISTS customers_id_seq;
 CREATE TABLE IF NOT EXISTS customers (
   id_no serial PRIMARY KEY, id integer NOT NULL DEFAULT nextval('customers_id_seq'), name text, acc_p_id bigint, acc_no bigint, comp_id integer,
   gsm text, email text, address text, vat_no text, UNIQUE (id, comp_id));
+ALTER TABLE customers ALTER COLUMN id_no SET DEFAULT -nextval('customers_id_no_seq');
+UPDATE customers SET id_no = -id_no WHERE id_no > 0;
 CREATE TABLE IF NOT EXISTS cc_account_tree (id bigint PRIMARY KEY, name text, parent_id bigint, comp_id integer);
 CREATE SEQUENCE IF NOT EXISTS cc_customers_id_seq;
 CREATE TABLE IF NOT EXISTS cc_customers (

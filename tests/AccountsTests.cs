@@ -62,6 +62,20 @@ namespace Tests
             }
         }
 
+        // Issue 18: the seeded accounts' row keys (customers.id_no) are not tree node ids.
+        [Fact]
+        public void Seeded_account_edited_in_the_chart_changes_that_account_and_not_a_node()
+        {
+            using (var s = LoggedIn())
+            {
+                string path = "/pages/add_account_tree.aspx", page = s.Get(path), phone = "05" + Tag();
+                string key = Regex.Match(page, "data-key=\"([^\"]*)\">\\s*<td>121001</td>").Groups[1].Value;
+                Callback(s, path, page, Grid(page), "UPDATE|" + key + "|{\"acc_name\":\"الصندوق\",\"phone\":\"" + phone + "\"}");
+                Assert.Equal(phone, Site.Scalar("select gsm from customers where id=-3 and comp_id=1"));
+                Assert.Equal("الأصول", Site.Scalar("select name from account_tree where id=1"));
+            }
+        }
+
         [Fact]
         public void Cost_centre_added_under_a_main_centre()
         {
