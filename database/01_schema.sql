@@ -63,8 +63,6 @@ CREATE TABLE IF NOT EXISTS transactions (
   user_id integer, r_user_id integer, comp_id integer);
 CREATE INDEX IF NOT EXISTS transactions_cus_idx ON transactions (cus_id, comp_id);
 CREATE INDEX IF NOT EXISTS transactions_p_idx ON transactions (p_id, bill_id);
-CREATE TABLE IF NOT EXISTS cc_transactions (
-  id serial PRIMARY KEY, tr_id integer, cc_cus_id integer, p_cc_cus_id integer);
 CREATE TABLE IF NOT EXISTS tr_p_temps (
   no_ serial PRIMARY KEY, p_id bigint, p_amount numeric, p_remarks text, p_ref_no numeric, p_date date,
   cus_id integer, t_cus_id integer, out numeric, curr_id integer, p_curr_id integer, bill_id integer,
@@ -154,6 +152,12 @@ CREATE TABLE IF NOT EXISTS app_notif (id serial PRIMARY KEY, app_id integer, act
 
 -- views
 CREATE OR REPLACE VIEW transactions_v AS SELECT t.* FROM transactions t;
+-- the cost centres of the ledger lines (tr_id = the line): journal and voucher lines carry cc_cus_id, a voucher's cash line p_cc_cus_id
+DO $$ BEGIN
+  IF EXISTS (SELECT 1 FROM pg_tables WHERE tablename = 'cc_transactions' AND schemaname = current_schema()) THEN DROP TABLE cc_transactions; END IF;
+END $$;
+CREATE OR REPLACE VIEW cc_transactions AS
+SELECT t.id, t.id AS tr_id, t.cc_cus_id, t.p_cc_cus_id FROM transactions t WHERE t.cc_cus_id IS NOT NULL OR t.p_cc_cus_id IS NOT NULL;
 CREATE OR REPLACE VIEW bill_transactions_v AS SELECT t.*, 1::numeric AS c_val FROM bill_transactions t;
 CREATE OR REPLACE VIEW bill_transactions3_v AS SELECT t.*, 1::numeric AS c_val FROM bill_transactions3 t;
 -- one row per account and ledger line on it (b_id = the account, f_id = its tree node,

@@ -230,21 +230,23 @@ RETURNS TABLE (cus_id integer, date_ date, curr_id integer, a numeric, a_l numer
                        WHERE t.t_cus_id IS NOT NULL AND t.t_cus_id IS DISTINCT FROM t.cus_id) s(cus_id, a)
   WHERE t.comp_id = p_comp_id AND s.cus_id IS NOT NULL $$;
 
--- Account movements: balance = period net, cr/db period debits/credits, cr1/db1 debits/credits
--- before f_date (local currency); joined to customers on id_no.
+-- Account movements, a row for every account of the company: balance = period net, cr/db period
+-- debits/credits, cr1/db1 debits/credits before f_date (local currency); joined to customers on id_no.
+DROP FUNCTION IF EXISTS get_total_accounts_report2(integer, text, text);
 CREATE OR REPLACE FUNCTION get_total_accounts_report2(p_comp_id integer, p_f_date text, p_t_date text)
-RETURNS TABLE (id_no integer, acc_id integer, balance numeric, cr numeric, db numeric, cr1 numeric, db1 numeric, curr text)
+RETURNS TABLE (id_no integer, id integer, acc_id integer, name text, balance numeric, cr numeric, db numeric, cr1 numeric,
+               db1 numeric, curr text)
 LANGUAGE sql STABLE AS $$
-  SELECT c.id_no, c.id,
+  SELECT c.id_no, c.id, c.id, c.name,
          sum(CASE WHEN p THEN l.a_l ELSE 0 END),
          sum(CASE WHEN p AND l.a_l > 0 THEN l.a_l ELSE 0 END), sum(CASE WHEN p AND l.a_l < 0 THEN -l.a_l ELSE 0 END),
          sum(CASE WHEN NOT p AND l.a_l > 0 THEN l.a_l ELSE 0 END), sum(CASE WHEN NOT p AND l.a_l < 0 THEN -l.a_l ELSE 0 END),
          (SELECT name FROM currency WHERE id = 0)
-  FROM ledger_amounts(p_comp_id) l
-  JOIN customers c ON c.id = l.cus_id AND c.comp_id = p_comp_id
+  FROM customers c
+  LEFT JOIN ledger_amounts(p_comp_id) l ON l.cus_id = c.id AND (date_bound(p_t_date) IS NULL OR l.date_ <= date_bound(p_t_date))
   CROSS JOIN LATERAL (SELECT date_bound(p_f_date) IS NULL OR l.date_ >= date_bound(p_f_date)) x(p)
-  WHERE date_bound(p_t_date) IS NULL OR l.date_ <= date_bound(p_t_date)
-  GROUP BY c.id_no, c.id $$;
+  WHERE c.comp_id = p_comp_id
+  GROUP BY c.id_no, c.id, c.name $$;
 
 -- Trial balance by account and currency: net balance as debit (cr_*) or credit (db_*), local and
 -- foreign; _id tree node, f5 tree node name, f6 account number, f7 currency name.

@@ -77,6 +77,24 @@ namespace Tests
         }
 
         [Fact]
+        public void Movement_list_row_opens_the_statement_of_that_account()
+        {
+            using (var s = LoggedIn())
+            {
+                string name = "حركة " + Tag(), path = "/pages/report_accounts.aspx";
+                Account(name);
+                var f = Site.Inputs(s.Get(path));
+                string grid = Site.Owner(f, "ASPxGridView1");
+                Match row = Match.Empty;
+                for (int p = 0; p < 99 && !row.Success; p++)
+                    row = Regex.Match(Regex.Unescape(s.Callback(path, f, grid, "PAGE|" + p)), "data-visible-index=\"(\\d+)\"[^>]*>(?:(?!</tr>).)*>" + name + "<", RegexOptions.Singleline);
+                f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                Assert.Contains("report_customer_details.aspx", s.Callback(path, f, grid, "CUSTOM|1"));
+                Assert.Contains("كشف حساب : " + name, s.Get("/pages/report_customer_details.aspx"));
+            }
+        }
+
+        [Fact]
         public void Cost_centre_added_under_a_main_centre()
         {
             using (var s = LoggedIn())
@@ -98,19 +116,25 @@ namespace Tests
             Site.Scalar("insert into transactions(p_id,cus_id,t_cus_id,out,curr_id,bill_id,date_,\"in\",comp_id,tr_type,remarks,cc_cus_id) values(" +
                 p + "," + dr + "," + cr + "," + amount + ",0,-2,'" + date + "',1,1,2,'t'," + cc + ")");
 
+        // The title names the account; the footer gives the period's totals and the closing balance;
+        // a journal line's cost centre shows (issue 18).
         [Fact]
-        public void Account_statement_has_the_running_balance_and_writes_the_print_inputs()
+        public void Account_statement_has_its_name_the_running_balance_the_totals_the_cost_centre_and_writes_the_print_inputs()
         {
             using (var s = LoggedIn())
             {
                 string t = Tag(), a = Account("كشف " + t), b = Account("مقابل " + t);
+                string cc = Site.Scalar("insert into cc_customers(name,acc_p_id,comp_id) values('مركز " + t + "',null,1) returning id").ToString();
                 Line("990001", a, b, 50, "2025-12-01");
-                Line("990002", a, b, 100, "2026-01-05");
+                Line("990002", a, b, 100, "2026-01-05", cc);
                 Line("990003", b, a, 30, "2026-01-10");
                 string path = "/pages/report_customer_details.aspx", page = s.Get(path);
                 var set = new Dictionary<string, string> { ["inp_cus_name_"] = a, ["f_date_"] = "2026-01-01", ["t_date"] = "2026-01-31" };
                 string answer = Callback(s, path, page, Panel(page), "100", set);
                 Assert.Matches("50[^0-9]+.*150[^0-9]+.*120", answer.Replace("\\u003c", "<"));
+                Assert.Contains("كشف حساب : كشف " + t, answer);
+                Assert.Matches("مجموع المدين : 100[^0-9]+مجموع الدائن : 30[^0-9]+الرصيد : 120[^0-9]", answer);
+                Assert.Matches(">مركز " + t + "<(?:(?!</tr>).)*>100", Regex.Unescape(answer));
                 answer = Callback(s, path, page, Panel(page), "print", set);
                 Assert.Contains("\"cp_redirect_url\":\"print_account.aspx\"", answer);
             }
@@ -130,6 +154,7 @@ namespace Tests
                 var set = new Dictionary<string, string> { ["inp_cus_name_"] = cc };
                 string answer = Callback(s, path, page, Panel(page), "100", set);
                 Assert.Matches("40[^0-9]+.*65", answer);
+                Assert.Contains("كشف مركز تكلفة : مركز " + t, answer);
                 answer = Callback(s, path, page, Panel(page), "print", set);
                 Assert.Contains("\"cp_redirect_url\":\"print_cost.aspx\"", answer);
             }

@@ -10,4 +10,5 @@ public partial class userControls_cost_details_list : statement_list
     protected override string print_name_key { get { return "inp_cost_name"; } }
     protected override string print_url { get { return "print_cost.aspx"; } }
     protected override string title { get { return "كشف مركز تكلفة"; } }
+    protected override string accounts { get { return "cc_customers"; } }
 }

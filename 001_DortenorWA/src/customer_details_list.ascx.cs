@@ -36,6 +36,7 @@ public abstract class statement_list : dortenor.ControlBase
     protected abstract string print_name_key { get; }
     protected abstract string print_url { get; }
     protected abstract string title { get; }
+    protected virtual string accounts { get { return "customers"; } }
 
 
     protected void Page_Load(object sender, EventArgs e)
@@ -60,7 +61,8 @@ public abstract class statement_list : dortenor.ControlBase
         if (cus_name_ != null && cus_name_.Value != null && cus_name_.Value.ToString().Length > 0)
         {
             Session[id_key] = cus_name_.Value.ToString();
-            Session[name_key] = cus_name_.SelectedItem != null ? cus_name_.SelectedItem.Text : cus_name_.Text;
+            Session[name_key] = trs_sql.scalar(get_conn_string(), "select name from " + accounts + " where id=@i::int and comp_id=@c::int",
+                trs_sql.p("i", cus_name_.Value.ToString()), trs_sql.p("c", Convert.ToString(Session["comp_id"])));
         }
         if (Session[id_key] == null) Session[id_key] = "0";
         SqlDataSource1.SelectParameters["f_date"].DefaultValue = date_text(f_date_);
@@ -76,9 +78,18 @@ public abstract class statement_list : dortenor.ControlBase
         ASPxGridView1.DataBind();
     }
 
+    // The footer row: the period's debit (cr) and credit (db) totals of the lines shown, the opening
+    // row (_id 0) left out, and the closing balance where the running balance (bal) ends.
     public string GenerateFooter()
     {
-        return "";
+        double dr = 0, cr = 0, bal = 0;
+        for (int i = 0; i < ASPxGridView1.VisibleRowCount; i++)
+        {
+            object[] v = (object[])ASPxGridView1.GetRowValues(i, "_id", "cr", "db");
+            bal += Convert.ToDouble(v[1]) - Convert.ToDouble(v[2]);
+            if (Convert.ToInt32(v[0]) != 0) { dr += Convert.ToDouble(v[1]); cr += Convert.ToDouble(v[2]); }
+        }
+        return "مجموع المدين : " + format_number(dr) + " - مجموع الدائن : " + format_number(cr) + " - الرصيد : " + format_number(bal);
     }
 
     // The print page's inputs: the account, its name and the period shown.
