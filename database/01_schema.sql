@@ -24,11 +24,14 @@ CREATE TABLE IF NOT EXISTS sys_conf (id integer PRIMARY KEY, value_ text);
 
 -- accounts and cost centres
 CREATE TABLE IF NOT EXISTS account_tree (id bigint PRIMARY KEY, name text, parent_id bigint);
--- id is the account id within a company (fixed negative ids per company), id_no the row key
+-- id is the account id within a company (fixed negative ids per company), id_no the row key: negative,
+-- so that no tree node id (positive) meets it where the chart lists both under one key
 CREATE SEQUENCE IF NOT EXISTS customers_id_seq;
 CREATE TABLE IF NOT EXISTS customers (
   id_no serial PRIMARY KEY, id integer NOT NULL DEFAULT nextval('customers_id_seq'), name text, acc_p_id bigint, acc_no bigint, comp_id integer,
   gsm text, email text, address text, vat_no text, UNIQUE (id, comp_id));
+ALTER TABLE customers ALTER COLUMN id_no SET DEFAULT -nextval('customers_id_no_seq');
+UPDATE customers SET id_no = -id_no WHERE id_no > 0;
 CREATE TABLE IF NOT EXISTS cc_account_tree (id bigint PRIMARY KEY, name text, parent_id bigint, comp_id integer);
 CREATE SEQUENCE IF NOT EXISTS cc_customers_id_seq;
 CREATE TABLE IF NOT EXISTS cc_customers (
@@ -60,8 +63,6 @@ CREATE TABLE IF NOT EXISTS transactions (
   user_id integer, r_user_id integer, comp_id integer);
 CREATE INDEX IF NOT EXISTS transactions_cus_idx ON transactions (cus_id, comp_id);
 CREATE INDEX IF NOT EXISTS transactions_p_idx ON transactions (p_id, bill_id);
-CREATE TABLE IF NOT EXISTS cc_transactions (
-  id serial PRIMARY KEY, tr_id integer, cc_cus_id integer, p_cc_cus_id integer);
 CREATE TABLE IF NOT EXISTS tr_p_temps (
   no_ serial PRIMARY KEY, p_id bigint, p_amount numeric, p_remarks text, p_ref_no numeric, p_date date,
   cus_id integer, t_cus_id integer, out numeric, curr_id integer, p_curr_id integer, bill_id integer,
@@ -151,6 +152,12 @@ CREATE TABLE IF NOT EXISTS app_notif (id serial PRIMARY KEY, app_id integer, act
 
 -- views
 CREATE OR REPLACE VIEW transactions_v AS SELECT t.* FROM transactions t;
+-- the cost centres of the ledger lines (tr_id = the line): journal and voucher lines carry cc_cus_id, a voucher's cash line p_cc_cus_id
+DO $$ BEGIN
+  IF EXISTS (SELECT 1 FROM pg_tables WHERE tablename = 'cc_transactions' AND schemaname = current_schema()) THEN DROP TABLE cc_transactions; END IF;
+END $$;
+CREATE OR REPLACE VIEW cc_transactions AS
+SELECT t.id, t.id AS tr_id, t.cc_cus_id, t.p_cc_cus_id FROM transactions t WHERE t.cc_cus_id IS NOT NULL OR t.p_cc_cus_id IS NOT NULL;
 CREATE OR REPLACE VIEW bill_transactions_v AS SELECT t.*, 1::numeric AS c_val FROM bill_transactions t;
 CREATE OR REPLACE VIEW bill_transactions3_v AS SELECT t.*, 1::numeric AS c_val FROM bill_transactions3 t;
 -- one row per account and ledger line on it (b_id = the account, f_id = its tree node,
