@@ -62,6 +62,8 @@ INSERT INTO tax_type(id, name) VALUES (0, 'بدون'), (1, 'مضافة'), (-1, '
 INSERT INTO tax(id, name, tax_type_id, per, is_active, is_default) VALUES (0, 'بدون ضريبة', 0, 0, 1, 1) ON CONFLICT DO NOTHING;
 INSERT INTO units(id, name, code) VALUES (1, 'حبة', 'PCE') ON CONFLICT DO NOTHING;
 INSERT INTO item_type(id, name, comp_id) VALUES (1, 'عام', 1) ON CONFLICT DO NOTHING;
+-- the root cost centre: the cost-centre grid asks every centre for its parent
+INSERT INTO cc_account_tree(id, name, parent_id, comp_id) VALUES (1, 'مراكز التكلفة', NULL, 1) ON CONFLICT DO NOTHING;
 
 -- serial counters past the seeded ids
 SELECT setval(pg_get_serial_sequence('companies', 'id'), max(id)) FROM companies HAVING max(id) > 0;

@@ -70,7 +70,7 @@ namespace Tests
             {
                 string path = "/pages/add_account_tree.aspx", page = s.Get(path), phone = "05" + Tag();
                 string key = Regex.Match(page, "data-key=\"([^\"]*)\">\\s*<td>121001</td>").Groups[1].Value;
-                Callback(s, path, page, Grid(page), "UPDATE|" + key + "|{\"acc_name\":\"الصندوق\",\"phone\":\"" + phone + "\"}");
+                Callback(s, path, page, Grid(page), "UPDATE|" + key + "|{\"acc_name\":\"الصندوق\",\"parent_id\":\"121\",\"acc_type\":\"1\",\"phone\":\"" + phone + "\"}");
                 Assert.Equal(phone, Site.Scalar("select gsm from customers where id=-3 and comp_id=1"));
                 Assert.Equal("الأصول", Site.Scalar("select name from account_tree where id=1"));
             }
@@ -100,9 +100,8 @@ namespace Tests
             using (var s = LoggedIn())
             {
                 string main = "مركز " + Tag(), sub = main + " فرعي", page = s.Get("/pages/account_tree2_cc.aspx");
-                // the grid requires a main centre's parent: one is seeded
-                string root = Site.Scalar("insert into cc_account_tree(id,name,comp_id) select coalesce(max(id),0)+1,'جذر " + main + "',1 from cc_account_tree returning id::text").ToString();
-                Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(main, root, "0"));
+                // the grid requires a main centre's parent: the seeded root centre 1
+                Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(main, "1", "0"));
                 string id = Site.Scalar("select id::text from cc_account_tree where name='" + main + "'").ToString();
                 Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "CUSTOM|" + main);
                 string answer = Callback(s, "/pages/account_tree2_cc.aspx", page, Grid(page), "INSERT|" + Json(sub, null, "1"));
