@@ -184,8 +184,8 @@ namespace Tests
                 Assert.True(row.Success);
                 var cells = Regex.Matches(row.Groups[1].Value, "<td>(.*?)</td>").Cast<Match>().Select(m => m.Groups[1].Value.Trim()).ToList();
                 Assert.Contains("توريد " + tag, cells);
-                // quantity received, ordered, materials (100 - 20 x 10/5), running costs, total
-                Assert.Equal(new[] { "5", "10", "60", "40", "100" }, cells.Skip(cells.Count - 5));
+                // quantity received, ordered, materials (100 - 20 x 5/10), running costs (the received half's), total
+                Assert.Equal(new[] { "5", "10", "90", "10", "100" }, cells.Skip(cells.Count - 5));
             }
         }
 

@@ -460,8 +460,8 @@ Namespace Global.ASP
             dataSource.ID = "SqlDataSource1"
             dataSource.SelectCommand = "select a.id,a.tr_type,a.bill_no2,a.date_,c.name item_name,d.name unit_name,(select cc.name from currency cc where cc.id=a.curr_id) curr_name" & vbCrLf &
                 ",a.remarks,(select cc.qty from bill_transactions cc where cc.bill_id=a.id) in_qty,b.qty m_qty" & vbCrLf &
-                ",trim_zero(round(a.amount-b.cost_t*(b.qty/(select cc.qty from bill_transactions cc where cc.bill_id=a.id)),@round_)) amount_no_cost" & vbCrLf &
-                ",trim_zero(round(b.cost_t*(b.qty/(select cc.qty from bill_transactions cc where cc.bill_id=a.id)),@round_)) amount_t_cost" & vbCrLf &
+                ",trim_zero(round(a.amount-b.cost_t*((select cc.qty from bill_transactions cc where cc.bill_id=a.id)/b.qty),@round_)) amount_no_cost" & vbCrLf &
+                ",trim_zero(round(b.cost_t*((select cc.qty from bill_transactions cc where cc.bill_id=a.id)/b.qty),@round_)) amount_t_cost" & vbCrLf &
                 ",trim_zero(round(a.amount,@round_)) amount_total" & vbCrLf &
                 " from bills a,bills3 b ,items c,units d" & vbCrLf &
                 "where  a.order_id=b.id and a.tr_type=211" & vbCrLf &
