@@ -35,12 +35,12 @@ namespace Tests
             Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({id},{item},10,10,5,1,1)");
         }
 
-        // A saved sales bill of one line (2 x 50 of the item) written as the program saves it.
+        // A saved sales bill of one line (2 x 50 of the item), discount 5, tax 9, net 104, written as the program saves it.
         static string Bill(string item, string tag, string date)
         {
             string id = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
-            Site.Scalar($"insert into bills(id,tr_type,date_,due_date,amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,param2,remarks,time_,cash_id) values({id},1,'{date}','{date}',100,1,{id},0,1,1,0,'زبون {tag}','فاتورة {tag}','10:00:00',-3)");
-            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,tax_id) values({id},{item},2,2,50,1,1,0)");
+            Site.Scalar($"insert into bills(id,tr_type,date_,due_date,amount,d_amount,tax_amount,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,param2,remarks,time_,cash_id) values({id},1,'{date}','{date}',104,5,9,1,{id},0,1,1,0,'زبون {tag}','فاتورة {tag}','10:00:00',-3)");
+            Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,tax_id,curr_id) values({id},{item},2,2,50,1,1,0,0)");
             return id;
         }
 
@@ -91,10 +91,19 @@ namespace Tests
                 string grid = Site.Owner(l, "ASPxGridView1");
                 l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}"; // the first row (the newest bill) focused
                 Assert.Contains("add_bill.aspx?t=1", s.Callback(list, l, grid, "CUSTOM|1"));
-                s.Get("/pages/add_bill.aspx?t=1");
+                var f = Site.Inputs(s.Get("/pages/add_bill.aspx?t=1"));
                 Assert.Equal(1L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 Assert.Contains("print_bill.aspx", s.Callback(list, l, grid, "TOOLBAR|Print"));
                 Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
+                // printed from the bill on the thermal printer with the QR code: the receipt's total is the net
+                Site.Scalar("update sys_conf set value_=case id when 10 then '2' else '1' end where id in (10,18)");
+                try
+                {
+                    string answer = s.Callback("/pages/add_bill.aspx?t=1", f, Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "5");
+                    string file = Regex.Match(answer, "\"cp_print_file\":(\\d+)").Groups[1].Value;
+                    Assert.Contains("\"total\":\"104\"", s.Get("/pages/download_.aspx?print=" + file));
+                }
+                finally { Site.Scalar("update sys_conf set value_='0' where id in (10,18)"); }
             }
         }
 

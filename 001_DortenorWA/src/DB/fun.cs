@@ -675,7 +675,7 @@ order by b.date_,b.id,t.id";
         private const string bill_hdr_sql = @"select b.id,b.tr_type,b.comp_id,b.bill_no2,b.date_,COALESCE(b.time_,'') time_,
  COALESCE(b.is_back,0) is_back,COALESCE(b.remarks,'') remarks,
  COALESCE(b.amount,0) amount,COALESCE(b.d_amount,0) d_amount,COALESCE(b.tax_amount,0) tax_amount,COALESCE(b.cost2,0) cost2,
- COALESCE(b.amount,0)-COALESCE(b.d_amount,0)+COALESCE(b.tax_amount,0) tot_amount,
+ COALESCE(b.amount,0) tot_amount,
  COALESCE(c.name,'') comp_name,COALESCE(c.tax_no,'') tax_no,
  COALESCE(cu.name,b.param2,'') cus_name,COALESCE(cu.vat_no,'') cus_vat_no,
  COALESCE((select max(x.per) from bill_transactions t,tax x where t.bill_id=b.id and x.id=t.tax_id),0) tax_per,
