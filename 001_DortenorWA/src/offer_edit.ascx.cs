@@ -177,8 +177,8 @@ from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a
         h_comp_id.Text = comp_id;
         if (fund_name.Text.Length == 0)
         {
-            fund_name.Text = define_db().excute_query("select name from customers where id=(select value_::integer from sys_conf where id=1) and comp_id=" + int.Parse(comp_id));
-            if (fund_name.Text.Length == 0) fund_name.Text = define_db().excute_query("select name from customers where id=-3 and comp_id=" + int.Parse(comp_id));
+            fund_name.Text = Convert.ToString(scalar("select name from customers where id=(select value_::integer from sys_conf where id=1) and comp_id=@p0", int.Parse(comp_id)));
+            if (fund_name.Text.Length == 0) fund_name.Text = Convert.ToString(scalar("select name from customers where id=-3 and comp_id=@p0", int.Parse(comp_id)));
         }
         if (isNew)
         {
