@@ -721,8 +721,8 @@ Public Class usercontrols_unit_item_ascx
         Dim dataSource As New WebControls.SqlDataSource()
         SqlDataSource1 = dataSource
         dataSource.ID = "SqlDataSource1"
-        dataSource.DeleteCommand = "delete from unit_item where id=@id::integer"
-        dataSource.InsertCommand = "insert into unit_item (item_id,unit_id,u_val ) values (@item_id::integer,@unit_id::integer,@u_val::numeric)"
+        dataSource.DeleteCommand = "delete from unit_item where id=?"
+        dataSource.InsertCommand = "insert into unit_item (item_id,unit_id,u_val ) values (?,?,?)"
         dataSource.SelectCommand = " select id,item_id,unit_id,u_val," & vbCrLf &
             "        (select a.name from units a,items b where a.id=b.unit_id " & vbCrLf &
             vbTab & vbTab & " and b.id=c.item_id ) base_unit" & vbCrLf &
@@ -730,7 +730,7 @@ Public Class usercontrols_unit_item_ascx
             "        (select d.unit_id from items d where d.id=c.item_id)" & vbCrLf &
             "        and c.item_id in (select id from items where comp_id=@comp_id)" & vbCrLf &
             "        order by item_id,unit_id"
-        dataSource.UpdateCommand = "update unit_item set " & vbCrLf & "item_id=@item_id::integer,unit_id=@unit_id::integer,u_val=@u_val::numeric where id=@id::integer"
+        dataSource.UpdateCommand = "update unit_item set " & vbCrLf & "item_id=?,unit_id=?,u_val=? where id=?"
         __BuildControl__control75(dataSource.SelectParameters)
         dataSource.ProviderName = Convert.ToString(ConnectionStringsExpressionBuilder.GetConnectionStringProviderName("ConnectionString"), Globalization.CultureInfo.CurrentCulture)
         Return dataSource

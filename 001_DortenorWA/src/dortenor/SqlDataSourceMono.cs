@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 using System.Data.Common;
+using System.Text.RegularExpressions;
 using System.Web.UI.WebControls;
 using Npgsql;
 using NpgsqlTypes;
@@ -32,6 +33,14 @@ namespace dortenor
 
         static void Typed(DbCommand command, ParameterCollection declared, bool untypedText)
         {
+            // "?" placeholders (ODBC style) take the command's parameters in order, untyped as ODBC passed them.
+            int n = 0;
+            command.CommandText = Regex.Replace(command.CommandText, @"\?", m =>
+            {
+                var p = (NpgsqlParameter)command.Parameters[n++];
+                if (p.Value is string) p.NpgsqlDbType = NpgsqlDbType.Unknown;
+                return "@" + p.ParameterName.TrimStart('@', ':');
+            });
             foreach (DbParameter p in command.Parameters)
             {
                 Parameter x = declared[p.ParameterName.TrimStart('@', ':')];
