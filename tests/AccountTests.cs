@@ -7,7 +7,7 @@ using Xunit;
 
 namespace Tests
 {
-    // The account self-service pages (~/Account) and the theme switcher.
+    // The account self-service pages (~/Account).
     public class AccountTests
     {
         // The messages the program would have sent (stubs/Messaging): run/site/App_Data/Messages.
@@ -75,40 +75,6 @@ namespace Tests
 
                 Assert.Contains("ifMainContent", ShellTests.Login(s, name, "newpass1"));
                 Assert.True(SignedIn(s));
-            }
-        }
-
-        [Fact]
-        public void Theme_switcher_stores_the_chosen_theme_in_sys_conf_23()
-        {
-            object before = Site.Scalar("select value_ from sys_conf where id=23");
-            try
-            {
-                using (var s = new Site())
-                {
-                    ShellTests.Login(s);
-                    string page = s.Get("/Account/Manage.aspx");
-                    Match m = Regex.Match(page, "__doPostBack\\(&#39;([^&]*themesMenu)&#39;,&#39;(\\d+)&#39;\\)\">blazing-dark<");
-                    Assert.True(m.Success, page);
-                    var f = ShellTests.Fields(page);
-                    f["__EVENTTARGET"] = m.Groups[1].Value;
-                    f["__EVENTARGUMENT"] = m.Groups[2].Value;
-                    s.Post("/Account/Manage.aspx", f);
-                    Assert.Equal("blazing-dark", Site.Scalar("select value_ from sys_conf where id=23"));
-                    Assert.Contains("SwitcherResources/Content/blazing-dark/bootstrap.min.css", s.Get("/Default2.aspx"));
-                }
-            }
-            finally
-            {
-                using (var c = new Npgsql.NpgsqlConnection(Site.Db))
-                {
-                    c.Open();
-                    using (var cmd = new Npgsql.NpgsqlCommand("update sys_conf set value_=@v where id=23", c))
-                    {
-                        cmd.Parameters.AddWithValue("v", before ?? DBNull.Value);
-                        cmd.ExecuteNonQuery();
-                    }
-                }
             }
         }
     }

@@ -19,8 +19,6 @@ public partial class Manage : System.Web.UI.Page
             Response.Redirect("~/Account/Login.aspx?url=" + Server.UrlEncode(Request.Url.AbsoluteUri));
             return;
         }
-        // The theme menu (sys_conf 23) for the signed-in user.
-        Form.Controls.Add(LoadControl("~/BootstrapThemeSwitcher.ascx"));
         bool hasPassword = Context.GetOwinContext().GetUserManager<CustomUserManager>().HasPassword(User.Identity.GetUserId());
         ChangePassword.Visible = hasPassword;
         CreatePassword.Visible = !hasPassword;
