@@ -44,11 +44,9 @@ public partial class Login : System.Web.UI.Page
         WebApiConfig.user_id = Session["user_id"].ToString();
         WebApiConfig.pages_dt = pages;
 
-        // Back to the page that sent here, when it is on this site.
-        Uri back;
+        // Back to the page that sent here.
         string url = Request.QueryString["url"];
-        Response.Redirect(!string.IsNullOrEmpty(url) && Uri.TryCreate(Request.Url, url, out back) && back.Authority == Request.Url.Authority
-            ? back.PathAndQuery : "~/", false);
+        Response.Redirect(string.IsNullOrEmpty(url) ? "~/" : url, false);
         Context.ApplicationInstance.CompleteRequest();
     }
 

@@ -5,7 +5,6 @@ using System.Web.UI.WebControls;
 using DevExpress.Web;
 using DevExpress.Web.Data;
 using DevExpress.Web.Bootstrap;
-using Npgsql;
 
 // Users of the program (SqlDataSource1: users, password stored as md5(pw) by the data source).
 public partial class userControls_users : dortenor.ControlBase
@@ -64,21 +63,6 @@ public partial class userControls_users : dortenor.ControlBase
             e.Errors[grid.Columns["pw"]] = "أدخل كلمة المرور";
 
         if (e.NewValues["username"] == null || e.NewValues["username"].ToString().Trim().Length == 0)
-        {
             e.Errors[grid.Columns["username"]] = "أدخل إسم المستخدم";
-            return;
-        }
-
-        // A user name is used once (log-in looks users up by it).
-        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().conn_string))
-        using (NpgsqlCommand cmd = new NpgsqlCommand(
-            "select count(*) from users where lower(username)=lower(@username) and id<>@id", conn))
-        {
-            cmd.Parameters.AddWithValue("username", e.NewValues["username"].ToString().Trim());
-            cmd.Parameters.AddWithValue("id", e.IsNewRow || e.Keys["id"] == null ? -1 : Convert.ToInt32(e.Keys["id"]));
-            conn.Open();
-            if (Convert.ToInt64(cmd.ExecuteScalar()) > 0)
-                e.Errors[grid.Columns["username"]] = "إسم المستخدم موجود مسبقا";
-        }
     }
 }
