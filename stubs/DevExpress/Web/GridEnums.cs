@@ -1,5 +1,5 @@
 // Stand-in for DevExpress (commercial, not served): grid enumerations. Numbers the generated VB code writes as
-// integers keep the meaning the code gives them (see the inventory's "integer -> DevExpress enum" list).
+// integers keep the meaning the code gives them.
 namespace DevExpress.Web
 {
     public enum AutoFilterCondition { Default = 0, BeginsWith, EndsWith, Contains, DoesNotContain, Equals, Less, LessOrEqual, Greater, GreaterOrEqual, NotEqual, Like }
