@@ -70,7 +70,7 @@ namespace Tests
             {
                 string path = "/pages/add_account_tree.aspx", page = s.Get(path), phone = "05" + Tag();
                 string key = Regex.Match(page, "data-key=\"([^\"]*)\">\\s*<td>121001</td>").Groups[1].Value;
-                Callback(s, path, page, Grid(page), "UPDATE|" + key + "|{\"acc_name\":\"الصندوق\",\"parent_id\":\"121\",\"acc_type\":\"1\",\"phone\":\"" + phone + "\"}");
+                Callback(s, path, page, Grid(page), "UPDATE|" + key + "|{\"acc_name\":\"الصندوق\",\"acc_no\":\"121001\",\"parent_id\":\"121\",\"acc_type\":\"1\",\"phone\":\"" + phone + "\"}");
                 Assert.Equal(phone, Site.Scalar("select gsm from customers where id=-3 and comp_id=1"));
                 Assert.Equal("الأصول", Site.Scalar("select name from account_tree where id=1"));
             }
