@@ -19,7 +19,8 @@ namespace DB
 {
     /// <summary>
     /// Data layer: every page and user control builds one with define_db*(), which sets db_ and
-    /// conn_string. Errors are written with WriteErrorToFile and answered with null / -1.
+    /// conn_string. Errors are written with WriteErrorToFile and answered with null / -1, but
+    /// query / scalar / exec throw them again.
     /// </summary>
     public class fun
     {
@@ -80,12 +81,12 @@ namespace DB
 
         public string get_sys_conf(string conf_id)
         {
-            return scalar("select value_ from sys_conf where id=@id::int", p("id", conf_id));
+            return try_scalar("select value_ from sys_conf where id=@id::int", p("id", conf_id));
         }
 
         public string get_def_tax()
         {
-            return scalar("select id from tax where is_default=1 and is_active=1 order by id limit 1");
+            return try_scalar("select id from tax where is_default=1 and is_active=1 order by id limit 1");
         }
 
         #endregion
@@ -99,9 +100,28 @@ namespace DB
             return conn;
         }
 
-        private static NpgsqlParameter p(string name, object value)
+        // conn when given (opened here when it was closed), else a new one; close: whether the
+        // caller closes it after.
+        private NpgsqlConnection open(NpgsqlConnection conn, out bool close)
+        {
+            close = false;
+            if (conn == null) conn = open();
+            else if (conn.State != ConnectionState.Open) conn.Open();
+            else return conn;
+            close = true;
+            return conn;
+        }
+
+        public static NpgsqlParameter p(string name, object value)
         {
             return new NpgsqlParameter(name, value ?? DBNull.Value);
+        }
+
+        private static NpgsqlCommand command(string sql, NpgsqlConnection conn, NpgsqlTransaction tr, NpgsqlParameter[] ps)
+        {
+            NpgsqlCommand cmd = new NpgsqlCommand(sql, conn, tr);
+            foreach (NpgsqlParameter x in ps) cmd.Parameters.Add(x.Clone());
+            return cmd;
         }
 
         private static void log_sql(Exception ex, string sql)
@@ -109,57 +129,21 @@ namespace DB
             WriteErrorToFile(new Exception("SQL: " + sql, ex));
         }
 
-        private DataTable query(string sql, params NpgsqlParameter[] ps)
+        // Parameterised SQL: query, scalar and exec write a failed statement to the error file and
+        // throw again; the first commit's entry points (Get_Data, excute_query, ExecuteTransaction)
+        // and the lookups below answer null / -1 instead (try_query, try_scalar).
+        public DataTable query(string sql, params NpgsqlParameter[] ps)
         {
+            return query(sql, null, ps);
+        }
+
+        private DataTable query(string sql, NpgsqlConnection conn, NpgsqlParameter[] ps)
+        {
+            bool close = false;
             try
             {
-                using (NpgsqlConnection conn = open())
-                using (NpgsqlCommand cmd = new NpgsqlCommand(sql, conn))
-                {
-                    cmd.Parameters.AddRange(ps);
-                    using (NpgsqlDataReader r = cmd.ExecuteReader())
-                    {
-                        DataTable dt = new DataTable();
-                        dt.Load(r);
-                        return dt;
-                    }
-                }
-            }
-            catch (Exception ex)
-            {
-                log_sql(ex, sql);
-                return null;
-            }
-        }
-
-        private string scalar(string sql, params NpgsqlParameter[] ps)
-        {
-            DataTable dt = query(sql, ps);
-            if (dt == null || dt.Rows.Count == 0 || dt.Columns.Count == 0 || dt.Rows[0][0] == DBNull.Value)
-                return null;
-            return dt.Rows[0][0].ToString();
-        }
-
-        private double scalar_double(string sql, double default_, params NpgsqlParameter[] ps)
-        {
-            string s = scalar(sql, ps);
-            double d;
-            return s != null && double.TryParse(s, out d) ? d : default_;
-        }
-
-        public DataTable Get_Data(string sql)
-        {
-            return query(sql);
-        }
-
-        public DataTable Get_Data_b(string sql, NpgsqlConnection conn)
-        {
-            if (conn == null) return Get_Data(sql);
-            bool opened = false;
-            try
-            {
-                if (conn.State != ConnectionState.Open) { conn.Open(); opened = true; }
-                using (NpgsqlCommand cmd = new NpgsqlCommand(sql, conn))
+                conn = open(conn, out close);
+                using (NpgsqlCommand cmd = command(sql, conn, null, ps))
                 using (NpgsqlDataReader r = cmd.ExecuteReader())
                 {
                     DataTable dt = new DataTable();
@@ -170,12 +154,93 @@ namespace DB
             catch (Exception ex)
             {
                 log_sql(ex, sql);
-                return null;
+                throw;
             }
             finally
             {
-                if (opened) conn.Close();
+                if (close) conn.Close();
             }
+        }
+
+        // The first column of the first row as text; null when there is none or it is null.
+        public string scalar(string sql, params NpgsqlParameter[] ps)
+        {
+            DataTable dt = query(sql, ps);
+            if (dt.Rows.Count == 0 || dt.Columns.Count == 0 || dt.Rows[0][0] == DBNull.Value)
+                return null;
+            return dt.Rows[0][0].ToString();
+        }
+
+        // All statements in one transaction, each with all of ps (blank ones skipped); the sum of
+        // the rows they changed.
+        public int exec(string[] sqls, params NpgsqlParameter[] ps)
+        {
+            return exec(sqls, null, ps);
+        }
+
+        private int exec(string[] sqls, NpgsqlConnection conn, NpgsqlParameter[] ps)
+        {
+            bool close = false;
+            string current = null;
+            try
+            {
+                conn = open(conn, out close);
+                using (NpgsqlTransaction tr = conn.BeginTransaction())
+                {
+                    int count = 0;
+                    foreach (string sql in sqls)
+                    {
+                        current = sql;
+                        if (string.IsNullOrWhiteSpace(sql)) continue;
+                        using (NpgsqlCommand cmd = command(sql, conn, tr, ps))
+                        {
+                            int n = cmd.ExecuteNonQuery();
+                            if (n > 0) count += n;
+                        }
+                    }
+                    tr.Commit();
+                    return count;
+                }
+            }
+            catch (Exception ex)
+            {
+                log_sql(ex, current);
+                throw;
+            }
+            finally
+            {
+                if (close) conn.Close();
+            }
+        }
+
+        private DataTable try_query(string sql, params NpgsqlParameter[] ps)
+        {
+            try { return query(sql, ps); }
+            catch { return null; }
+        }
+
+        private string try_scalar(string sql, params NpgsqlParameter[] ps)
+        {
+            try { return scalar(sql, ps); }
+            catch { return null; }
+        }
+
+        private double scalar_double(string sql, double default_, params NpgsqlParameter[] ps)
+        {
+            string s = try_scalar(sql, ps);
+            double d;
+            return s != null && double.TryParse(s, out d) ? d : default_;
+        }
+
+        public DataTable Get_Data(string sql)
+        {
+            return try_query(sql);
+        }
+
+        public DataTable Get_Data_b(string sql, NpgsqlConnection conn)
+        {
+            try { return query(sql, conn, new NpgsqlParameter[0]); }
+            catch { return null; }
         }
 
         public async Task<DataTable> Get_Data_async(string sql)
@@ -203,7 +268,7 @@ namespace DB
 
         public string excute_query(string sql)
         {
-            return scalar(sql);
+            return try_scalar(sql);
         }
 
         public int excute_query_update_del(string sql)
@@ -230,7 +295,7 @@ namespace DB
 
         public List<ArrayList> excute_query_list(string sql)
         {
-            DataTable dt = query(sql);
+            DataTable dt = try_query(sql);
             if (dt == null) return null;
             List<ArrayList> rows = new List<ArrayList>();
             foreach (DataRow row in dt.Rows)
@@ -261,39 +326,8 @@ namespace DB
 
         public int ExecuteTransaction(string[] sqls, NpgsqlConnection conn)
         {
-            bool own = conn == null;
-            bool opened = false;
-            string current = null;
-            try
-            {
-                if (own) conn = open();
-                else if (conn.State != ConnectionState.Open) { conn.Open(); opened = true; }
-                using (NpgsqlTransaction tr = conn.BeginTransaction())
-                {
-                    int count = 0;
-                    foreach (string sql in sqls)
-                    {
-                        current = sql;
-                        if (string.IsNullOrWhiteSpace(sql)) continue;
-                        using (NpgsqlCommand cmd = new NpgsqlCommand(sql, conn, tr))
-                        {
-                            int n = cmd.ExecuteNonQuery();
-                            if (n > 0) count += n;
-                        }
-                    }
-                    tr.Commit();
-                    return count;
-                }
-            }
-            catch (Exception ex)
-            {
-                log_sql(ex, current);
-                return -1;
-            }
-            finally
-            {
-                if (conn != null && (own || opened)) conn.Close();
-            }
+            try { return exec(sqls, conn, new NpgsqlParameter[0]); }
+            catch { return -1; }
         }
 
         public void insert_log(string text)
@@ -353,7 +387,7 @@ namespace DB
         public DataTable get_open_tr(string p_id, string comp_id)
         {
             // Same fields, in the same order, as the opening-entry list hands to add_open_tr.aspx.
-            return query(@"select a.id, b.id b_id,b.name cus_name,a.date_,
+            return try_query(@"select a.id, b.id b_id,b.name cus_name,a.date_,
 (case when a.cus_id=b.id then a.out else 0 end) cr_amount,
 (case when a.t_cus_id=b.id then a.out else 0 end) db_amount,a.remarks,c.name curr_name,
 (select name from customers where id=a.fund_id) fund_name,
@@ -368,14 +402,14 @@ order by a.id limit 1", p("comp", comp_id), p("p_id", p_id));
         {
             // "-1"/"-2": the company's special (negative id) branch of that number; "0": its first
             // real branch. Falls back to the first real branch, then to the parameter itself.
-            string id = scalar(@"select id from branches where comp_id=@comp::int
+            string id = try_scalar(@"select id from branches where comp_id=@comp::int
  and (id=@param::int or id>=0) order by (id=@param::int) desc, id limit 1", p("comp", comp_id), p("param", param));
             return id ?? param;
         }
 
         public string[] get_account_id(string name, string comp_id)
         {
-            DataTable dt = query("select id::text,name from customers where name=@name and comp_id=@comp::int order by id limit 1",
+            DataTable dt = try_query("select id::text,name from customers where name=@name and comp_id=@comp::int order by id limit 1",
                 p("name", name), p("comp", comp_id));
             return dt == null || dt.Rows.Count == 0 ? null : new string[] { dt.Rows[0][0].ToString(), dt.Rows[0][1].ToString() };
         }
@@ -401,14 +435,14 @@ where session_id=@s and user_id=@u::int and (nullif(@tr,'') is null or p_id=null
         public string get_doc_tr_id2()
         {
             // Next voucher id, past both saved vouchers and vouchers being edited.
-            return scalar(@"select greatest((select COALESCE(max(p_id),0) from transactions),
+            return try_scalar(@"select greatest((select COALESCE(max(p_id),0) from transactions),
  (select COALESCE(max(p_id),0) from tr_p_temps))+1");
         }
 
         public int get_doc_tr_id_check2(string doc_ref_no, int type, string tr_id, string comp_id)
         {
             // Count of saved vouchers of this type that already hold the voucher id tr_id.
-            string s = scalar(@"select count(*) from transactions where bill_id=-3 and p_id<>0 and tr_type=@type
+            string s = try_scalar(@"select count(*) from transactions where bill_id=-3 and p_id<>0 and tr_type=@type
  and comp_id=@comp::int and p_id::text=@tr", p("type", type), p("comp", comp_id), p("tr", tr_id ?? ""));
             return s == null ? 0 : int.Parse(s);
         }
@@ -416,7 +450,7 @@ where session_id=@s and user_id=@u::int and (nullif(@tr,'') is null or p_id=null
         public int get_doc_tr_id_check3(string doc_ref_no, int type, string tr_id, string fund_name, string comp_id)
         {
             // Count of other vouchers of this type and fund that already use the number doc_ref_no.
-            string s = scalar(@"select count(*) from transactions a where a.bill_id=-3 and a.p_id<>0 and a.tr_type=@type
+            string s = try_scalar(@"select count(*) from transactions a where a.bill_id=-3 and a.p_id<>0 and a.tr_type=@type
  and a.comp_id=@comp::int and a.p_ref_no::text=@no and a.p_id::text<>@tr
  and a.cash_id=(select id from customers where name=@fund and comp_id=@comp::int limit 1)",
                 p("type", type), p("comp", comp_id), p("no", doc_ref_no ?? ""), p("tr", tr_id ?? ""), p("fund", fund_name));
@@ -429,7 +463,7 @@ where session_id=@s and user_id=@u::int and (nullif(@tr,'') is null or p_id=null
             HttpContext ctx = HttpContext.Current;
             string tr_type = ctx != null && ctx.Session != null && ctx.Session["tr_type"] != null
                 ? ctx.Session["tr_type"].ToString() : null;
-            string s = scalar(@"select count(*) from bills where comp_id=@comp::int and bill_no2::text=@no
+            string s = try_scalar(@"select count(*) from bills where comp_id=@comp::int and bill_no2::text=@no
  and (@type::int is null or tr_type=@type::int)", p("comp", comp_id), p("no", doc_ref_no ?? ""), p("type", tr_type));
             return s == null ? 0 : int.Parse(s);
         }
@@ -438,7 +472,7 @@ where session_id=@s and user_id=@u::int and (nullif(@tr,'') is null or p_id=null
         {
             // Foreign currencies on the lines being edited (p_id below zero is a document kind
             // code, not a voucher id, and does not filter).
-            return query(@"select distinct c.id,c.name from tr_p_temps a,currency c
+            return try_query(@"select distinct c.id,c.name from tr_p_temps a,currency c
 where (c.id=a.curr_id or c.id=a.p_curr_id) and c.id<>0 and a.session_id=@s and a.user_id=@u::int
 and (@p::bigint<0 or a.p_id=@p::bigint) order by c.id", p("s", session_id), p("u", user_id), p("p", p_id));
         }
@@ -455,7 +489,7 @@ and (@p::bigint<0 or a.p_id=@p::bigint) order by c.id", p("s", session_id), p("u
         {
             // By name, item barcode or unit barcode: id, name and the unit name that matched
             // (the base unit unless a unit barcode matched).
-            DataTable dt = query(@"select a.id::text,a.name,COALESCE(
+            DataTable dt = try_query(@"select a.id::text,a.name,COALESCE(
  (select u.name from unit_item ui,units u where ui.unit_id=u.id and ui.item_id=a.id and ui.barcode=@name limit 1),
  (select u.name from units u where u.id=a.unit_id),'') unit_name
 from items a where a.comp_id=@comp::int and a.is_active=1
@@ -467,7 +501,7 @@ order by (a.name=@name) desc,a.id limit 1", p("name", item_name), p("comp", comp
 
         public string[] get_item_id2(string item_name, string comp_id)
         {
-            DataTable dt = query("select id::text,name from items where name=@name and comp_id=@comp::int order by id desc limit 1",
+            DataTable dt = try_query("select id::text,name from items where name=@name and comp_id=@comp::int order by id desc limit 1",
                 p("name", item_name), p("comp", comp_id));
             return dt == null || dt.Rows.Count == 0 ? null : new string[] { dt.Rows[0][0].ToString(), dt.Rows[0][1].ToString() };
         }
@@ -539,7 +573,7 @@ order by (a.name=@name) desc,a.id limit 1", p("name", item_name), p("comp", comp
                 ? "select br_id,item_name,item_qty,item_date from get_item_qty_e_date(@tr,@item,@br,@type,@back,@all,@u::int,@s)"
                 : @"select br_id,item_name,sum(item_qty) item_qty,null::date item_date
  from get_item_qty_e_date(@tr,@item,@br,@type,@back,@all,@u::int,@s) group by br_id,item_name";
-            return query(sql, p("tr", tr_id), p("item", item_no), p("br", br_id), p("type", tr_type),
+            return try_query(sql, p("tr", tr_id), p("item", item_no), p("br", br_id), p("type", tr_type),
                 p("back", is_back), p("all", show_all), p("u", user_id), p("s", session_id));
         }
 
@@ -685,14 +719,14 @@ from bills b left join companies c on c.id=b.comp_id left join customers cu on c
 
         public DataTable get_bill_info_qr(string comp_id, string tr_id, string tr_type)
         {
-            return query(bill_hdr_sql + " where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int",
+            return try_query(bill_hdr_sql + " where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int",
                 p("id", tr_id), p("comp", comp_id), p("type", tr_type));
         }
 
         public DataTable get_bill_info2(string tr_id)
         {
             // Thermal print header: f5 = return flag, f7 = document kind, total = net.
-            return query(@"select h.*,h.is_back f5,h.tr_name f7,h.tot_amount total from (" + bill_hdr_sql
+            return try_query(@"select h.*,h.is_back f5,h.tr_name f7,h.tot_amount total from (" + bill_hdr_sql
                 + " where b.id=@id::int) h", p("id", tr_id));
         }
 
@@ -700,7 +734,7 @@ from bills b left join companies c on c.id=b.comp_id left join customers cu on c
         {
             // Thermal print lines: f2 no, f3 date, f4 customer, f5 item, f6 line total, f7 qty,
             // f11 bill remarks, f13 line remark ("." = none), f14 unit price, f15 unit.
-            return query(@"select b.id f1,b.bill_no2::text f2,b.date_::text f3,COALESCE(cu.name,b.param2,'') f4,
+            return try_query(@"select b.id f1,b.bill_no2::text f2,b.date_::text f3,COALESCE(cu.name,b.param2,'') f4,
  i.name f5,round(COALESCE(t.qty,0)*COALESCE(t.u_val,1)*COALESCE(nullif(t.sls_u_price,0),t.cost_price,0),3) f6,
  COALESCE(t.qty,0) f7,COALESCE(b.remarks,'') f11,COALESCE(nullif(t.remark,''),'.') f13,
  round(COALESCE(t.u_val,1)*COALESCE(nullif(t.sls_u_price,0),t.cost_price,0),3) f14,
@@ -712,7 +746,7 @@ where b.id=@id::int order by t.id", p("id", tr_id));
 
         public invoice_item[] get_bill_info_items(string comp_id, string tr_id, string tr_type)
         {
-            DataTable dt = query(@"select t.item_id::text id,i.name,COALESCE(u.name,'') unit_name,COALESCE(t.qty,0) qty,
+            DataTable dt = try_query(@"select t.item_id::text id,i.name,COALESCE(u.name,'') unit_name,COALESCE(t.qty,0) qty,
  COALESCE(t.u_val,1)*COALESCE(nullif(t.sls_u_price,0),t.cost_price,0) price
 from bills b join bill_transactions t on t.bill_id=b.id join items i on i.id=t.item_id left join units u on u.id=t.unit_id
 where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int order by t.id",
@@ -725,7 +759,7 @@ where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int order by t
 
         public DataTable header_info(string comp_id)
         {
-            return query("select id,name,address,gsm,tax_no,logo,param1,param2 from companies where id=@comp::int", p("comp", comp_id));
+            return try_query("select id,name,address,gsm,tax_no,logo,param1,param2 from companies where id=@comp::int", p("comp", comp_id));
         }
 
         public string get_thermal_remarks()
@@ -816,7 +850,7 @@ where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int order by t
             // Brings the database to app_ver: when its app_ver row is missing, applies the shipped
             // database/*.sql scripts in name order (each in its own transaction) and records the
             // row once all of them succeeded.
-            if (scalar("select name from app_ver where name=@v", p("v", app_ver)) != null) return;
+            if (try_scalar("select name from app_ver where name=@v", p("v", app_ver)) != null) return;
             string dir = ConfigurationManager.AppSettings["db_scripts"];
             if (string.IsNullOrEmpty(dir) && HttpRuntime.AppDomainAppPath != null)
                 dir = Path.Combine(HttpRuntime.AppDomainAppPath, "database");
@@ -836,20 +870,8 @@ where b.id=@id::int and b.comp_id=@comp::int and b.tr_type=@type::int order by t
                 }
             }
             if (!ok) return;
-            try
-            {
-                using (NpgsqlConnection conn = open())
-                using (NpgsqlCommand cmd = new NpgsqlCommand(
-                    "insert into app_ver(name) select @v where not exists(select 1 from app_ver where name=@v)", conn))
-                {
-                    cmd.Parameters.Add(p("v", app_ver));
-                    cmd.ExecuteNonQuery();
-                }
-            }
-            catch (Exception ex)
-            {
-                WriteErrorToFile(ex);
-            }
+            try { exec(new[] { "insert into app_ver(name) select @v where not exists(select 1 from app_ver where name=@v)" }, p("v", app_ver)); }
+            catch { } // exec wrote the error
         }
 
         public void read_imei()
