@@ -17,7 +17,7 @@ public partial class BootstrapThemeSwitcher : System.Web.UI.UserControl
     protected override void OnInit(EventArgs e)
     {
         base.OnInit(e);
-        string current = trs_sql.scalar(new DB.fun().get_conn_string(), "select value_ from sys_conf where id=23");
+        string current = new DB.fun().scalar("select value_ from sys_conf where id=23");
         foreach (string t in themes)
         {
             MenuItem item = themesMenu.Items.Add(t, t);
@@ -29,8 +29,8 @@ public partial class BootstrapThemeSwitcher : System.Web.UI.UserControl
     protected void themesMenu_ItemClick(object source, BootstrapMenuItemEventArgs e)
     {
         if (!Page.User.Identity.IsAuthenticated) return;
-        trs_sql.exec(new DB.fun().get_conn_string(), new[] { "insert into sys_conf(id, value_) values (23, @theme) on conflict (id) do update set value_=excluded.value_" },
-            trs_sql.p("theme", e.Item.Name));
+        new DB.fun().exec(new[] { "insert into sys_conf(id, value_) values (23, @theme) on conflict (id) do update set value_=excluded.value_" },
+            DB.fun.p("theme", e.Item.Name));
         Page.ClientScript.RegisterStartupScript(GetType(), "reload", "window.top.location.href = window.top.location.href;", true);
     }
 }

@@ -28,10 +28,9 @@ public class CustomUserStore
     // role until the administrator gives one on the users screen.
     public Task CreateAsync(CustomUser user)
     {
-        user.Id = trs_sql.scalar(new DB.fun().get_conn_string(),
-            @"insert into users(name, username, pw, email, is_active, br_id, all_br, admin_br, email_confirmed, security_stamp)
+        user.Id = new DB.fun().scalar(@"insert into users(name, username, pw, email, is_active, br_id, all_br, admin_br, email_confirmed, security_stamp)
               values (@username, @username, @pw, @email, 1, (select min(id) from branches where coalesce(is_active,1)=1), 0, 0, 0, @stamp) returning id",
-            trs_sql.p("username", user.UserName), trs_sql.p("pw", user.pw), trs_sql.p("email", user.Email), trs_sql.p("stamp", user.SecurityStamp));
+            DB.fun.p("username", user.UserName), DB.fun.p("pw", user.pw), DB.fun.p("email", user.Email), DB.fun.p("stamp", user.SecurityStamp));
         return Task.FromResult(0);
     }
 
@@ -50,11 +49,11 @@ public class CustomUserStore
     // What the identity classes change: the password, the e-mail, the phone, their confirmation and the stamp.
     public Task UpdateAsync(CustomUser user)
     {
-        trs_sql.exec(new DB.fun().get_conn_string(), new[] { @"update users set pw=@pw, email=@email, email_confirmed=@email_confirmed,
+        new DB.fun().exec(new[] { @"update users set pw=@pw, email=@email, email_confirmed=@email_confirmed,
             phone=@phone, phone_confirmed=@phone_confirmed, security_stamp=@stamp where id=@id::int" },
-            trs_sql.p("pw", user.pw), trs_sql.p("email", user.Email), trs_sql.p("email_confirmed", user.EmailConfirmed ? 1 : 0),
-            trs_sql.p("phone", user.PhoneNumber), trs_sql.p("phone_confirmed", user.PhoneNumberConfirmed ? 1 : 0),
-            trs_sql.p("stamp", user.SecurityStamp), trs_sql.p("id", user.Id));
+            DB.fun.p("pw", user.pw), DB.fun.p("email", user.Email), DB.fun.p("email_confirmed", user.EmailConfirmed ? 1 : 0),
+            DB.fun.p("phone", user.PhoneNumber), DB.fun.p("phone_confirmed", user.PhoneNumberConfirmed ? 1 : 0),
+            DB.fun.p("stamp", user.SecurityStamp), DB.fun.p("id", user.Id));
         return Task.FromResult(0);
     }
 

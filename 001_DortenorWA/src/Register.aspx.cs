@@ -27,7 +27,7 @@ public partial class Register : System.Web.UI.Page
             return;
         }
         // A user name is used once, whatever its case (as the users screen checks).
-        if (trs_sql.scalar(new DB.fun().get_conn_string(), "select count(*) from users where lower(username)=lower(@username)", trs_sql.p("username", name)) != "0")
+        if (new DB.fun().scalar("select count(*) from users where lower(username)=lower(@username)", DB.fun.p("username", name)) != "0")
         {
             ErrorMessage.Text = HttpUtility.HtmlEncode("Name " + name + " is already taken.");
             return;

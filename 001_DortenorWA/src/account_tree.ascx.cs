@@ -43,7 +43,7 @@ public partial class userControls_account_tree : dortenor.ControlBase
     {
         e.Cancel = true;
         if (!pageAdd) return;
-        string err = account_tree_sql.add(get_conn_string(), false, company(), e.NewValues["acc_type"], e.NewValues["acc_name"], e.NewValues["parent_id"],
+        string err = account_tree_sql.add(define_db(), false, company(), e.NewValues["acc_type"], e.NewValues["acc_name"], e.NewValues["parent_id"],
             e.NewValues["phone"], e.NewValues["email"], e.NewValues["address"], e.NewValues["vat_no"]);
         if (err.Length > 0) throw new Exception(err);
         ASPxGridView1.CancelEdit();
@@ -54,7 +54,7 @@ public partial class userControls_account_tree : dortenor.ControlBase
     {
         e.Cancel = true;
         if (!pageEdit) return;
-        account_tree_sql.update(get_conn_string(), false, company(), e.OldValues["acc_type"], e.Keys[0], e.NewValues["acc_name"], e.NewValues["parent_id"],
+        account_tree_sql.update(define_db(), false, company(), e.OldValues["acc_type"], e.Keys[0], e.NewValues["acc_name"], e.NewValues["parent_id"],
             e.NewValues["phone"], e.NewValues["email"], e.NewValues["address"], e.NewValues["vat_no"]);
         ASPxGridView1.CancelEdit();
         ASPxGridView1.DataBind();
@@ -63,7 +63,7 @@ public partial class userControls_account_tree : dortenor.ControlBase
     protected void ASPxGridView1_RowDeleting(object sender, ASPxDataDeletingEventArgs e)
     {
         e.Cancel = true;
-        if (!pageDelete || !account_tree_sql.delete(get_conn_string(), false, company(), e.Values["acc_type"], e.Keys[0]))
+        if (!pageDelete || !account_tree_sql.delete(define_db(), false, company(), e.Values["acc_type"], e.Keys[0]))
             ASPxGridView1.JSProperties["cpError"] = true;
         ASPxGridView1.DataBind();
     }

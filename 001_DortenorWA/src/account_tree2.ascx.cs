@@ -70,7 +70,7 @@ public abstract class account_tree_view : dortenor.ControlBase
         e.Cancel = true;
         if (!pageAdd) return;
         object p = e.NewValues["parent_id"] ?? (parent.Length > 0 ? parent : null);
-        string err = account_tree_sql.add(get_conn_string(), cc, company(), e.NewValues["acc_type"], e.NewValues["acc_name"], p,
+        string err = account_tree_sql.add(define_db(), cc, company(), e.NewValues["acc_type"], e.NewValues["acc_name"], p,
             e.NewValues["phone"], e.NewValues["email"], e.NewValues["address"], e.NewValues["vat_no"]);
         if (err.Length > 0) throw new Exception(err);
         ASPxGridView1.CancelEdit();
@@ -83,7 +83,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     {
         e.Cancel = true;
         if (!pageEdit) return;
-        account_tree_sql.update(get_conn_string(), cc, company(), e.Keys["acc_type"], e.Keys["acc_id"], e.NewValues["acc_name"], e.NewValues["parent_id"],
+        account_tree_sql.update(define_db(), cc, company(), e.Keys["acc_type"], e.Keys["acc_id"], e.NewValues["acc_name"], e.NewValues["parent_id"],
             e.NewValues["phone"], e.NewValues["email"], e.NewValues["address"], e.NewValues["vat_no"]);
         ASPxGridView1.CancelEdit();
         ASPxGridView1.JSProperties["cpParentValue"] = parent;
@@ -93,7 +93,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     protected void ASPxGridView1_RowDeleting(object sender, ASPxDataDeletingEventArgs e)
     {
         e.Cancel = true;
-        if (pageDelete && account_tree_sql.delete(get_conn_string(), cc, company(), e.Keys["acc_type"], e.Keys["acc_id"]))
+        if (pageDelete && account_tree_sql.delete(define_db(), cc, company(), e.Keys["acc_type"], e.Keys["acc_id"]))
             ASPxGridView1.JSProperties["cpParentValue"] = parent;
         ASPxGridView1.DataBind();
     }
@@ -119,7 +119,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     {
         if (e.Parameters != null && e.Parameters.Length > 0)
         {
-            string id = account_tree_sql.node_id(get_conn_string(), cc, company(), e.Parameters);
+            string id = account_tree_sql.node_id(define_db(), cc, company(), e.Parameters);
             if (id != null) parent = id;
         }
         ASPxGridView1.DataBind();
@@ -128,7 +128,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     protected void ASPxGridView1_ToolbarItemClick(object source, BootstrapGridViewToolbarItemClickEventArgs e)
     {
         if (((GridToolbarItem)e.Item).Name != "Print") return;
-        DataTable dt = account_tree_sql.chart(get_conn_string(), cc, company());
+        DataTable dt = account_tree_sql.chart(define_db(), cc, company());
         dt.TableName = "inp_table";  // table_print takes an unnamed table for no input
         Session["inp_table"] = dt;
         Session["inp_title"] = cc ? "مراكز التكلفة" : "دليل الحسابات";
@@ -139,7 +139,7 @@ public abstract class account_tree_view : dortenor.ControlBase
     protected void ASPxComboBox_OnItemsRequestedByFilterCondition_SQL(object source, ListEditItemsRequestedByFilterConditionEventArgs e)
     {
         var cmb = (ASPxComboBox)source;
-        cmb.DataSource = account_tree_sql.search(get_conn_string(), cc, company(), e.Filter, e.BeginIndex, e.EndIndex);
+        cmb.DataSource = account_tree_sql.search(define_db(), cc, company(), e.Filter, e.BeginIndex, e.EndIndex);
         cmb.DataBind();
     }
 
@@ -147,13 +147,13 @@ public abstract class account_tree_view : dortenor.ControlBase
     {
         if (e.Value == null) return;
         var cmb = (ASPxComboBox)source;
-        cmb.DataSource = account_tree_sql.search(get_conn_string(), cc, company(), e.Value.ToString(), 0, 0);
+        cmb.DataSource = account_tree_sql.search(define_db(), cc, company(), e.Value.ToString(), 0, 0);
         cmb.DataBind();
     }
 
     protected void treeView_VirtualModeCreateChildren(object source, TreeViewVirtualModeCreateChildrenEventArgs e)
     {
-        foreach (DataRow r in account_tree_sql.children(get_conn_string(), cc, company(), e.NodeName).Rows)
+        foreach (DataRow r in account_tree_sql.children(define_db(), cc, company(), e.NodeName).Rows)
             e.Children.Add(new TreeViewVirtualNode(r["id"].ToString(), r["name"].ToString()) { IsLeaf = !(bool)r["has_children"] });
     }
 

@@ -38,11 +38,11 @@ public class userControls_add_curr_price : dortenor.ControlBase
             ASPxCallbackPanel_add_curr.JSProperties["cp_error"] = true;
             return;
         }
-        int n = trs_sql.exec(define_db().conn_string, new[] {
+        int n = define_db().exec(new[] {
             "insert into currency_price(curr_id,f_date,price) select id,@d::date,abs(@v::numeric) from currency where name=@n and id<>0 order by id limit 1",
             "update tr_p_temps set curr_id=curr_id where (curr_id<>0 or p_curr_id<>0) and user_id=@u::int and session_id=@s" },
-            trs_sql.p("d", date.ToString("yyyy-MM-dd")), trs_sql.p("v", price.ToString(System.Globalization.CultureInfo.InvariantCulture)),
-            trs_sql.p("n", name), trs_sql.p("u", Session["user_id"].ToString()), trs_sql.p("s", Session["session_id"].ToString()));
+            DB.fun.p("d", date.ToString("yyyy-MM-dd")), DB.fun.p("v", price.ToString(System.Globalization.CultureInfo.InvariantCulture)),
+            DB.fun.p("n", name), DB.fun.p("u", Session["user_id"].ToString()), DB.fun.p("s", Session["session_id"].ToString()));
         ASPxCallbackPanel_add_curr.JSProperties["cp_added"] = n > 0;
         ASPxPopupControl_add_curr.ShowOnPageLoad = false;
     }

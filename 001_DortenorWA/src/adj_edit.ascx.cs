@@ -57,8 +57,6 @@ public class userControls_adj_edit : dortenor.ControlBase
         br_id = Session["br_id"].ToString();
     }
 
-    string conn() { DB.fun db_ = define_db(); return db_.conn_string ?? db_.get_conn_string(); }
-
     static object num(object v)
     {
         double d;
@@ -145,18 +143,18 @@ public class userControls_adj_edit : dortenor.ControlBase
 
     void reset_table()
     {
-        trs_sql.exec(conn(), new[] { "delete from items_temp where check_user(user_id,@u) and session_id=@s" },
-            trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+        define_db().exec(new[] { "delete from items_temp where check_user(user_id,@u) and session_id=@s" },
+            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void get_temp_TRS(string bill_id)
     {
         reset_table();
-        trs_sql.exec(conn(), new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
+        define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
 base_unit,tax_id,t_val,discount_id,d_val,e_date,session_id,user_id)
 select item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,
 base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions where bill_id=@id" },
-            trs_sql.p("id", integer(bill_id)), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+            DB.fun.p("id", integer(bill_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void reset_fields(bool isNew)
@@ -182,8 +180,8 @@ base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions whe
 
     void set_doc_no()
     {
-        string max_no = trs_sql.scalar(conn(), "select max(COALESCE(bill_no2,0)::numeric)+1 from bills where comp_id=@c and tr_type=@t",
-            trs_sql.p("c", integer(comp_id)), trs_sql.p("t", tr_type));
+        string max_no = define_db().scalar("select max(COALESCE(bill_no2,0)::numeric)+1 from bills where comp_id=@c and tr_type=@t",
+            DB.fun.p("c", integer(comp_id)), DB.fun.p("t", tr_type));
         doc_ref_no.Text = string.IsNullOrEmpty(max_no) ? "1" : max_no;
     }
 
@@ -193,11 +191,11 @@ base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions whe
     {
         object date = adds() ? v["e_date"] : v["item_date"];
         return new[] {
-            trs_sql.p("item", integer(v["item_id"])), trs_sql.p("unit", Convert.ToString(v["unit_id"])),
-            trs_sql.p("qty", Math.Abs(Convert.ToDouble(num(v["qty"]) is double q ? q : 0))),
-            trs_sql.p("price", Math.Abs(num(v["item_price"]) is double pr ? pr : 0)),
-            trs_sql.p("remark", Convert.ToString(v["remark"])), trs_sql.p("edate", day(date)),
-            trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])), trs_sql.p("no", integer(key)) };
+            DB.fun.p("item", integer(v["item_id"])), DB.fun.p("unit", Convert.ToString(v["unit_id"])),
+            DB.fun.p("qty", Math.Abs(Convert.ToDouble(num(v["qty"]) is double q ? q : 0))),
+            DB.fun.p("price", Math.Abs(num(v["item_price"]) is double pr ? pr : 0)),
+            DB.fun.p("remark", Convert.ToString(v["remark"])), DB.fun.p("edate", day(date)),
+            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])), DB.fun.p("no", integer(key)) };
     }
 
     bool valid_line(OrderedDictionary v)
@@ -208,7 +206,7 @@ base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions whe
     int insert_row(OrderedDictionary v)
     {
         if (!valid_line(v)) return 0;
-        return trs_sql.exec(conn(), new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,e_date,user_id,session_id)
+        return define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,e_date,user_id,session_id)
 values(@item,(select item_type_id from items where id=@item),@qty,@qty,@qty,get_item_base_price(@item,@unit,@price::numeric),0,@remark,
 (select id from units where name=@unit),(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),
 (select unit_id from items where id=@item),@edate,@u,@s)" }, line(v, null));
@@ -217,7 +215,7 @@ values(@item,(select item_type_id from items where id=@item),@qty,@qty,@qty,get_
     int update_row(OrderedDictionary v, OrderedDictionary keys)
     {
         if (!valid_line(v)) return 0;
-        return trs_sql.exec(conn(), new[] { @"update items_temp set item_id=@item,item_type_id=(select item_type_id from items where id=@item),
+        return define_db().exec(new[] { @"update items_temp set item_id=@item,item_type_id=(select item_type_id from items where id=@item),
 qty=@qty,qty_t=@qty,qty_pr=@qty,price=get_item_base_price(@item,@unit,@price::numeric),remark=@remark,unit_id=(select id from units where name=@unit),
 u_val=(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),e_date=@edate
 where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
@@ -226,8 +224,8 @@ where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
     int delete_row(OrderedDictionary keys)
     {
         if (keys["id"] == null) return 0;
-        return trs_sql.exec(conn(), new[] { "delete from items_temp where no_=@no and session_id=@s and user_id=@u" },
-            trs_sql.p("no", integer(keys["id"])), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+        return define_db().exec(new[] { "delete from items_temp where no_=@no and session_id=@s and user_id=@u" },
+            DB.fun.p("no", integer(keys["id"])), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void refresh_gv()
@@ -250,22 +248,22 @@ where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
             redirect_login();
             return;
         }
-        string c = conn();
-        object id = edit ? integer(Session["adj_tr_id"]) : integer(trs_sql.scalar(c, "select COALESCE(max(id),0)+1 from bills"));
+        DB.fun c = define_db();
+        object id = edit ? integer(Session["adj_tr_id"]) : integer(c.scalar("select COALESCE(max(id),0)+1 from bills"));
         var ps = new[] {
-            trs_sql.p("id", id), trs_sql.p("t", tr_type), trs_sql.p("date", day(date_.Value) is DateTime d ? d : DateTime.Now.Date),
-            trs_sql.p("amount", Convert.ToDouble(GetTotalSummaryValue1())), trs_sql.p("no", num(doc_ref_no.Text)),
-            trs_sql.p("remarks", remarks.Text ?? ""), trs_sql.p("br", integer(br_name.Value)), trs_sql.p("adj", integer(ASPxRadioButtonList2.Value)),
-            trs_sql.p("c", integer(comp_id)), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])) };
+            DB.fun.p("id", id), DB.fun.p("t", tr_type), DB.fun.p("date", day(date_.Value) is DateTime d ? d : DateTime.Now.Date),
+            DB.fun.p("amount", Convert.ToDouble(GetTotalSummaryValue1())), DB.fun.p("no", num(doc_ref_no.Text)),
+            DB.fun.p("remarks", remarks.Text ?? ""), DB.fun.p("br", integer(br_name.Value)), DB.fun.p("adj", integer(ASPxRadioButtonList2.Value)),
+            DB.fun.p("c", integer(comp_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])) };
         string lines = @"insert into bill_transactions(bill_id,item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date)
 select @id,item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date
 from items_temp where session_id=@s and user_id=@u";
         int records = edit
-            ? trs_sql.exec(c, new[] {
+            ? c.exec(new[] {
                 "update bills set date_=@date,amount=@amount,tran_status=2,bill_no2=@no,remarks=@remarks,br_id=@br,adj_id=@adj,user_id=@u where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u)",
                 "delete from bill_transactions where bill_id=@id and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))",
                 lines + " and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))" }, ps)
-            : trs_sql.exec(c, new[] {
+            : c.exec(new[] {
                 @"insert into bills(id,tr_type,date_,amount,tran_status,bill_type,bill_no2,remarks,curr_id,br_id,adj_id,comp_id,user_id,r_user_id)
 values(@id,@t,@date,@amount,2,0,@no,@remarks,0,@br,@adj,@c,@u,@u)", lines }, ps);
         if (records > 0)

@@ -61,8 +61,8 @@ public abstract class statement_list : dortenor.ControlBase
         if (cus_name_ != null && cus_name_.Value != null && cus_name_.Value.ToString().Length > 0)
         {
             Session[id_key] = cus_name_.Value.ToString();
-            Session[name_key] = trs_sql.scalar(get_conn_string(), "select name from " + accounts + " where id=@i::int and comp_id=@c::int",
-                trs_sql.p("i", cus_name_.Value.ToString()), trs_sql.p("c", Convert.ToString(Session["comp_id"])));
+            Session[name_key] = define_db().scalar("select name from " + accounts + " where id=@i::int and comp_id=@c::int",
+                DB.fun.p("i", cus_name_.Value.ToString()), DB.fun.p("c", Convert.ToString(Session["comp_id"])));
         }
         if (Session[id_key] == null) Session[id_key] = "0";
         SqlDataSource1.SelectParameters["f_date"].DefaultValue = date_text(f_date_);

@@ -84,7 +84,7 @@ public class userControls_excel_import_account : dortenor.ControlBase
     protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
     {
         if (e.Parameters != "1") return;
-        string result = trs_sql.query(get_conn_string(), "select validate_excel_account(@c,@u)",
+        string result = define_db().query("select validate_excel_account(@c,@u)",
             new NpgsqlParameter("c", int.Parse(comp_id)), new NpgsqlParameter("u", int.Parse(user_id))).Rows[0][0].ToString();
         if (result == "0")
             ASPxWebControl.RedirectOnCallback("add_account_tree.aspx");

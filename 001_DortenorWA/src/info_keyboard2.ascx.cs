@@ -26,8 +26,8 @@ cross join lateral account_lines(d.cus_id,@c::int) l
 left join currency cu on cu.id=l.curr_id
 group by c.name,cu.name order by c.name", conn))
         {
-            cmd.Parameters.Add(trs_sql.p("p", p_id.ToString()));
-            cmd.Parameters.Add(trs_sql.p("c", Session["comp_id"].ToString()));
+            cmd.Parameters.Add(DB.fun.p("p", p_id.ToString()));
+            cmd.Parameters.Add(DB.fun.p("c", Session["comp_id"].ToString()));
             conn.Open();
             using (var r = cmd.ExecuteReader()) dt.Load(r);
         }

@@ -43,8 +43,6 @@ public class userControls_inv_check_edit : dortenor.ControlBase
         user_id = Session["user_id"].ToString();
     }
 
-    string conn() { DB.fun db_ = define_db(); return db_.conn_string ?? db_.get_conn_string(); }
-
     static object integer(object v)
     {
         long d;
@@ -88,7 +86,7 @@ public class userControls_inv_check_edit : dortenor.ControlBase
     void bind_gv(bool bind)
     {
         ASPxGridView1.DataSource = Session["p_table"] != null && integer(br_name.Value) is int br
-            ? trs_sql.query(conn(), "select * from " + table() + " where br_id=@br order by item_name,e_date", trs_sql.p("br", br))
+            ? define_db().query("select * from " + table() + " where br_id=@br order by item_name,e_date", DB.fun.p("br", br))
             : null;
         if (bind) ASPxGridView1.DataBind();
     }
@@ -105,7 +103,7 @@ public class userControls_inv_check_edit : dortenor.ControlBase
         }
         bool by_date = get_sys_conf("25") == "1";
         string t = table();
-        trs_sql.exec(conn(), new[] {
+        define_db().exec(new[] {
             "create table if not exists " + t + @"(_id text,br_id integer,br_name text,item_id integer,item_name text,unit_item text,
 inv_qty numeric,br_qty numeric,diff_qty numeric,item_cost numeric,e_date date)",
             "delete from " + t,
@@ -118,8 +116,8 @@ left join (select m.item_id,case when @by_date then m.e_date end e_date,sum(m.qt
       from item_moves(@c) m where m.br_id=@br and m.date_<=@date group by 1,2) s
   on s.item_id=i.item_id and s.e_date is not distinct from i.e_date
 join items it on it.id=i.item_id left join units u on u.id=it.unit_id left join branches br on br.id=@br" },
-            trs_sql.p("br", integer(br_name.Value)), trs_sql.p("f", integer(f_bill_no.Value)), trs_sql.p("t", integer(t_bill_no.Value)),
-            trs_sql.p("c", integer(comp_id)), trs_sql.p("date", date()), trs_sql.p("by_date", by_date));
+            DB.fun.p("br", integer(br_name.Value)), DB.fun.p("f", integer(f_bill_no.Value)), DB.fun.p("t", integer(t_bill_no.Value)),
+            DB.fun.p("c", integer(comp_id)), DB.fun.p("date", date()), DB.fun.p("by_date", by_date));
         Session["p_table"] = t;
         bind_gv(true);
     }
@@ -130,22 +128,22 @@ join items it on it.id=i.item_id left join units u on u.id=it.unit_id left join 
     {
         compare();
         if (Session["p_table"] == null || !pageAdd) return;
-        string c = conn();
+        DB.fun c = define_db();
         int records = 0;
         foreach (int adj in new[] { 2, 3 })
         {
             string rows = "from " + table() + " where br_id=@br and " + (adj == 2 ? "diff_qty>0" : "diff_qty<0");
-            if (trs_sql.scalar(c, "select count(*) " + rows, trs_sql.p("br", integer(br_name.Value))) == "0") continue;
-            object id = integer(trs_sql.scalar(c, "select COALESCE(max(id),0)+1 from bills"));
-            records += trs_sql.exec(c, new[] {
+            if (c.scalar("select count(*) " + rows, DB.fun.p("br", integer(br_name.Value))) == "0") continue;
+            object id = integer(c.scalar("select COALESCE(max(id),0)+1 from bills"));
+            records += c.exec(new[] {
                 @"insert into bills(id,tr_type,date_,amount,tran_status,bill_type,bill_no2,remarks,curr_id,br_id,adj_id,comp_id,user_id,r_user_id)
 select @id,4,@date,COALESCE((select sum(abs(diff_qty)*item_cost) " + rows + @"),0),2,0,
 (select COALESCE(max(bill_no2::numeric),0)+1 from bills where comp_id=@c and tr_type=4),'مطابقة الجرد',0,@br,@adj,@c,@u,@u",
                 @"insert into bill_transactions(bill_id,item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,unit_id,u_val,base_unit,e_date)
 select @id,a.item_id,i.item_type_id,abs(a.diff_qty),abs(a.diff_qty),abs(a.diff_qty),a.item_cost,0,i.unit_id,1,i.unit_id,a.e_date
 " + rows.Replace("from " + table(), "from " + table() + " a join items i on i.id=a.item_id").Replace(" br_id=", " a.br_id=") },
-                trs_sql.p("id", id), trs_sql.p("date", date()), trs_sql.p("br", integer(br_name.Value)), trs_sql.p("adj", adj),
-                trs_sql.p("c", integer(comp_id)), trs_sql.p("u", integer(user_id)));
+                DB.fun.p("id", id), DB.fun.p("date", date()), DB.fun.p("br", integer(br_name.Value)), DB.fun.p("adj", adj),
+                DB.fun.p("c", integer(comp_id)), DB.fun.p("u", integer(user_id)));
         }
         if (records > 0)
         {
@@ -166,8 +164,8 @@ select @id,a.item_id,i.item_type_id,abs(a.diff_qty),abs(a.diff_qty),abs(a.diff_q
             compare();
             if (Session["p_table"] == null) return;
             // the print leaves out the rows without a difference and needs one row at least
-            if (trs_sql.scalar(conn(), "select count(*) from " + table() + " where br_id=@br and round(diff_qty,7)<>0",
-                trs_sql.p("br", integer(br_name.Value))) == "0")
+            if (define_db().scalar("select count(*) from " + table() + " where br_id=@br and round(diff_qty,7)<>0",
+                DB.fun.p("br", integer(br_name.Value))) == "0")
             {
                 error_label.Text = "لا توجد فروقات للطباعة";
                 return;

@@ -53,8 +53,6 @@ public class userControls_inv_edit : dortenor.ControlBase
         br_id = Session["br_id"].ToString();
     }
 
-    string conn() { DB.fun db_ = define_db(); return db_.conn_string ?? db_.get_conn_string(); }
-
     static object num(object v)
     {
         double d;
@@ -131,18 +129,18 @@ public class userControls_inv_edit : dortenor.ControlBase
 
     void reset_table()
     {
-        trs_sql.exec(conn(), new[] { "delete from items_temp where check_user(user_id,@u) and session_id=@s" },
-            trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+        define_db().exec(new[] { "delete from items_temp where check_user(user_id,@u) and session_id=@s" },
+            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void get_temp_TRS(string bill_id)
     {
         reset_table();
-        trs_sql.exec(conn(), new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
+        define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
 base_unit,tax_id,t_val,discount_id,d_val,e_date,session_id,user_id)
 select a.item_id,b.item_type_id,a.qty,a.qty,a.qty_pr,a.sls_u_price,0,null,a.unit_id,a.u_val,
 b.unit_id,null,a.t_val,null,0,a.e_date,@s,@u from bill_transactions2 a left join items b on b.id=a.item_id where a.bill_id=@id" },
-            trs_sql.p("id", integer(bill_id)), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+            DB.fun.p("id", integer(bill_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void reset_fields(bool isNew)
@@ -166,8 +164,8 @@ b.unit_id,null,a.t_val,null,0,a.e_date,@s,@u from bill_transactions2 a left join
 
     void set_doc_no()
     {
-        string max_no = trs_sql.scalar(conn(), "select max(COALESCE(bill_no2,0)::numeric)+1 from bills2 where comp_id=@c and tr_type=@t",
-            trs_sql.p("c", integer(comp_id)), trs_sql.p("t", tr_type));
+        string max_no = define_db().scalar("select max(COALESCE(bill_no2,0)::numeric)+1 from bills2 where comp_id=@c and tr_type=@t",
+            DB.fun.p("c", integer(comp_id)), DB.fun.p("t", tr_type));
         doc_ref_no.Text = string.IsNullOrEmpty(max_no) ? "1" : max_no;
     }
 
@@ -176,11 +174,11 @@ b.unit_id,null,a.t_val,null,0,a.e_date,@s,@u from bill_transactions2 a left join
     {
         object date = v["item_date"];
         return new[] {
-            trs_sql.p("item", integer(v["item_id"])), trs_sql.p("unit", Convert.ToString(v["unit_id"])),
-            trs_sql.p("qty", Math.Abs(Convert.ToDouble(num(v["qty"]) is double q ? q : 0))),
-            trs_sql.p("price", Math.Abs(num(v["item_price"]) is double pr ? pr : 0)),
-            trs_sql.p("remark", Convert.ToString(v["remark"])), trs_sql.p("edate", day(date)),
-            trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])), trs_sql.p("no", integer(key)) };
+            DB.fun.p("item", integer(v["item_id"])), DB.fun.p("unit", Convert.ToString(v["unit_id"])),
+            DB.fun.p("qty", Math.Abs(Convert.ToDouble(num(v["qty"]) is double q ? q : 0))),
+            DB.fun.p("price", Math.Abs(num(v["item_price"]) is double pr ? pr : 0)),
+            DB.fun.p("remark", Convert.ToString(v["remark"])), DB.fun.p("edate", day(date)),
+            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])), DB.fun.p("no", integer(key)) };
     }
 
     bool valid_line(OrderedDictionary v)
@@ -191,7 +189,7 @@ b.unit_id,null,a.t_val,null,0,a.e_date,@s,@u from bill_transactions2 a left join
     int insert_row(OrderedDictionary v)
     {
         if (!valid_line(v)) return 0;
-        return trs_sql.exec(conn(), new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,e_date,user_id,session_id)
+        return define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,e_date,user_id,session_id)
 values(@item,(select item_type_id from items where id=@item),@qty,@qty,@qty,get_item_base_price(@item,@unit,@price::numeric),0,@remark,
 (select id from units where name=@unit),(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),
 (select unit_id from items where id=@item),@edate,@u,@s)" }, line(v, null));
@@ -200,7 +198,7 @@ values(@item,(select item_type_id from items where id=@item),@qty,@qty,@qty,get_
     int update_row(OrderedDictionary v, OrderedDictionary keys)
     {
         if (!valid_line(v)) return 0;
-        return trs_sql.exec(conn(), new[] { @"update items_temp set item_id=@item,item_type_id=(select item_type_id from items where id=@item),
+        return define_db().exec(new[] { @"update items_temp set item_id=@item,item_type_id=(select item_type_id from items where id=@item),
 qty=@qty,qty_t=@qty,qty_pr=@qty,price=get_item_base_price(@item,@unit,@price::numeric),remark=@remark,unit_id=(select id from units where name=@unit),
 u_val=(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),e_date=@edate
 where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
@@ -209,8 +207,8 @@ where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
     int delete_row(OrderedDictionary keys)
     {
         if (keys["id"] == null) return 0;
-        return trs_sql.exec(conn(), new[] { "delete from items_temp where no_=@no and session_id=@s and user_id=@u" },
-            trs_sql.p("no", integer(keys["id"])), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])));
+        return define_db().exec(new[] { "delete from items_temp where no_=@no and session_id=@s and user_id=@u" },
+            DB.fun.p("no", integer(keys["id"])), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
     }
 
     void refresh_gv()
@@ -233,21 +231,21 @@ where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
             redirect_login();
             return;
         }
-        string c = conn();
-        object id = edit ? integer(Session["inv_tr_id"]) : integer(trs_sql.scalar(c, "select COALESCE(max(id),0)+1 from bills2"));
+        DB.fun c = define_db();
+        object id = edit ? integer(Session["inv_tr_id"]) : integer(c.scalar("select COALESCE(max(id),0)+1 from bills2"));
         var ps = new[] {
-            trs_sql.p("id", id), trs_sql.p("t", tr_type), trs_sql.p("date", day(date_.Value) is DateTime d ? d : DateTime.Now.Date),
-            trs_sql.p("amount", Convert.ToDouble(GetTotalSummaryValue1())), trs_sql.p("no", num(doc_ref_no.Text)),
-            trs_sql.p("remarks", remarks.Text ?? ""), trs_sql.p("br", integer(br_name.Value)),
-            trs_sql.p("c", integer(comp_id)), trs_sql.p("u", integer(user_id)), trs_sql.p("s", Convert.ToString(Session["session_id"])) };
+            DB.fun.p("id", id), DB.fun.p("t", tr_type), DB.fun.p("date", day(date_.Value) is DateTime d ? d : DateTime.Now.Date),
+            DB.fun.p("amount", Convert.ToDouble(GetTotalSummaryValue1())), DB.fun.p("no", num(doc_ref_no.Text)),
+            DB.fun.p("remarks", remarks.Text ?? ""), DB.fun.p("br", integer(br_name.Value)),
+            DB.fun.p("c", integer(comp_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])) };
         string mine = " and exists(select 1 from bills2 where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))";
         string lines = @"insert into bill_transactions2(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,t_val,e_date)
 select @id,item_id,qty,qty_pr,price,unit_id,u_val,t_val,e_date from items_temp where session_id=@s and user_id=@u";
         int records = edit
-            ? trs_sql.exec(c, new[] {
+            ? c.exec(new[] {
                 "update bills2 set date_=@date,amount=@amount,bill_no2=@no,remarks=@remarks,br_id=@br where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u)",
                 "delete from bill_transactions2 where bill_id=@id" + mine, lines + mine }, ps)
-            : trs_sql.exec(c, new[] {
+            : c.exec(new[] {
                 @"insert into bills2(id,tr_type,date_,amount,bill_type,bill_no2,remarks,curr_id,br_id,comp_id,r_user_id)
 values(@id,@t,@date,@amount,0,@no,@remarks,0,@br,@c,@u)", lines }, ps);
         if (records > 0)

@@ -140,12 +140,11 @@ public partial class userControls_item_price : ControlBase
     {
         try
         {
-            return trs_sql.exec(define_db().conn_string, sqls,
-                args.Select(a => trs_sql.p(a.Key, a.Value == null || a.Value.ToString() == "" ? null : a.Value)).ToArray());
+            return define_db().exec(sqls,
+                args.Select(a => DB.fun.p(a.Key, a.Value == null || a.Value.ToString() == "" ? null : a.Value)).ToArray());
         }
         catch (Exception ex)
         {
-            DB.fun.WriteErrorToFile(ex);
             ASPxGridView1.JSProperties["cpError"] = ex.Message;
             return -1;
         }

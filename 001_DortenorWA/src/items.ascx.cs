@@ -135,12 +135,11 @@ is_active=COALESCE(@is_active::integer,1) where id=@id::integer",
     {
         try
         {
-            return trs_sql.exec(define_db().conn_string, sqls,
-                args.Select(a => trs_sql.p(a.Key, a.Value == null || a.Value.ToString() == "" ? null : a.Value)).ToArray());
+            return define_db().exec(sqls,
+                args.Select(a => DB.fun.p(a.Key, a.Value == null || a.Value.ToString() == "" ? null : a.Value)).ToArray());
         }
         catch (Exception ex)
         {
-            DB.fun.WriteErrorToFile(ex);
             ASPxGridView1.JSProperties["cpError"] = ex.Message;
             return -1;
         }

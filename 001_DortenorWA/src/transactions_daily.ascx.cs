@@ -36,7 +36,7 @@ public class userControls_transactions_daily : ControlBase
     protected SqlDataSource SqlDataSource1;
     private string comp_id = "0";
     private string user_id = "1";
-    private string conn_string;
+    private DB.fun data;
     const string tr_type = "-2";
     const string lines = " from tr_p_temps where bill_id=-2 and user_id=@u::int and session_id=@s";
 
@@ -83,7 +83,7 @@ public class userControls_transactions_daily : ControlBase
         reset_sessions_info();
         comp_id = Session["comp_id"].ToString();
         user_id = Session["user_id"].ToString();
-        conn_string = define_db().conn_string;
+        data = define_db();
     }
 
     private void set_header()
@@ -99,10 +99,8 @@ public class userControls_transactions_daily : ControlBase
 
     private Npgsql.NpgsqlParameter[] ps(params Npgsql.NpgsqlParameter[] more)
     {
-        return new[] { trs_sql.p("u", user_id), trs_sql.p("s", Session["session_id"].ToString()), trs_sql.p("c", comp_id) }.Concat(more).ToArray();
+        return new[] { DB.fun.p("u", user_id), DB.fun.p("s", Session["session_id"].ToString()), DB.fun.p("c", comp_id) }.Concat(more).ToArray();
     }
-
-    private int exec(params string[] sqls) { return trs_sql.exec(conn_string, sqls, ps()); }
 
     private string doc_date()
     {
@@ -130,18 +128,18 @@ public class userControls_transactions_daily : ControlBase
 
     private void reset_table()
     {
-        trs_sql.exec(conn_string, new[] { "delete from tr_p_temps where check_user(user_id,@u::int) and session_id=@s" }, ps());
+        data.exec(new[] { "delete from tr_p_temps where check_user(user_id,@u::int) and session_id=@s" }, ps());
     }
 
     private void get_temp_TRS(string tr_id_)
     {
         reset_table();
-        trs_sql.exec(conn_string, new[] { @"insert into tr_p_temps(p_id,p_amount,date_,p_date,p_remarks,p_ref_no,cus_id,t_cus_id,out,in_,
+        data.exec(new[] { @"insert into tr_p_temps(p_id,p_amount,date_,p_date,p_remarks,p_ref_no,cus_id,t_cus_id,out,in_,
 curr_id,p_curr_id,bill_id,remarks,tr_type,cash_id,curr_price,p_curr_price,curr_mod,param1,param2,session_id,user_id,cc_cus_id)
 select p_id,p_amount,date_,p_date,p_remarks,p_ref_no,cus_id,t_cus_id,out,""in"",curr_id,p_curr_id,bill_id,remarks,tr_type,cash_id,
 curr_price,p_curr_price,curr_mod,param1,param2,@s,@u::int,cc_cus_id
 from transactions where bill_id=-2 and p_id=@p::bigint and comp_id=@c::int and check_user(r_user_id,@u::int) order by id" },
-            ps(trs_sql.p("p", tr_id_)));
+            ps(DB.fun.p("p", tr_id_)));
     }
 
     private void reset_fields(bool isNew)
@@ -153,9 +151,9 @@ from transactions where bill_id=-2 and p_id=@p::bigint and comp_id=@c::int and c
             date_.Value = date_.Value ?? DateTime.Now.Date;
             curr.Value = curr.Value ?? 0;
             remarks.Text = "";
-            tr_id.Text = trs_sql.scalar(conn_string, @"select greatest((select COALESCE(max(p_id),0) from transactions),
+            tr_id.Text = data.scalar(@"select greatest((select COALESCE(max(p_id),0) from transactions),
  (select COALESCE(max(p_id),0) from tr_p_temps))+1");
-            doc_ref_no.Text = trs_sql.scalar(conn_string, "select COALESCE(max(p_ref_no),0)+1 from transactions where bill_id=-2 and comp_id=@c::int", ps());
+            doc_ref_no.Text = data.scalar("select COALESCE(max(p_ref_no),0)+1 from transactions where bill_id=-2 and comp_id=@c::int", ps());
         }
         hide_controls(!isNew);
         h_comp_id.Text = comp_id;
@@ -193,24 +191,24 @@ from transactions where bill_id=-2 and p_id=@p::bigint and comp_id=@c::int and c
         object curr_id = v["curr_name"] ?? curr.Value ?? 0;
         if (curr_id.ToString() != "0" && check_curr_price_exist(curr_id.ToString(), doc_date()) == 0)
             add_currency_price(get_text_by_value("curr_name", curr_id, ASPxGridView1));
-        var prm = ps(trs_sql.p("cus", v["cus_name"].ToString()), trs_sql.p("d", doc_date()), trs_sql.p("in", in_.ToString()),
-            trs_sql.p("out", out_.ToString(System.Globalization.CultureInfo.InvariantCulture)), trs_sql.p("rem", v["remarks"]?.ToString()),
-            trs_sql.p("cur", curr_id.ToString()), trs_sql.p("pcur", (curr.Value ?? 0).ToString()), trs_sql.p("p", tr_id.Text),
-            trs_sql.p("prem", remarks.Text), trs_sql.p("ref", doc_ref_no.Text), trs_sql.p("cc", v["cc_cus_id"]?.ToString()),
-            trs_sql.p("no", key?.ToString()));
+        var prm = ps(DB.fun.p("cus", v["cus_name"].ToString()), DB.fun.p("d", doc_date()), DB.fun.p("in", in_.ToString()),
+            DB.fun.p("out", out_.ToString(System.Globalization.CultureInfo.InvariantCulture)), DB.fun.p("rem", v["remarks"]?.ToString()),
+            DB.fun.p("cur", curr_id.ToString()), DB.fun.p("pcur", (curr.Value ?? 0).ToString()), DB.fun.p("p", tr_id.Text),
+            DB.fun.p("prem", remarks.Text), DB.fun.p("ref", doc_ref_no.Text), DB.fun.p("cc", v["cc_cus_id"]?.ToString()),
+            DB.fun.p("no", key?.ToString()));
         string sql = key == null
             ? @"insert into tr_p_temps(cus_id,date_,p_date,in_,out,remarks,bill_id,curr_id,p_curr_id,tr_type,user_id,session_id,p_id,p_remarks,p_ref_no,cc_cus_id)
 values(@cus::int,@d::date,@d::date,@in::int,@out::numeric,@rem,-2,@cur::int,@pcur::int,-2,@u::int,@s,@p::bigint,@prem,nullif(@ref,'')::numeric,nullif(@cc,'')::int)"
             : @"update tr_p_temps set cus_id=@cus::int,date_=@d::date,p_date=@d::date,in_=@in::int,out=@out::numeric,remarks=@rem,curr_id=@cur::int,
 p_curr_id=@pcur::int,cc_cus_id=nullif(@cc,'')::int where no_=@no::int and bill_id=-2 and user_id=@u::int and session_id=@s";
-        return trs_sql.exec(conn_string, new[] { sql }, prm);
+        return data.exec(new[] { sql }, prm);
     }
 
     private int delete_row(OrderedDictionary keys)
     {
         if (keys["id"] == null) return 0;
-        return trs_sql.exec(conn_string, new[] { "delete from tr_p_temps where no_=@no::int and user_id=@u::int and session_id=@s" },
-            ps(trs_sql.p("no", keys["id"].ToString())));
+        return data.exec(new[] { "delete from tr_p_temps where no_=@no::int and user_id=@u::int and session_id=@s" },
+            ps(DB.fun.p("no", keys["id"].ToString())));
     }
 
     private void add_account_screen(string name)
@@ -231,18 +229,18 @@ p_curr_id=@pcur::int,cc_cus_id=nullif(@cc,'')::int where no_=@no::int and bill_i
 
     private void update_doc_total()
     {
-        trs_sql.exec(conn_string, new[] { "update tr_p_temps set p_date=@d::date,date_=@d::date,p_curr_id=@pcur::int,p_id=@p::bigint,p_remarks=@prem" + lines.Substring(lines.IndexOf(" where")) },
-            ps(trs_sql.p("d", doc_date()), trs_sql.p("pcur", (curr.Value ?? 0).ToString()), trs_sql.p("p", tr_id.Text), trs_sql.p("prem", remarks.Text)));
+        data.exec(new[] { "update tr_p_temps set p_date=@d::date,date_=@d::date,p_curr_id=@pcur::int,p_id=@p::bigint,p_remarks=@prem" + lines.Substring(lines.IndexOf(" where")) },
+            ps(DB.fun.p("d", doc_date()), DB.fun.p("pcur", (curr.Value ?? 0).ToString()), DB.fun.p("p", tr_id.Text), DB.fun.p("prem", remarks.Text)));
         refresh_gv();
     }
 
     private bool bill_save(bool reset)
     {
         label_error.Text = "";
-        if (trs_sql.scalar(conn_string, "select count(*)" + lines, ps()) == "0") return false;
+        if (data.scalar("select count(*)" + lines, ps()) == "0") return false;
         update_doc_total();
         // debits and credits of the entry, in local currency
-        string diff = trs_sql.scalar(conn_string, "select round(COALESCE(sum(in_*out*(case when curr_price=0 then 1 else curr_price end)),0),4)" + lines, ps());
+        string diff = data.scalar("select round(COALESCE(sum(in_*out*(case when curr_price=0 then 1 else curr_price end)),0),4)" + lines, ps());
         if (to_dec(diff) != 0)
         {
             label_error.Text = "القيد غير متوازن: الفرق " + format_number(to_dec(diff));
@@ -255,9 +253,9 @@ p_curr_id=@pcur::int,cc_cus_id=nullif(@cc,'')::int where no_=@no::int and bill_i
             redirect_login();
             return false;
         }
-        var prm = ps(trs_sql.p("p", tr_id.Text), trs_sql.p("ref", doc_ref_no.Text), trs_sql.p("prem", remarks.Text));
+        var prm = ps(DB.fun.p("p", tr_id.Text), DB.fun.p("ref", doc_ref_no.Text), DB.fun.p("prem", remarks.Text));
         string owner = edit ? "COALESCE((select max(r_user_id) from transactions where bill_id=-2 and p_id=@p::bigint and comp_id=@c::int),@u::int)" : "@u::int";
-        int cnt = trs_sql.exec(conn_string, new[] {
+        int cnt = data.exec(new[] {
             @"update tr_p_temps set p_ref_no=nullif(@ref,'')::numeric,p_remarks=@prem,bill_id=-2,tr_type=-2,
 p_amount=(select sum(out*(case when curr_price=0 then 1 else curr_price end)) from tr_p_temps t where t.bill_id=-2 and t.in_=1 and t.user_id=@u::int and t.session_id=@s)
 /(case when p_curr_price=0 then 1 else p_curr_price end)" + lines.Substring(lines.IndexOf(" where")),
@@ -289,8 +287,8 @@ curr_price,p_curr_price,tr_type,cash_id,curr_mod,param1,param2,user_id," + owner
             redirect_login();
             return;
         }
-        if (trs_sql.exec(conn_string, new[] { "delete from transactions where p_id=@p::bigint and comp_id=@c::int and bill_id=-2 and p_id<>0 and check_user(r_user_id,@u::int)" },
-            ps(trs_sql.p("p", tr_id.Text))) > 0)
+        if (data.exec(new[] { "delete from transactions where p_id=@p::bigint and comp_id=@c::int and bill_id=-2 and p_id<>0 and check_user(r_user_id,@u::int)" },
+            ps(DB.fun.p("p", tr_id.Text))) > 0)
         {
             tr_id.Text = "";
             reset_fields(true);

@@ -42,7 +42,7 @@ public class userControls_transactions_opening : ControlBase
     protected SqlDataSource SqlDataSource1;
     private string comp_id = "0";
     private string user_id = "1";
-    private string conn_string;
+    private DB.fun data;
 
     private const string sql_search = @"select a.id,a.id_no as acc_id,a.name acc_name,COALESCE(a.gsm,'') phone,
 (select b.name from account_tree b where b.id=a.acc_p_id) acc_parent
@@ -58,7 +58,7 @@ from customers a where a.comp_id=@c::int";
             Page.Title = "رصيد إفتتاحي";
             date_.Value = DateTime.Now.Date;
             curr.Value = 0;
-            fund_name.Text = trs_sql.scalar(conn_string, "select name from customers where acc_p_id::text like '211%' and comp_id=@c::int order by id limit 1", ps()) ?? "";
+            fund_name.Text = data.scalar("select name from customers where acc_p_id::text like '211%' and comp_id=@c::int order by id limit 1", ps()) ?? "";
             object[] row = Session["tr_row"] as object[];
             if (row != null && row.Length >= 10)
                 open_row(row);
@@ -72,12 +72,12 @@ from customers a where a.comp_id=@c::int";
         reset_sessions_info();
         comp_id = Session["comp_id"].ToString();
         user_id = Session["user_id"].ToString();
-        conn_string = define_db().conn_string;
+        data = define_db();
     }
 
     private Npgsql.NpgsqlParameter[] ps(params Npgsql.NpgsqlParameter[] more)
     {
-        return new[] { trs_sql.p("u", user_id), trs_sql.p("c", comp_id) }.Concat(more).ToArray();
+        return new[] { DB.fun.p("u", user_id), DB.fun.p("c", comp_id) }.Concat(more).ToArray();
     }
 
     // row: id, b_id, cus_name, date_, cr_amount, db_amount, remarks, curr_name, fund_name, cc_name
@@ -90,11 +90,11 @@ from customers a where a.comp_id=@c::int";
         amount.Value = cr != 0 ? cr : db;
         l_cr_db.Value = cr != 0 ? "1" : "-1";
         remarks.Text = row[6]?.ToString();
-        curr.Value = trs_sql.scalar(conn_string, "select id from currency where name=@n", trs_sql.p("n", row[7]?.ToString())) ?? "0";
+        curr.Value = data.scalar("select id from currency where name=@n", DB.fun.p("n", row[7]?.ToString())) ?? "0";
         fund_name.Text = row[8]?.ToString();
         hf.Set("cbVal", fund_name.Text);
         if (row[9] != null && row[9].ToString().Length > 0)
-            cc_cus_id.Value = trs_sql.scalar(conn_string, "select id from cc_customers where name=@n and comp_id=@c::int", ps(trs_sql.p("n", row[9].ToString())));
+            cc_cus_id.Value = data.scalar("select id from cc_customers where name=@n and comp_id=@c::int", ps(DB.fun.p("n", row[9].ToString())));
         set_mode(true);
         refresh_gv(row[1].ToString());
     }
@@ -141,7 +141,7 @@ from customers a where a.comp_id=@c::int";
     {
         string acc = acc_name.Value?.ToString();
         decimal amt = Math.Abs(to_dec(amount.Value));
-        string fund_id = trs_sql.scalar(conn_string, "select id from customers where name=@n and comp_id=@c::int order by id limit 1", ps(trs_sql.p("n", fund())));
+        string fund_id = data.scalar("select id from customers where name=@n and comp_id=@c::int order by id limit 1", ps(DB.fun.p("n", fund())));
         if (acc == null || !is_number(acc) || amt == 0 || fund_id == null || fund_id == acc) return null;
         string curr_id = (curr.Value ?? 0).ToString();
         if (curr_id != "0" && check_curr_price_exist(curr_id, doc_date()) == 0)
@@ -151,10 +151,10 @@ from customers a where a.comp_id=@c::int";
             ASPxCallbackPanel1.JSProperties["cp_add_curr_date"] = doc_date();
             return null;
         }
-        return ps(trs_sql.p("cus", side == 1 ? acc : fund_id), trs_sql.p("tcus", side == 1 ? fund_id : acc), trs_sql.p("fund", fund_id),
-            trs_sql.p("out", amt.ToString(System.Globalization.CultureInfo.InvariantCulture)), trs_sql.p("cur", curr_id),
-            trs_sql.p("d", doc_date()), trs_sql.p("rem", remarks.Text), trs_sql.p("cc", cc_cus_id.Value?.ToString()),
-            trs_sql.p("id", tr_id.Text));
+        return ps(DB.fun.p("cus", side == 1 ? acc : fund_id), DB.fun.p("tcus", side == 1 ? fund_id : acc), DB.fun.p("fund", fund_id),
+            DB.fun.p("out", amt.ToString(System.Globalization.CultureInfo.InvariantCulture)), DB.fun.p("cur", curr_id),
+            DB.fun.p("d", doc_date()), DB.fun.p("rem", remarks.Text), DB.fun.p("cc", cc_cus_id.Value?.ToString()),
+            DB.fun.p("id", tr_id.Text));
     }
 
     private void add_tr(int side)
@@ -166,7 +166,7 @@ from customers a where a.comp_id=@c::int";
         }
         var prm = line_params(side);
         if (prm == null) return;
-        int n = trs_sql.exec(conn_string, new[] { @"insert into transactions(p_id,p_date,date_,cus_id,t_cus_id,fund_id,out,""in"",curr_id,p_curr_id,
+        int n = data.exec(new[] { @"insert into transactions(p_id,p_date,date_,cus_id,t_cus_id,fund_id,out,""in"",curr_id,p_curr_id,
 bill_id,tr_type,remarks,p_remarks,cc_cus_id,curr_price,p_curr_price,curr_mod,user_id,r_user_id,comp_id)
 select greatest((select COALESCE(max(p_id),0) from transactions),(select COALESCE(max(p_id),0) from tr_p_temps))+1,@d::date,@d::date,
 @cus::int,@tcus::int,@fund::int,@out::numeric,1,@cur::int,@cur::int,-1,0,@rem,@rem,nullif(@cc,'')::int,
@@ -187,7 +187,7 @@ curr_rate(@cur::int,@d::date),curr_rate(@cur::int,@d::date),0,@u::int,@u::int,@c
         }
         var prm = line_params(l_cr_db.Value?.ToString() == "-1" ? -1 : 1);
         if (prm == null || !is_number(tr_id.Text)) return;
-        trs_sql.exec(conn_string, new[] { @"update transactions set cus_id=@cus::int,t_cus_id=@tcus::int,fund_id=@fund::int,out=@out::numeric,
+        data.exec(new[] { @"update transactions set cus_id=@cus::int,t_cus_id=@tcus::int,fund_id=@fund::int,out=@out::numeric,
 curr_id=@cur::int,p_curr_id=@cur::int,date_=@d::date,p_date=@d::date,remarks=@rem,p_remarks=@rem,cc_cus_id=nullif(@cc,'')::int,
 curr_price=curr_rate(@cur::int,@d::date),p_curr_price=curr_rate(@cur::int,@d::date)
 where id=@id::int and bill_id=-1 and comp_id=@c::int and check_user(r_user_id,@u::int)" }, prm);
@@ -204,8 +204,8 @@ where id=@id::int and bill_id=-1 and comp_id=@c::int and check_user(r_user_id,@u
             return;
         }
         if (!is_number(id ?? "")) return;
-        trs_sql.exec(conn_string, new[] { "delete from transactions where id=@id::int and bill_id=-1 and comp_id=@c::int and check_user(r_user_id,@u::int)" },
-            ps(trs_sql.p("id", id)));
+        data.exec(new[] { "delete from transactions where id=@id::int and bill_id=-1 and comp_id=@c::int and check_user(r_user_id,@u::int)" },
+            ps(DB.fun.p("id", id)));
         Session["tr_row"] = null;
     }
 
@@ -266,8 +266,8 @@ where id=@id::int and bill_id=-1 and comp_id=@c::int and check_user(r_user_id,@u
         get_user_info();
         string name = (account_money.Text ?? "").Trim();
         if (name.Length == 0 || !pageAdd || check_cus_exist(name, comp_id) > 0) return;
-        trs_sql.exec(conn_string, new[] { @"insert into customers(name,acc_p_id,acc_no,comp_id)
-select @n,211,COALESCE(max(acc_no),211000)+1,@c::int from customers where acc_p_id=211 and comp_id=@c::int" }, ps(trs_sql.p("n", name)));
+        data.exec(new[] { @"insert into customers(name,acc_p_id,acc_no,comp_id)
+select @n,211,COALESCE(max(acc_no),211000)+1,@c::int from customers where acc_p_id=211 and comp_id=@c::int" }, ps(DB.fun.p("n", name)));
         ASPxRadioButtonList1.DataBind();
         fund_name.Text = name;
         hf.Set("cbVal", name);
@@ -275,16 +275,8 @@ select @n,211,COALESCE(max(acc_no),211000)+1,@c::int from customers where acc_p_
 
     private void populate_search_data(string filter, string id)
     {
-        DataTable dt = new DataTable();
-        using (var conn = new Npgsql.NpgsqlConnection(conn_string))
-        using (var cmd = new Npgsql.NpgsqlCommand("select * from (" + sql_search + ") a where (@f::text is null or (a.phone||a.acc_id::text||a.acc_name) like '%'||@f||'%')"
-            + " and (@id::text is null or a.id::text=@id) order by a.acc_name", conn))
-        {
-            cmd.Parameters.AddRange(ps(trs_sql.p("f", filter), trs_sql.p("id", id)));
-            conn.Open();
-            using (var r = cmd.ExecuteReader()) dt.Load(r);
-        }
-        acc_name.DataSource = dt;
+        acc_name.DataSource = data.query("select * from (" + sql_search + ") a where (@f::text is null or (a.phone||a.acc_id::text||a.acc_name) like '%'||@f||'%')"
+            + " and (@id::text is null or a.id::text=@id) order by a.acc_name", ps(DB.fun.p("f", filter), DB.fun.p("id", id)));
         acc_name.DataBind();
     }
 
