@@ -6,7 +6,6 @@ using System.Web;
 using System.Web.Services;
 using System.Web.UI;
 using Newtonsoft.Json;
-using Npgsql;
 
 // ~/Default.aspx: the application shell (Main.master in Root.master). Its content is the frame the
 // top menu targets (ifMainContent), opening on the dashboard; the item search of Default.aspx calls
@@ -71,17 +70,8 @@ public partial class _Default : dortenor.PageBase
     // Runs a query of the signed-in user's company (Session comp_id); nothing without a session.
     static DataTable get_data(string sql, int id = 0)
     {
-        var dt = new DataTable();
         object comp_id = HttpContext.Current.Session["comp_id"];
-        if (comp_id == null) return dt;
-        using (var conn = new NpgsqlConnection(new DB.fun().get_conn_string()))
-        using (var cmd = new NpgsqlCommand(sql, conn))
-        {
-            cmd.Parameters.AddWithValue("comp_id", comp_id.ToString());
-            if (sql.Contains("@id")) cmd.Parameters.AddWithValue("id", id);
-            conn.Open();
-            using (var rd = cmd.ExecuteReader()) dt.Load(rd);
-        }
-        return dt;
+        if (comp_id == null) return new DataTable();
+        return new DB.fun().query(sql, DB.fun.p("comp_id", comp_id.ToString()), DB.fun.p("id", id));
     }
 }

@@ -5,7 +5,6 @@ using DevExpress.Web.Bootstrap;
 using DortenorWA.OLD_App_Code;
 using Microsoft.AspNet.Identity;
 using Microsoft.AspNet.Identity.Owin;
-using Npgsql;
 
 // ~/Account/Login.aspx: checks the user name and password (md5, as the users screen stores them)
 // through the identity classes, signs in with the "ApplicationCookie" cookie and sets the session
@@ -52,14 +51,6 @@ public partial class Login : System.Web.UI.Page
 
     DataTable get_data(string sql, string id)
     {
-        using (var conn = new NpgsqlConnection(new DB.fun().get_conn_string()))
-        using (var cmd = new NpgsqlCommand(sql, conn))
-        {
-            cmd.Parameters.AddWithValue("id", id);
-            conn.Open();
-            var dt = new DataTable();
-            using (var r = cmd.ExecuteReader()) dt.Load(r);
-            return dt;
-        }
+        return new DB.fun().query(sql, DB.fun.p("id", id));
     }
 }

@@ -20,14 +20,10 @@ public partial class userControls_backup_db : dortenor.ControlBase
         reset_sessions_info();
     }
 
-    // The connection string of the current request's database (server from db_ip, database from the
-    // port), as DB.fun / ControlBase build it.
+    // The connection string of the current request's database, as DB.fun builds it.
     static NpgsqlConnectionStringBuilder conn_builder()
     {
-        HttpContext ctx = HttpContext.Current;
-        string server = ctx != null && ctx.Session != null && ctx.Session["server"] != null
-            ? ctx.Session["server"].ToString() : DB.fun.get_web_conf3("db_ip");
-        return new NpgsqlConnectionStringBuilder(string.Format(DB.fun.db_conn, server, get_db_name2()));
+        return new NpgsqlConnectionStringBuilder(new DB.fun().get_conn_string());
     }
 
     // Runs a PostgreSQL client tool against the database; returns the exit code, error text in err.
@@ -64,19 +60,10 @@ public partial class userControls_backup_db : dortenor.ControlBase
         }
         try
         {
-            using (NpgsqlConnection conn = new NpgsqlConnection(cs.ConnectionString))
-            using (NpgsqlCommand cmd = new NpgsqlCommand(
-                "insert into sys_conf(id,value_) values(22,@d) on conflict(id) do update set value_=excluded.value_", conn))
-            {
-                cmd.Parameters.AddWithValue("d", DateTime.Now.ToString("yyyy-MM-dd HH:mm"));
-                conn.Open();
-                cmd.ExecuteNonQuery();
-            }
+            new DB.fun().exec(new[] { "insert into sys_conf(id,value_) values(22,@d) on conflict(id) do update set value_=excluded.value_" },
+                DB.fun.p("d", DateTime.Now.ToString("yyyy-MM-dd HH:mm")));
         }
-        catch (Exception ex)
-        {
-            DB.fun.WriteErrorToFile(ex);
-        }
+        catch { } // exec wrote the error
         return name;
     }
 

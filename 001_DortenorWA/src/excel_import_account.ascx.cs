@@ -1,5 +1,6 @@
 using System;
 using System.IO;
+using System.Linq;
 using System.Web.UI.WebControls;
 using DevExpress.Web;
 using ExcelDataReader;
@@ -38,14 +39,7 @@ public class userControls_excel_import_account : dortenor.ControlBase
 
     int exec(string sql, params NpgsqlParameter[] ps)
     {
-        using (var conn = new NpgsqlConnection(get_conn_string()))
-        using (var cmd = new NpgsqlCommand(sql, conn))
-        {
-            conn.Open();
-            cmd.Parameters.AddRange(ps);
-            cmd.Parameters.AddWithValue("u", int.Parse(user_id));
-            return cmd.ExecuteNonQuery();
-        }
+        return define_db().exec(new[] { sql }, ps.Concat(new[] { DB.fun.p("u", int.Parse(user_id)) }).ToArray());
     }
 
     protected void ASPxUploadControl2_FileUploadComplete(object sender, FileUploadCompleteEventArgs e)

@@ -16,22 +16,12 @@ public class userControls_info_keyboard2 : dortenor.ControlBase
         reset_sessions_info();
         object p_id = is_number(e.Parameter ?? "") ? e.Parameter : Session["bill_gv_info"];
         if (p_id == null || p_id.ToString().Length == 0) return;
-        DB.fun f = define_db();
-        var dt = new System.Data.DataTable();
-        using (var conn = new Npgsql.NpgsqlConnection(f.conn_string))
-        using (var cmd = new Npgsql.NpgsqlCommand(@"select c.name ""الحساب"", cu.name ""العملة"", round(sum(l.amount),2) ""الرصيد""
+        ASPxGridView_bill_info.DataSource = define_db().query(@"select c.name ""الحساب"", cu.name ""العملة"", round(sum(l.amount),2) ""الرصيد""
 from (select distinct cus_id from transactions where p_id=@p::bigint and comp_id=@c::int) d
 join customers c on c.id=d.cus_id and c.comp_id=@c::int
 cross join lateral account_lines(d.cus_id,@c::int) l
 left join currency cu on cu.id=l.curr_id
-group by c.name,cu.name order by c.name", conn))
-        {
-            cmd.Parameters.Add(DB.fun.p("p", p_id.ToString()));
-            cmd.Parameters.Add(DB.fun.p("c", Session["comp_id"].ToString()));
-            conn.Open();
-            using (var r = cmd.ExecuteReader()) dt.Load(r);
-        }
-        ASPxGridView_bill_info.DataSource = dt;
+group by c.name,cu.name order by c.name", DB.fun.p("p", p_id.ToString()), DB.fun.p("c", Session["comp_id"].ToString()));
         ASPxGridView_bill_info.DataBind();
         bill_info_popup.ShowOnPageLoad = true;
     }

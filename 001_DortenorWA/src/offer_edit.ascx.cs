@@ -20,40 +20,8 @@ public partial class userControls_offer_edit : dortenor.ControlBase
         user_id = Session["user_id"].ToString();
         br_id = Session["br_id"].ToString();
     }
-    // Runs the statements in one transaction; each is (sql, values for @p0, @p1, ...).
-    int run(params object[][] cmds)
-    {
-        int result = 0;
-        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().get_conn_string()))
-        {
-            conn.Open();
-            using (NpgsqlTransaction tr = conn.BeginTransaction())
-            {
-                foreach (object[] cmd in cmds)
-                {
-                    using (NpgsqlCommand c = new NpgsqlCommand((string)cmd[0], conn, tr))
-                    {
-                        for (int i = 1; i < cmd.Length; i++) c.Parameters.AddWithValue("p" + (i - 1), cmd[i] ?? DBNull.Value);
-                        result += c.ExecuteNonQuery();
-                    }
-                }
-                tr.Commit();
-            }
-        }
-        return result;
-    }
-    object scalar(string sql, params object[] values)
-    {
-        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().get_conn_string()))
-        {
-            conn.Open();
-            using (NpgsqlCommand c = new NpgsqlCommand(sql, conn))
-            {
-                for (int i = 0; i < values.Length; i++) c.Parameters.AddWithValue("p" + i, values[i] ?? DBNull.Value);
-                return c.ExecuteScalar();
-            }
-        }
-    }
+    // @p0, @p1, ...: the values in order (every statement of one exec takes them all).
+    static NpgsqlParameter[] ps(params object[] values) { return values.Select((v, i) => DB.fun.p("p" + i, v)).ToArray(); }
     int tr_type { get { return int.Parse(Session["tr_type"].ToString()); } }
     int uid { get { return int.Parse(user_id); } }
     string sid { get { return Session["session_id"].ToString(); } }
@@ -154,31 +122,29 @@ public partial class userControls_offer_edit : dortenor.ControlBase
     }
     void reset_table()
     {
-        run(new object[] { "delete from items_temp where check_user(user_id,@p0) and session_id=@p1", uid, sid });
+        define_db().exec(new[] { "delete from items_temp where check_user(user_id,@p0) and session_id=@p1" }, ps(uid, sid));
     }
     void get_temp_TRS(string offer_id)
     {
-        run(new object[] { "delete from items_temp where check_user(user_id,@p0) and session_id=@p1", uid, sid },
-            new object[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,unit_id,u_val,base_unit,tax_id,t_val,tax_type_id,e_date,session_id,user_id)
+        define_db().exec(new[] { "delete from items_temp where check_user(user_id,@p0) and session_id=@p1", @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,unit_id,u_val,base_unit,tax_id,t_val,tax_type_id,e_date,session_id,user_id)
 select a.item_id,i.item_type_id,a.qty,a.qty,a.qty_pr,a.sls_u_price,b.curr_id,a.unit_id,a.u_val,i.unit_id,
  COALESCE((select id from tax where per>0 and round(per*a.qty*a.sls_u_price*a.u_val/100,6)=round(a.t_val,6) limit 1),0),a.t_val,
- COALESCE((select tax_type_id from tax where per>0 and round(per*a.qty*a.sls_u_price*a.u_val/100,6)=round(a.t_val,6) limit 1),0),a.e_date,@p1,@p2
-from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a.item_id where a.bill_id=@p0 order by a.id",
-                int.Parse(offer_id), sid, uid });
+ COALESCE((select tax_type_id from tax where per>0 and round(per*a.qty*a.sls_u_price*a.u_val/100,6)=round(a.t_val,6) limit 1),0),a.e_date,@p1,@p0
+from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a.item_id where a.bill_id=@p2 order by a.id" },
+            ps(uid, sid, int.Parse(offer_id)));
     }
     void set_doc_no()
     {
-        object max_id = scalar("select max(COALESCE(bill_no2,0))+1 from bills2 where comp_id=@p0 and tr_type=@p1 and br_id=@p2",
-            int.Parse(comp_id), tr_type, to_int(br_name.Value, int.Parse(br_id)));
-        doc_ref_no.Text = max_id == null || max_id == DBNull.Value ? "1" : max_id.ToString();
+        doc_ref_no.Text = define_db().scalar("select max(COALESCE(bill_no2,0))+1 from bills2 where comp_id=@p0 and tr_type=@p1 and br_id=@p2",
+            ps(int.Parse(comp_id), tr_type, to_int(br_name.Value, int.Parse(br_id)))) ?? "1";
     }
     void reset_fields(bool isNew)
     {
         h_comp_id.Text = comp_id;
         if (fund_name.Text.Length == 0)
         {
-            fund_name.Text = Convert.ToString(scalar("select name from customers where id=(select value_::integer from sys_conf where id=1) and comp_id=@p0", int.Parse(comp_id)));
-            if (fund_name.Text.Length == 0) fund_name.Text = Convert.ToString(scalar("select name from customers where id=-3 and comp_id=@p0", int.Parse(comp_id)));
+            fund_name.Text = define_db().scalar("select name from customers where id=(select value_::integer from sys_conf where id=1) and comp_id=@p0", ps(int.Parse(comp_id))) ?? "";
+            if (fund_name.Text.Length == 0) fund_name.Text = define_db().scalar("select name from customers where id=-3 and comp_id=@p0", ps(int.Parse(comp_id))) ?? "";
         }
         if (isNew)
         {
@@ -201,33 +167,33 @@ from bill_transactions2 a join bills2 b on b.id=a.bill_id join items i on i.id=a
         if (NewValues["item_id"] == null || NewValues["unit_id"] == null
             || NewValues["qty"] == null || NewValues["item_price"] == null) return 0;
         int tax_id = to_int(NewValues["tax_id"], 0);
-        return run(new object[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
+        return define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
 base_unit,tax_id,t_val,tax_type_id,e_date,user_id,session_id)
 select i.id,i.item_type_id,@p2,@p2,@p2,get_item_base_price(i.id,@p1,@p3),@p4,@p5,u.id,
  COALESCE((select u_val from unit_item where item_id=i.id and unit_id=u.id),1),i.unit_id,@p6,
  get_tax_value(@p6,@p2*@p3),(select tax_type_id from tax where id=@p6),@p7,@p8,@p9
-from items i, units u where i.id=@p0 and u.name=@p1",
-            int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
+from items i, units u where i.id=@p0 and u.name=@p1" },
+            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
             to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
-            tax_id, date_or_null(NewValues["e_date"]), uid, sid });
+            tax_id, date_or_null(NewValues["e_date"]), uid, sid));
     }
     int update_row(OrderedDictionary NewValues, OrderedDictionary Keys)
     {
         if (NewValues["item_id"] == null || NewValues["unit_id"] == null
             || NewValues["qty"] == null || NewValues["item_price"] == null) return 0;
         int tax_id = to_int(NewValues["tax_id"], 0);
-        return run(new object[] { @"update items_temp set item_id=i.id,item_type_id=i.item_type_id,unit_id=u.id,qty=@p2,qty_t=@p2,qty_pr=@p2,
+        return define_db().exec(new[] { @"update items_temp set item_id=i.id,item_type_id=i.item_type_id,unit_id=u.id,qty=@p2,qty_t=@p2,qty_pr=@p2,
 price=get_item_base_price(i.id,@p1,@p3),remark=@p5,u_val=COALESCE((select u_val from unit_item where item_id=i.id and unit_id=u.id),1),
 curr_id=@p4,tax_id=@p6,t_val=get_tax_value(@p6,@p2*@p3),tax_type_id=(select tax_type_id from tax where id=@p6),e_date=@p7
-from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and items_temp.session_id=@p9 and items_temp.user_id=@p8",
-            int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
+from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and items_temp.session_id=@p9 and items_temp.user_id=@p8" },
+            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
             to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
-            tax_id, date_or_null(NewValues["e_date"]), uid, sid, int.Parse(Keys["id"].ToString()) });
+            tax_id, date_or_null(NewValues["e_date"]), uid, sid, int.Parse(Keys["id"].ToString())));
     }
     int delete_row(OrderedDictionary Keys)
     {
         if (Keys["id"] == null) return 0;
-        return run(new object[] { "delete from items_temp where no_=@p0 and session_id=@p1 and user_id=@p2", int.Parse(Keys["id"].ToString()), sid, uid });
+        return define_db().exec(new[] { "delete from items_temp where no_=@p0 and session_id=@p1 and user_id=@p2" }, ps(int.Parse(Keys["id"].ToString()), sid, uid));
     }
     void refresh_gv()
     {
@@ -240,7 +206,7 @@ from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and 
         string sql = d_type == 0
             ? "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2,(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4"
             : "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2/(select count(*)::numeric from items_temp where session_id=@p3 and user_id=@p4),(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4";
-        if (run(new object[] { sql, to_int(curr.Value, 0), d_type, d, sid, uid }) > 0) refresh_gv();
+        if (define_db().exec(new[] { sql }, ps(to_int(curr.Value, 0), d_type, d, sid, uid)) > 0) refresh_gv();
     }
     void offer_save()
     {
@@ -253,9 +219,9 @@ from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and 
             tr_type, date_.Value == null ? DateTime.Now.Date : Convert.ToDateTime(date_.Value).Date, (decimal)GetTotalSummaryValue_total(), d_type, (decimal)(double)GetTotalSummaryValue3(),
             (decimal)Math.Abs((double)GetTotalSummaryValue2()), cus_id, num(doc_ref_no.Text), remarks.Text,
             to_int(curr.Value, 0), to_int(br_name.Value, int.Parse(br_id)), fund_name.Text,
-            int.Parse(comp_id), uid, param2, 0 };
+            int.Parse(comp_id), uid, param2, 0, sid };
         string lines = @"insert into bill_transactions2(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,t_val,e_date)
-select @p0,item_id,qty,qty_pr,price,unit_id,u_val,t_val,e_date from items_temp where session_id=@p1 and user_id=@p2 order by no_";
+select @p15,item_id,qty,qty_pr,price,unit_id,u_val,t_val,e_date from items_temp where session_id=@p16 and user_id=@p13 order by no_";
         int result;
         int id;
         if (hf_opt.Get("cbVal") != null && hf_opt.Get("cbVal").ToString() == "2" && edited_offer())
@@ -263,21 +229,19 @@ select @p0,item_id,qty,qty_pr,price,unit_id,u_val,t_val,e_date from items_temp w
             if (!this.pageEdit) { redirect_login(); return; }
             id = int.Parse(Session["offer_tr_id"].ToString());
             hdr[15] = id;
-            result = run(new object[] { @"update bills2 set date_=@p1,due_date=@p1,amount=@p2,discount_id=@p3,d_amount=@p4,tax_amount=@p5,cus_id=@p6,
+            result = define_db().exec(new[] { @"update bills2 set date_=@p1,due_date=@p1,amount=@p2,discount_id=@p3,d_amount=@p4,tax_amount=@p5,cus_id=@p6,
 bill_no2=@p7,remarks=@p8,curr_id=@p9,br_id=@p10,cash_id=(select id from customers where name=@p11 and comp_id=@p12 limit 1),param2=@p14
-where id=@p15 and tr_type=@p0 and comp_id=@p12 and check_user(r_user_id,@p13)" }.Concat(hdr).ToArray(),
-                new object[] { "delete from bill_transactions2 where bill_id=@p0", id },
-                new object[] { lines, id, sid, uid });
+where id=@p15 and tr_type=@p0 and comp_id=@p12 and check_user(r_user_id,@p13)",
+                "delete from bill_transactions2 where bill_id=@p15", lines }, ps(hdr));
         }
         else
         {
             if (!this.pageAdd) { redirect_login(); return; }
-            id = Convert.ToInt32(scalar("select COALESCE(max(id),0)+1 from bills2"));
+            id = Convert.ToInt32(define_db().scalar("select COALESCE(max(id),0)+1 from bills2"));
             hdr[15] = id;
-            result = run(new object[] { @"insert into bills2(id,tr_type,date_,due_date,amount,discount_id,d_amount,tax_amount,cus_id,bill_type,bill_no2,
+            result = define_db().exec(new[] { @"insert into bills2(id,tr_type,date_,due_date,amount,discount_id,d_amount,tax_amount,cus_id,bill_type,bill_no2,
 remarks,curr_id,br_id,cash_id,is_back,bill_no,comp_id,r_user_id,param2)
-values(@p15,@p0,@p1,@p1,@p2,@p3,@p4,@p5,@p6,1,@p7,@p8,@p9,@p10,(select id from customers where name=@p11 and comp_id=@p12 limit 1),0,@p15,@p12,@p13,@p14)" }.Concat(hdr).ToArray(),
-                new object[] { lines, id, sid, uid });
+values(@p15,@p0,@p1,@p1,@p2,@p3,@p4,@p5,@p6,1,@p7,@p8,@p9,@p10,(select id from customers where name=@p11 and comp_id=@p12 limit 1),0,@p15,@p12,@p13,@p14)", lines }, ps(hdr));
         }
         if (result > 0)
         {
@@ -298,8 +262,8 @@ values(@p15,@p0,@p1,@p1,@p2,@p3,@p4,@p5,@p6,1,@p7,@p8,@p9,@p10,(select id from c
         if (!edited_offer()) return;
         if (!this.pageDelete) { redirect_login(); return; }
         int id = int.Parse(Session["offer_tr_id"].ToString());
-        int result = run(new object[] { "delete from bill_transactions2 where bill_id=@p0 and exists(select 1 from bills2 where id=@p0 and comp_id=@p1 and tr_type=@p2 and check_user(r_user_id,@p3))", id, int.Parse(comp_id), tr_type, uid },
-            new object[] { "delete from bills2 where id=@p0 and comp_id=@p1 and tr_type=@p2 and check_user(r_user_id,@p3)", id, int.Parse(comp_id), tr_type, uid });
+        int result = define_db().exec(new[] { "delete from bill_transactions2 where bill_id=@p0 and exists(select 1 from bills2 where id=@p0 and comp_id=@p1 and tr_type=@p2 and check_user(r_user_id,@p3))",
+            "delete from bills2 where id=@p0 and comp_id=@p1 and tr_type=@p2 and check_user(r_user_id,@p3)" }, ps(id, int.Parse(comp_id), tr_type, uid));
         if (result > 0)
         {
             reset_table();

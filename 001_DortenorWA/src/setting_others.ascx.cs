@@ -7,7 +7,7 @@ using System.Web.UI.WebControls;
 using DevExpress.Web;
 using DevExpress.Web.Data;
 using DevExpress.Web.Bootstrap;
-using Npgsql;
+using System.Linq;
 
 // System settings (/pages/others.aspx): the sys_conf values the rest of the code reads, and taxes.
 public partial class userControls_setting_others : dortenor.ControlBase
@@ -79,24 +79,8 @@ public partial class userControls_setting_others : dortenor.ControlBase
         if (cash_type_rl.Value != null) values["1"] = cash_type_rl.Value.ToString();
         if (bank_type_rl.Value != null) values["24"] = bank_type_rl.Value.ToString();
 
-        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().conn_string))
-        {
-            conn.Open();
-            using (NpgsqlTransaction tr = conn.BeginTransaction())
-            {
-                foreach (KeyValuePair<string, string> v in values)
-                {
-                    using (NpgsqlCommand cmd = new NpgsqlCommand(
-                        "insert into sys_conf(id,value_) values(@id,@value) on conflict(id) do update set value_=excluded.value_", conn, tr))
-                    {
-                        cmd.Parameters.AddWithValue("id", int.Parse(v.Key));
-                        cmd.Parameters.AddWithValue("value", v.Value);
-                        cmd.ExecuteNonQuery();
-                    }
-                }
-                tr.Commit();
-            }
-        }
+        define_db().exec(new[] { "insert into sys_conf(id,value_) select * from unnest(@id,@value) on conflict(id) do update set value_=excluded.value_" },
+            DB.fun.p("id", values.Keys.Select(int.Parse).ToArray()), DB.fun.p("value", values.Values.ToArray()));
         // The screens read ids 7, 13, 15, 16, 17, 18 and 25 from Session (get_params).
         get_params();
     }

@@ -75,16 +75,8 @@ public class ubl_xml
         }
         // The bill keeps the file's name; download_.aspx?id=&fid=&name=xml streams it from there.
         if (db != null && hdr != null && hdr.Rows.Count > 0 && hdr.Columns.Contains("id"))
-        {
-            using (var conn = new Npgsql.NpgsqlConnection(db.get_conn_string()))
-            using (var cmd = new Npgsql.NpgsqlCommand("update bills set xml_file=@f where id=@id", conn))
-            {
-                conn.Open();
-                cmd.Parameters.AddWithValue("f", Path.GetFileName(path));
-                cmd.Parameters.AddWithValue("id", System.Convert.ToInt32(hdr.Rows[0]["id"]));
-                cmd.ExecuteNonQuery();
-            }
-        }
+            db.exec(new[] { "update bills set xml_file=@f where id=@id" },
+                DB.fun.p("f", Path.GetFileName(path)), DB.fun.p("id", System.Convert.ToInt32(hdr.Rows[0]["id"])));
         return path;
     }
 

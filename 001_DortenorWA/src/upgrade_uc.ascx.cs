@@ -2,7 +2,6 @@ using System;
 using System.Web;
 using System.Web.UI;
 using DevExpress.Web;
-using Npgsql;
 
 // Database upgrade to the running version (DB.fun.upgrade_db records DB.fun.app_ver in app_ver).
 public partial class userControls_upgrade_uc : dortenor.ControlBase
@@ -15,14 +14,7 @@ public partial class userControls_upgrade_uc : dortenor.ControlBase
 
     string version_text()
     {
-        bool done;
-        using (NpgsqlConnection conn = new NpgsqlConnection(define_db().conn_string))
-        using (NpgsqlCommand cmd = new NpgsqlCommand("select count(*) from app_ver where name=@v", conn))
-        {
-            cmd.Parameters.AddWithValue("v", DB.fun.app_ver);
-            conn.Open();
-            done = Convert.ToInt64(cmd.ExecuteScalar()) > 0;
-        }
+        bool done = define_db().scalar("select count(*) from app_ver where name=@v", DB.fun.p("v", DB.fun.app_ver)) != "0";
         return "الإصدار : " + DB.fun.app_ver + (done ? " - قاعدة البيانات محدثة" : " - قاعدة البيانات تحتاج إلى تحديث");
     }
 
