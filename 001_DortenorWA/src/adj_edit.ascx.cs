@@ -1,349 +1,81 @@
 using DevExpress.Web;
 using System;
-using System.Collections.Generic;
-using System.Collections.Specialized;
 using System.Data;
-using System.Linq;
-using System.Web.UI;
 using DevExpress.Web.Data;
 using DevExpress.Web.Bootstrap;
 
 // Stock adjustment (bills tr_type 4, adj_id from adj_type: 2 and 4 add to the store, 1 and 3 take
 // from it). Lines go through the grid into items_temp; the save writes bills and bill_transactions.
-public class userControls_adj_edit : dortenor.ControlBase
+public class userControls_adj_edit : stock_doc_edit
 {
-    protected System.Web.UI.ScriptManager ScriptManager1;
-    protected BootstrapTextBox h_comp_id;
-    protected DortenorWA.userControls.header_bill header_bill;
     protected BootstrapSpinEdit ASPxFormLayout1_E1;
-    protected BootstrapComboBox br_name;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_branches;
-    protected BootstrapDateEdit date_;
-    protected BootstrapSpinEdit doc_ref_no;
     protected BootstrapRadioButtonList ASPxRadioButtonList2;
     protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_adj_type;
     protected BootstrapSpinEdit amount;
-    protected BootstrapTextBox remarks;
-    protected BootstrapTextBox tr_id;
-    protected ASPxHiddenField h_item_id;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_tax;
     protected ASPxHint ASPxHint1;
-    protected BootstrapGridViewCommandColumnCustomButton item_help;
-    protected BootstrapGridView ASPxGridView1;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_accounts;
-    protected BootstrapFormLayout ASPxFormLayout1;
-    protected userControls_add_cash_account add_cash_account;
-    protected userControls_add_account add_account;
-    protected userControls_add_item add_item;
-    protected BootstrapCallbackPanel ASPxCallbackPanel1;
-    protected ASPxHiddenField hf;
-    protected ASPxHiddenField hf_opt;
-    protected ASPxHiddenField hf_tr_type;
-    protected ASPxHiddenField hf_end_date;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_gv;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_items;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_units;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource1;
-    protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_end_date;
 
-    const int tr_type = 4;
-    string comp_id = "0", user_id = "1", br_id = "0";
-
-    void get_user_info()
+    protected override int tr_type { get { return 4; } }
+    protected override int page_id { get { return 7; } }
+    protected override string title { get { return "تسوية مخزنية"; } }
+    protected override string session_key { get { return "adj_tr_id"; } }
+    protected override string bills { get { return "bills"; } }
+    protected override string lines { get { return "bill_transactions"; } }
+    protected override string print_page { get { return "print_adj.aspx"; } }
+    protected override string temp_sql
     {
-        reset_sessions_info();
-        comp_id = Session["comp_id"].ToString();
-        user_id = Session["user_id"].ToString();
-        br_id = Session["br_id"].ToString();
+        get
+        {
+            return @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
+base_unit,tax_id,t_val,discount_id,d_val,e_date,session_id,user_id)
+select item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,
+base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions where bill_id=@id";
+        }
     }
 
-    static object num(object v)
+    protected override string[] save_sql(bool edit)
     {
-        double d;
-        return v != null && double.TryParse(v.ToString(), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture, out d) ? (object)d : DBNull.Value;
-    }
-    static object integer(object v)
-    {
-        long d;
-        return v != null && long.TryParse(v.ToString(), out d) ? (object)(int)d : DBNull.Value;
-    }
-    static object day(object v)
-    {
-        DateTime d;
-        return v != null && v.ToString().Length > 0 && DateTime.TryParse(v.ToString(), out d) ? (object)d.Date : DBNull.Value;
+        string lines = @"insert into bill_transactions(bill_id,item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date)
+select @id,item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date
+from items_temp where session_id=@s and user_id=@u";
+        return edit
+            ? new[] {
+                "update bills set date_=@date,amount=@amount,tran_status=2,bill_no2=@no,remarks=@remarks,br_id=@br,adj_id=@adj,user_id=@u where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u)",
+                "delete from bill_transactions where bill_id=@id and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))",
+                lines + " and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))" }
+            : new[] {
+                @"insert into bills(id,tr_type,date_,amount,tran_status,bill_type,bill_no2,remarks,curr_id,br_id,adj_id,comp_id,user_id,r_user_id)
+values(@id,@t,@date,@amount,2,0,@no,@remarks,0,@br,@adj,@c,@u,@u)", lines };
     }
 
     // adj_type 2 (increase) and 4 (return) add to the store; the others take from it.
-    bool adds()
+    protected override bool adds()
     {
         string t = Convert.ToString(ASPxRadioButtonList2.Value);
         return t == "2" || t == "4";
     }
 
-    bool edited_bill()
+    protected override void date_columns()
     {
-        return Session["adj_tr_id"] != null && Session["adj_tr_id"].ToString().Length > 0;
+        ASPxGridView1.Columns["e_date"].Visible = adds();
+        ASPxGridView1.Columns["item_date"].Visible = !adds();
     }
 
-    protected void Page_Load(object sender, EventArgs e)
+    protected override bool header_valid() { return base.header_valid() && integer(ASPxRadioButtonList2.Value) is int; }
+    protected override object adj_id() { return integer(ASPxRadioButtonList2.Value); }
+    protected override void stock_changed() { define_db().recreate_items_calc(); }
+
+    protected override void reset_fields(bool isNew)
     {
-        get_user_info();
-        VerifyPermission(7);
-        if (!IsPostBack && !Page.IsCallback)
-            on_load_page();
-        hf_tr_type.Set("cbVal", tr_type);
-        hf_end_date.Set("cbVal", get_sys_conf("25"));
+        base.reset_fields(isNew);
+        if (isNew && ASPxRadioButtonList2.Value == null && ASPxRadioButtonList2.Items.Count > 0)
+            ASPxRadioButtonList2.SelectedIndex = 0;
     }
 
-    protected void Page_Init(object sender, EventArgs e)
+    // -400: the adjustment type changed.
+    protected override void callback(string p)
     {
-        GridViewFeaturesHelper.SetupGlobalGridViewBehavior(ASPxGridView1, "", false);
-        ASPxGridView1.SettingsBehavior.AllowFocusedRow = false;
-    }
-
-    void on_load_page()
-    {
-        (get_uc_control("header_bill", "bill_title") as ASPxLabel).Text = "تسوية مخزنية";
-        (get_uc_control("header_bill", "btn_info") as BootstrapButton).ClientVisible = false;
-        Session["tr_type"] = tr_type;
-        if (edited_bill())
-        {
-            tr_id.Text = Session["adj_tr_id"].ToString();
-            get_temp_TRS(tr_id.Text);
-            SqlDataSource1.SelectParameters["tr_id"].DefaultValue = tr_id.Text;
-            SqlDataSource1.SelectParameters["tr_type"].DefaultValue = tr_type.ToString();
-            ASPxFormLayout1.DataBind();
-            reset_fields(false);
-        }
-        else
-        {
-            reset_table();
-            ASPxFormLayout1.DataBind();
-            reset_fields(true);
-        }
-        Page.Title = "تسوية مخزنية";
-        if (get_sys_conf("25") == "1")
-        {
-            ASPxGridView1.Columns["e_date"].Visible = adds();
-            ASPxGridView1.Columns["item_date"].Visible = !adds();
-        }
-    }
-
-    public void hide_controls(bool b)
-    {
-        try
-        {
-            (get_uc_control("header_bill", "btn_add") as BootstrapButton).ClientVisible = b ? pageEdit : pageAdd;
-            (get_uc_control("header_bill", "btn_delete") as BootstrapButton).ClientVisible = b && pageDelete;
-            (get_uc_control("header_bill", "btn_print") as BootstrapButton).ClientVisible = b && pageView;
-        }
-        catch { }
-        hf_opt.Set("cbVal", b ? "2" : "1");
-    }
-
-    void reset_table()
-    {
-        define_db().exec(new[] { "delete from items_temp where check_user(user_id,@u) and session_id=@s" },
-            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
-    }
-
-    void get_temp_TRS(string bill_id)
-    {
-        reset_table();
-        define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,
-base_unit,tax_id,t_val,discount_id,d_val,e_date,session_id,user_id)
-select item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,
-base_unit,tax_id,t_val,discount_id,d_val,e_date,@s,@u from bill_transactions where bill_id=@id" },
-            DB.fun.p("id", integer(bill_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
-    }
-
-    void reset_fields(bool isNew)
-    {
-        if (isNew)
-        {
-            Session["adj_tr_id"] = "";
-            reset_table();
-        }
-        hide_controls(!isNew);
-        h_comp_id.Text = comp_id;
-        if (isNew)
-        {
-            date_.Value = date_.Value ?? DateTime.Now.Date;
-            tr_id.Text = "";
-            remarks.Text = "";
-            br_name.Value = br_name.Value ?? br_id;
-            if (ASPxRadioButtonList2.Value == null && ASPxRadioButtonList2.Items.Count > 0)
-                ASPxRadioButtonList2.SelectedIndex = 0;
-            set_doc_no();
-        }
-    }
-
-    void set_doc_no()
-    {
-        string max_no = define_db().scalar("select max(COALESCE(bill_no2,0)::numeric)+1 from bills where comp_id=@c and tr_type=@t",
-            DB.fun.p("c", integer(comp_id)), DB.fun.p("t", tr_type));
-        doc_ref_no.Text = string.IsNullOrEmpty(max_no) ? "1" : max_no;
-    }
-
-    // The line's values as parameters: item, unit name, quantity, unit price, remark, date (the
-    // expiry date of an increase, the chosen batch date of a decrease).
-    Npgsql.NpgsqlParameter[] line(OrderedDictionary v, object key)
-    {
-        object date = adds() ? v["e_date"] : v["item_date"];
-        return new[] {
-            DB.fun.p("item", integer(v["item_id"])), DB.fun.p("unit", Convert.ToString(v["unit_id"])),
-            DB.fun.p("qty", Math.Abs(Convert.ToDouble(num(v["qty"]) is double q ? q : 0))),
-            DB.fun.p("price", Math.Abs(num(v["item_price"]) is double pr ? pr : 0)),
-            DB.fun.p("remark", Convert.ToString(v["remark"])), DB.fun.p("edate", day(date)),
-            DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])), DB.fun.p("no", integer(key)) };
-    }
-
-    bool valid_line(OrderedDictionary v)
-    {
-        return v["item_id"] != null && v["unit_id"] != null && v["qty"] != null && integer(v["item_id"]) is int;
-    }
-
-    int insert_row(OrderedDictionary v)
-    {
-        if (!valid_line(v)) return 0;
-        return define_db().exec(new[] { @"insert into items_temp(item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,e_date,user_id,session_id)
-values(@item,(select item_type_id from items where id=@item),@qty,@qty,@qty,get_item_base_price(@item,@unit,@price::numeric),0,@remark,
-(select id from units where name=@unit),(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),
-(select unit_id from items where id=@item),@edate,@u,@s)" }, line(v, null));
-    }
-
-    int update_row(OrderedDictionary v, OrderedDictionary keys)
-    {
-        if (!valid_line(v)) return 0;
-        return define_db().exec(new[] { @"update items_temp set item_id=@item,item_type_id=(select item_type_id from items where id=@item),
-qty=@qty,qty_t=@qty,qty_pr=@qty,price=get_item_base_price(@item,@unit,@price::numeric),remark=@remark,unit_id=(select id from units where name=@unit),
-u_val=(select u_val from unit_item where item_id=@item and unit_id=(select id from units where name=@unit)),e_date=@edate
-where no_=@no and session_id=@s and user_id=@u" }, line(v, keys["id"]));
-    }
-
-    int delete_row(OrderedDictionary keys)
-    {
-        if (keys["id"] == null) return 0;
-        return define_db().exec(new[] { "delete from items_temp where no_=@no and session_id=@s and user_id=@u" },
-            DB.fun.p("no", integer(keys["id"])), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])));
-    }
-
-    void refresh_gv()
-    {
-        ASPxGridView1.DataBind();
-    }
-
-    void bill_save()
-    {
-        if (ASPxGridView1.VisibleRowCount == 0)
-            return;
-        if (!(integer(br_name.Value) is int) || !(integer(ASPxRadioButtonList2.Value) is int))
-        {
-            ASPxCallbackPanel1.JSProperties["cp_error"] = true;
-            return;
-        }
-        bool edit = hf_opt.Get("cbVal")?.ToString() == "2" && edited_bill();
-        if (edit ? !pageEdit : !pageAdd)
-        {
-            redirect_login();
-            return;
-        }
-        DB.fun c = define_db();
-        object id = edit ? integer(Session["adj_tr_id"]) : integer(c.scalar("select COALESCE(max(id),0)+1 from bills"));
-        var ps = new[] {
-            DB.fun.p("id", id), DB.fun.p("t", tr_type), DB.fun.p("date", day(date_.Value) is DateTime d ? d : DateTime.Now.Date),
-            DB.fun.p("amount", Convert.ToDouble(GetTotalSummaryValue1())), DB.fun.p("no", num(doc_ref_no.Text)),
-            DB.fun.p("remarks", remarks.Text ?? ""), DB.fun.p("br", integer(br_name.Value)), DB.fun.p("adj", integer(ASPxRadioButtonList2.Value)),
-            DB.fun.p("c", integer(comp_id)), DB.fun.p("u", integer(user_id)), DB.fun.p("s", Convert.ToString(Session["session_id"])) };
-        string lines = @"insert into bill_transactions(bill_id,item_id,item_type_id,qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date)
-select @id,item_id,item_type_id,qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val,e_date
-from items_temp where session_id=@s and user_id=@u";
-        int records = edit
-            ? c.exec(new[] {
-                "update bills set date_=@date,amount=@amount,tran_status=2,bill_no2=@no,remarks=@remarks,br_id=@br,adj_id=@adj,user_id=@u where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u)",
-                "delete from bill_transactions where bill_id=@id and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))",
-                lines + " and exists(select 1 from bills where id=@id and comp_id=@c and tr_type=@t and check_user(r_user_id,@u))" }, ps)
-            : c.exec(new[] {
-                @"insert into bills(id,tr_type,date_,amount,tran_status,bill_type,bill_no2,remarks,curr_id,br_id,adj_id,comp_id,user_id,r_user_id)
-values(@id,@t,@date,@amount,2,0,@no,@remarks,0,@br,@adj,@c,@u,@u)", lines }, ps);
-        if (records > 0)
-        {
-            define_db().recreate_items_calc();
-            ASPxCallbackPanel1.JSProperties["cp_bill_succ"] = true;
-            tr_id.Text = "";
-            ASPxFormLayout1.DataBind();
-            reset_fields(true);
-            refresh_gv();
-        }
-        else
-            ASPxCallbackPanel1.JSProperties["cp_error"] = true;
-    }
-
-    void bill_delete()
-    {
-        if (!pageDelete)
-        {
-            redirect_login();
-            return;
-        }
-        if (stock_docs.delete_doc(define_db(), "bills", "bill_transactions", tr_id.Text, new[] { tr_type }, comp_id, user_id) > 0)
-        {
-            define_db().recreate_items_calc();
-            tr_id.Text = "";
-            reset_fields(true);
-            refresh_gv();
-        }
-    }
-
-    protected void ASPxCallbackPanel1_Callback(object sender, CallbackEventArgsBase e)
-    {
-        get_user_info();
-        string p = e.Parameter ?? "";
-        if (p == "-200") hide_controls(true);
-        else if (p == "-300") reset_fields(false);
-        else if (p == "-400" && get_sys_conf("25") == "1")
-        {
-            ASPxGridView1.Columns["e_date"].Visible = adds();
-            ASPxGridView1.Columns["item_date"].Visible = !adds();
-        }
-        else if (p == "1") bill_save();
-        else if (p == "-1") bill_delete();
-        else if (p == "2" || p == "7") refresh_gv();
-        else if (p == "5")
-        {
-            Session["adj_tr_id"] = integer(tr_id.Text) is int id ? id.ToString() : "";
-            ASPxCallbackPanel1.JSProperties["cp_redirect"] = true;
-            ASPxCallbackPanel1.JSProperties["cp_redirect_url"] = "print_adj.aspx";
-        }
-        else if (p.Length > 0 && !is_number(p) && check_item_exist(p, comp_id) == 0)
-        {
-            ASPxCallbackPanel1.JSProperties["cp_add_item"] = p;
-            ASPxCallbackPanel1.JSProperties["cp_comp_id"] = comp_id;
-        }
-    }
-
-    protected void UserControlChild1_AccountAdded(object sender, EventArgs e)
-    {
-    }
-
-    protected void ASPxGridView1_BatchUpdate(object sender, ASPxDataBatchUpdateEventArgs e)
-    {
-        get_user_info();
-        foreach (ASPxDataDeleteValues args in e.DeleteValues)
-            delete_row(args.Keys);
-        foreach (ASPxDataInsertValues args in e.InsertValues)
-        {
-            insert_row(args.NewValues);
-            ASPxGridView1.JSProperties["cpNew"] = true;
-        }
-        foreach (ASPxDataUpdateValues args in e.UpdateValues)
-            update_row(args.NewValues, args.Keys);
-        ASPxGridView1.JSProperties["cpHasChnage"] = true;
-        e.Handled = true;
-    }
-
-    protected void ASPxGridView1_InitNewRow(object sender, ASPxDataInitNewRowEventArgs e)
-    {
+        if (p == "-400") { if (get_sys_conf("25") == "1") date_columns(); }
+        else base.callback(p);
     }
 
     // A decrease may not take more than the store holds (balance of the branch without this
@@ -372,62 +104,16 @@ values(@id,@t,@date,@amount,2,0,@no,@remarks,0,@br,@adj,@c,@u,@u)", lines }, ps)
             foreach (DataRow r in dt.Rows)
                 if (!by_date || Convert.ToString(day(r["item_date"])) == Convert.ToString(day(e.NewValues["item_date"])))
                     qty_max += Convert.ToDouble(r["item_qty"]) / (u_val == 0 ? 1 : u_val);
-        if (Convert.ToDouble(num(e.NewValues["qty"]) is double q ? q : 0) > qty_max)
+        if (Convert.ToDouble(num(e.NewValues["qty"]) is decimal q ? q : 0) > qty_max)
         {
             e.Errors[ASPxGridView1.Columns["qty"]] = "الكمية المتاحة : " + qty_max;
             ASPxGridView1.JSProperties["cpHasErrors"] = true;
         }
     }
 
-    protected void ASPxGridView1_RowDeleting(object sender, ASPxDataDeletingEventArgs e)
-    {
-        delete_row(e.Keys);
-    }
-
-    protected void ASPxGridView1_RowDeleted(object sender, ASPxDataDeletedEventArgs e)
-    {
-        refresh_gv();
-    }
-
-    protected void ASPxGridView1_CustomColumnDisplayText(object sender, ASPxGridViewColumnDisplayTextEventArgs e)
-    {
-        if (e.Column.FieldName == "qty")
-            e.DisplayText = format_number(e.Value);
-    }
-
     protected void ASPxGridView1_CustomButtonInitialize(object sender, ASPxGridViewCustomButtonEventArgs e)
     {
         if (e.ButtonID == "item_help")
             e.Visible = e.VisibleIndex < 0 ? DevExpress.Utils.DefaultBoolean.True : DevExpress.Utils.DefaultBoolean.False;
-    }
-
-    protected object GetTotalSummaryValue1()
-    {
-        ASPxSummaryItem item = ASPxGridView1.TotalSummary.First(i => i.Tag == "C1_Sum");
-        return Math.Abs(Convert.ToDouble(ASPxGridView1.GetTotalSummaryValue(item) ?? 0));
-    }
-
-    protected object GetTotalSummaryValue()
-    {
-        return Resources.Resource.total + "= " + format_number(GetTotalSummaryValue1());
-    }
-
-    protected void btnAdd_Load(object sender, EventArgs e)
-    {
-        ((ASPxButton)sender).Visible = !ASPxGridView1.IsEditing;
-    }
-
-    protected void btnRefresh_Load(object sender, EventArgs e)
-    {
-        ((ASPxButton)sender).Visible = !ASPxGridView1.IsEditing;
-    }
-
-    protected void ASPxFormLayout1_DataBinding(object sender, EventArgs e)
-    {
-    }
-
-    protected void ASPxFormLayout1_LayoutItemDataBound(object sender, LayoutItemDataBoundEventArgs e)
-    {
-        read_only_gv_formLayout(ASPxFormLayout1, ASPxGridView1, true);
     }
 }

@@ -9,7 +9,7 @@ using DevExpress.Web.Bootstrap;
 // stocktake number to another, against the store's stock at the date. The comparison is kept in the
 // user's table inv_check_<user id> (the p_table print_inv_check.aspx reads); "post the differences"
 // saves them as stock adjustments (bills tr_type 4: increase for a surplus, shortage for a deficit).
-public class userControls_inv_check_edit : dortenor.ControlBase
+public class userControls_inv_check_edit : doc_editor
 {
     protected System.Web.UI.ScriptManager ScriptManager1;
     protected BootstrapTextBox h_comp_id;
@@ -33,21 +33,6 @@ public class userControls_inv_check_edit : dortenor.ControlBase
     protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_items;
     protected System.Web.UI.WebControls.SqlDataSource SqlDataSource_units;
     protected System.Web.UI.WebControls.SqlDataSource SqlDataSource1;
-
-    string comp_id = "0", user_id = "1";
-
-    void get_user_info()
-    {
-        reset_sessions_info();
-        comp_id = Session["comp_id"].ToString();
-        user_id = Session["user_id"].ToString();
-    }
-
-    static object integer(object v)
-    {
-        long d;
-        return v != null && long.TryParse(v.ToString(), out d) ? (object)(int)d : DBNull.Value;
-    }
 
     // The user's matching table (a name made of digits only).
     string table() { return "inv_check_" + (integer(user_id) is int u ? u : 0).ToString().Replace("-", "m"); }

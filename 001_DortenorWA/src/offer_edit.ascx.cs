@@ -9,25 +9,13 @@ using System.Linq;
 
 // Price offer (tr_type 8) and purchase request (tr_type 9): header in bills2, lines in
 // bill_transactions2; lines are edited in items_temp like a bill's (bill_edit). No licence gate.
-public partial class userControls_offer_edit : dortenor.ControlBase
+public partial class userControls_offer_edit : doc_editor
 {
-    string comp_id = "0", user_id = "1", br_id = "0";
-
-    private void get_user_info()
-    {
-        this.reset_sessions_info();
-        comp_id = Session["comp_id"].ToString();
-        user_id = Session["user_id"].ToString();
-        br_id = Session["br_id"].ToString();
-    }
     // @p0, @p1, ...: the values in order (every statement of one exec takes them all).
     static NpgsqlParameter[] ps(params object[] values) { return values.Select((v, i) => DB.fun.p("p" + i, v)).ToArray(); }
     int tr_type { get { return int.Parse(Session["tr_type"].ToString()); } }
     int uid { get { return int.Parse(user_id); } }
     string sid { get { return Session["session_id"].ToString(); } }
-    static decimal num(object v) { return v == null || v.ToString().Length == 0 ? 0 : Math.Abs(decimal.Parse(v.ToString())); }
-    static int to_int(object v, int def) { int i; return v != null && int.TryParse(v.ToString(), out i) ? i : def; }
-    static object date_or_null(object v) { return v == null || v.ToString().Length == 0 ? (object)DBNull.Value : Convert.ToDateTime(v).Date; }
 
     bool edited_offer()
     {
@@ -173,9 +161,9 @@ select i.id,i.item_type_id,@p2,@p2,@p2,get_item_base_price(i.id,@p1,@p3),@p4,@p5
  COALESCE((select u_val from unit_item where item_id=i.id and unit_id=u.id),1),i.unit_id,@p6,
  get_tax_value(@p6,@p2*@p3),(select tax_type_id from tax where id=@p6),@p7,@p8,@p9
 from items i, units u where i.id=@p0 and u.name=@p1" },
-            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
+            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), amount(NewValues["qty"]), amount(NewValues["item_price"]),
             to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
-            tax_id, date_or_null(NewValues["e_date"]), uid, sid));
+            tax_id, day(NewValues["e_date"]), uid, sid));
     }
     int update_row(OrderedDictionary NewValues, OrderedDictionary Keys)
     {
@@ -186,9 +174,9 @@ from items i, units u where i.id=@p0 and u.name=@p1" },
 price=get_item_base_price(i.id,@p1,@p3),remark=@p5,u_val=COALESCE((select u_val from unit_item where item_id=i.id and unit_id=u.id),1),
 curr_id=@p4,tax_id=@p6,t_val=get_tax_value(@p6,@p2*@p3),tax_type_id=(select tax_type_id from tax where id=@p6),e_date=@p7
 from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and items_temp.session_id=@p9 and items_temp.user_id=@p8" },
-            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), num(NewValues["qty"]), num(NewValues["item_price"]),
+            ps(int.Parse(NewValues["item_id"].ToString()), NewValues["unit_id"].ToString(), amount(NewValues["qty"]), amount(NewValues["item_price"]),
             to_int(curr.Value, 0), NewValues["remark"] == null ? "" : NewValues["remark"].ToString(),
-            tax_id, date_or_null(NewValues["e_date"]), uid, sid, int.Parse(Keys["id"].ToString())));
+            tax_id, day(NewValues["e_date"]), uid, sid, int.Parse(Keys["id"].ToString())));
     }
     int delete_row(OrderedDictionary Keys)
     {
@@ -202,7 +190,7 @@ from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and 
     void update_doc_total()
     {
         int d_type = to_int(discount_type.Value, 1);
-        decimal d = num(discount.Text);
+        decimal d = amount(discount.Text);
         string sql = d_type == 0
             ? "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2,(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4"
             : "update items_temp set curr_id=@p0,discount_id=@p1,d_val=get_disc_value(@p1,@p2/(select count(*)::numeric from items_temp where session_id=@p3 and user_id=@p4),(qty*price*u_val)::numeric) where session_id=@p3 and user_id=@p4";
@@ -217,7 +205,7 @@ from items i, units u where i.id=@p0 and u.name=@p1 and items_temp.no_=@p10 and 
         int d_type = to_int(discount_type.Value, 1);
         object[] hdr = {
             tr_type, date_.Value == null ? DateTime.Now.Date : Convert.ToDateTime(date_.Value).Date, (decimal)GetTotalSummaryValue_total(), d_type, (decimal)(double)GetTotalSummaryValue3(),
-            (decimal)Math.Abs((double)GetTotalSummaryValue2()), cus_id, num(doc_ref_no.Text), remarks.Text,
+            (decimal)Math.Abs((double)GetTotalSummaryValue2()), cus_id, amount(doc_ref_no.Text), remarks.Text,
             to_int(curr.Value, 0), to_int(br_name.Value, int.Parse(br_id)), fund_name.Text,
             int.Parse(comp_id), uid, param2, 0, sid };
         string lines = @"insert into bill_transactions2(bill_id,item_id,qty,qty_pr,sls_u_price,unit_id,u_val,t_val,e_date)
