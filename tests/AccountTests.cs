@@ -21,60 +21,58 @@ namespace Tests
 
         static string Link(string message) => WebUtility.HtmlDecode(Regex.Match(message, "href=\"([^\"]*)\"").Groups[1].Value);
 
-        static bool SignedIn(Site s) => s.Cookies.GetCookies(new Uri(Site.Root))[".AspNet.ApplicationCookie"] != null;
-
         static string Register(Site s, string name, string email, string password)
         {
             string page = s.Get("/Account/Register.aspx");
-            return ShellTests.Submit(s, "/Account/Register.aspx", page, "btnCreateUser",
+            return s.Submit("/Account/Register.aspx", page, "btnCreateUser",
                 ("tbUserName", name), ("tbEmail", email), ("tbPassword", password), ("tbConfirmPassword", password));
         }
 
         [Fact]
         public void Register_a_user_confirm_the_email_and_log_in_as_them()
         {
-            string name = "reg" + Guid.NewGuid().ToString("N").Substring(0, 8), email = name + "@example.com";
+            string name = "reg" + Site.Tag(), email = name + "@example.com";
             using (var s = new Site())
             {
                 string body = Register(s, name, email, "secret1");
-                Assert.Equal("/Account/RegisterSuccess.aspx", s.Last.RequestMessage.RequestUri.AbsolutePath);
+                Assert.Equal("/Account/RegisterSuccess.aspx", s.Path);
                 Assert.Equal(1L, Site.Scalar("select count(*) from users where username='" + name + "' and email='" + email + "' and pw=md5('secret1') and is_active=1 and br_id is not null"));
 
                 body = s.Get(new Uri(Link(LastMessage(email, "Confirm your account"))).PathAndQuery);
                 Assert.Contains("Thank you for confirming your account", body);
                 Assert.Equal(1, Site.Scalar("select email_confirmed from users where username='" + name + "'"));
 
-                body = ShellTests.Login(s, name, "secret1");
+                body = s.LogIn(name, "secret1");
                 Assert.Contains("ifMainContent", body);
-                Assert.True(SignedIn(s));
+                Assert.True(s.SignedIn);
             }
         }
 
         [Fact]
         public void Forgot_password_then_reset_with_the_mailed_code_then_log_in()
         {
-            string name = "fp" + Guid.NewGuid().ToString("N").Substring(0, 8), email = name + "@example.com";
+            string name = "fp" + Site.Tag(), email = name + "@example.com";
             using (var s = new Site())
             {
                 Register(s, name, email, "oldpass1");
                 string page = s.Get("/Account/ForgotPassword.aspx");
-                string body = ShellTests.Submit(s, "/Account/ForgotPassword.aspx", page, "btnSubmit", ("Email", email));
+                string body = s.Submit("/Account/ForgotPassword.aspx", page, "btnSubmit", ("Email", email));
                 Assert.Contains("Please check your email to reset your password.", body);
 
                 string reset = new Uri(Link(LastMessage(email, "Reset Password"))).PathAndQuery;
                 Assert.StartsWith("/Account/ResetPassword.aspx?code=", reset);
                 page = s.Get(reset);
-                ShellTests.Submit(s, reset, page, "Reset", ("Email", email), ("Password", "newpass1"), ("ConfirmPassword", "newpass1"));
-                Assert.Equal("/Account/ResetPasswordConfirmation.aspx", s.Last.RequestMessage.RequestUri.AbsolutePath);
+                s.Submit(reset, page, "Reset", ("Email", email), ("Password", "newpass1"), ("ConfirmPassword", "newpass1"));
+                Assert.Equal("/Account/ResetPasswordConfirmation.aspx", s.Path);
                 Assert.Equal(1L, Site.Scalar("select count(*) from users where username='" + name + "' and pw=md5('newpass1')"));
 
                 // The code was for one use: the changed password renewed the security stamp.
                 page = s.Get(reset);
-                body = ShellTests.Submit(s, reset, page, "Reset", ("Email", email), ("Password", "other1"), ("ConfirmPassword", "other1"));
+                body = s.Submit(reset, page, "Reset", ("Email", email), ("Password", "other1"), ("ConfirmPassword", "other1"));
                 Assert.Contains("Invalid token", body);
 
-                Assert.Contains("ifMainContent", ShellTests.Login(s, name, "newpass1"));
-                Assert.True(SignedIn(s));
+                Assert.Contains("ifMainContent", s.LogIn(name, "newpass1"));
+                Assert.True(s.SignedIn);
             }
         }
     }

@@ -1,4 +1,3 @@
-using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Text.RegularExpressions;
@@ -10,23 +9,6 @@ namespace Tests
     // started program as the seeded admin.
     public class BillsTests
     {
-        // An item sold by the piece (unit 1).
-        static string Item(string name)
-        {
-            string id = Site.Scalar($"insert into items(name,comp_id,item_type_id,unit_id) values('{name}',1,1,1) returning id").ToString();
-            Site.Scalar($"insert into unit_item(item_id,unit_id,u_val) values({id},1,1)");
-            return id;
-        }
-
-        static string Line(string item, int qty, int price, string tax = "0") =>
-            $"{{\"item_id\":{item},\"unit_id\":\"حبة\",\"qty\":{qty},\"item_price\":{price},\"tax_id\":{tax}}}";
-
-        static bool IsPdf(Site s, string path)
-        {
-            var r = s.Http.GetAsync(Site.Root + path).Result.Content.ReadAsByteArrayAsync().Result;
-            return r.Length > 4 && System.Text.Encoding.ASCII.GetString(r, 0, 4) == "%PDF";
-        }
-
         // A purchase of 10 of the item into the main store, so that it has stock to sell.
         static void Stock(string item, string tag)
         {
@@ -47,21 +29,20 @@ namespace Tests
         [Fact]
         public void Sales_bill_lines_totals_stock_check_and_licence_gate()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Item("صنف بيع " + tag), b = Item("صنف ثان " + tag);
+            string tag = Site.Tag();
+            string a = Site.Item("صنف بيع " + tag), b = Site.Item("صنف ثان " + tag);
             Stock(a, tag); Stock(b, tag);
             string tax = Site.Scalar($"insert into tax(name,tax_type_id,per) values('ضريبة {tag}',1,15) returning id").ToString();
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_bill.aspx?t=1&id=0";
                 var f = Site.Inputs(s.Get(page));
                 string grid = Site.Owner(f, "ASPxGridView1"), panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
                 // more than the store holds: refused
-                Assert.Contains("الكمية المتاحة : 10", s.Callback(page, f, grid, "INSERT|" + Line(a, 50, 50)));
+                Assert.Contains("الكمية المتاحة : 10", s.Callback(page, f, grid, "INSERT|" + Site.Line(a, 50, 50)));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 // two lines, one taxed at 15%, and a discount of 10
-                s.Callback(page, f, grid, "BATCH|{\"insert\":[" + Line(a, 2, 50, tax) + "," + Line(b, 1, 30) + "]}");
+                s.Callback(page, f, grid, "BATCH|{\"insert\":[" + Site.Line(a, 2, 50, tax) + "," + Site.Line(b, 1, 30) + "]}");
                 Assert.Equal(130m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({a},{b})"));
                 Assert.Equal(15m, Site.Scalar($"select sum(t_val) from items_temp where item_id in ({a},{b})"));
                 string answer = s.Callback(page, f, panel, "2", new Dictionary<string, string> { ["discount"] = "10", ["discount_type"] = "1" });
@@ -77,24 +58,23 @@ namespace Tests
         [Fact]
         public void Bills_list_opens_and_prints_a_bill()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Item("صنف فاتورة " + tag);
+            string tag = Site.Tag();
+            string a = Site.Item("صنف فاتورة " + tag);
             string id = Bill(a, tag, Site.Scalar("select (greatest(max(date_),current_date)+1)::text from bills where tr_type=1").ToString());
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string list = "/pages/report_bills.aspx?t=1";
                 string html = s.Get(list);
                 Assert.Contains("زبون " + tag, html);
                 Assert.DoesNotContain("زبون " + tag, s.Get("/pages/report_bills.aspx?t=2"));
                 var l = Site.Inputs(s.Get(list));
                 string grid = Site.Owner(l, "ASPxGridView1");
-                l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}"; // the first row (the newest bill) focused
+                l[grid] = Site.Focus(0); // the first row (the newest bill) focused
                 Assert.Contains("add_bill.aspx?t=1", s.Callback(list, l, grid, "CUSTOM|1"));
                 var f = Site.Inputs(s.Get("/pages/add_bill.aspx?t=1"));
                 Assert.Equal(1L, Site.Scalar($"select count(*) from items_temp where item_id={a}"));
                 Assert.Contains("print_bill.aspx", s.Callback(list, l, grid, "TOOLBAR|Print"));
-                Assert.True(IsPdf(s, "/pages/print_bill.aspx"));
+                Assert.StartsWith("%PDF", s.Get("/pages/print_bill.aspx"));
                 // printed from the bill on the thermal printer with the QR code: the receipt's total is the net
                 Site.Scalar("update sys_conf set value_=case id when 10 then '2' else '1' end where id in (10,18)");
                 try
@@ -110,7 +90,7 @@ namespace Tests
         [Fact]
         public void Thermal_receipt_json_fresh_and_expired()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string tag = Site.Tag();
             Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name) values(0,'t','{{\"bill_no\":\"{tag}\"}}','{tag}1')");
             Site.Scalar($"insert into thr_bills(user_id,session_id,json_,file_name,date_) values(0,'t','{{\"bill_no\":\"old{tag}\"}}','{tag}2',now()-interval '5 minutes')");
             using (var s = new Site())
@@ -123,21 +103,20 @@ namespace Tests
         [Fact]
         public void Offer_saved_listed_and_printed()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Item("صنف عرض " + tag), b = Item("صنف آخر " + tag);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string a = Site.Item("صنف عرض " + tag), b = Site.Item("صنف آخر " + tag);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 s.Get("/pages/report_offer.aspx?t=8");
                 const string page = "/pages/add_offer.aspx?t=8&id=0";
                 var f = Site.Inputs(s.Get(page));
-                s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(a, 2, 50) + "," + Line(b, 1, 30) + "]}");
+                s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Site.Line(a, 2, 50) + "," + Site.Line(b, 1, 30) + "]}");
                 s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "عرض " + tag, ["cus_name"] = "عميل " + tag, ["date_"] = "2099-01-02" });
                 string id = Site.Scalar($"select id from bills2 where remarks='عرض {tag}' and tr_type=8").ToString();
                 Assert.Equal(130m, Site.Scalar($"select amount from bills2 where id={id}"));
                 Assert.Equal(2L, Site.Scalar($"select count(*) from bill_transactions2 where bill_id={id}"));
                 Assert.Contains("عميل " + tag, s.Get("/pages/report_offer.aspx?t=8"));
-                Assert.True(IsPdf(s, "/pages/print_offer.aspx"));
+                Assert.StartsWith("%PDF", s.Get("/pages/print_offer.aspx"));
             }
         }
 
@@ -153,12 +132,11 @@ namespace Tests
         [Fact]
         public void Production_order_takes_the_design_components_and_is_refused_by_the_gate()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string product = Item("منتج " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
+            string tag = Site.Tag();
+            string product = Site.Item("منتج " + tag), c1 = Site.Item("مكون أ " + tag), c2 = Site.Item("مكون ب " + tag);
             string design = Design(product, c1, c2, tag);
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 string page = "/pages/add_manu.aspx?t=42&id=0&r=" + design;
                 var f = Site.Inputs(s.Get(page));
                 Assert.Equal(design, f[Site.Name(f, "order_id")]);
@@ -176,17 +154,16 @@ namespace Tests
         [Fact]
         public void Production_cost_report_over_written_rows()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string product = Item("منتج تكلفة " + tag);
+            string tag = Site.Tag();
+            string product = Site.Item("منتج تكلفة " + tag);
             // an order of 10 with 20 of running costs, and the receipt of 5 made under it, costing 100
             string order = Site.Scalar("select COALESCE(max(id),0)+1 from bills3").ToString();
             Site.Scalar($"insert into bills3(id,tr_type,date_,item_id,qty,unit_id,u_val,cost_t,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,status) values({order},42,current_date,{product},10,1,1,20,1,{order},0,1,1,0,3)");
             string bill = Site.Scalar("select COALESCE(max(id),0)+1 from bills").ToString();
             Site.Scalar($"insert into bills(id,tr_type,date_,amount,order_id,bill_type,bill_no2,curr_id,br_id,comp_id,r_user_id,remarks) values({bill},211,current_date,100,{order},1,{bill},0,1,1,0,'توريد {tag}')");
             Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,cost_price,unit_id,u_val) values({bill},{product},5,5,20,1,1)");
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 Assert.Contains("منتج تكلفة " + tag, s.Get("/pages/report_design.aspx?t=42")); // the orders list
                 string html = s.Get("/pages/report_manu.aspx?t=42");
                 var row = Regex.Match(html, "<tr[^>]*data-key=\"" + bill + "\\|211\"[^>]*>(.*?)</tr>", RegexOptions.Singleline);
@@ -201,16 +178,15 @@ namespace Tests
         [Fact]
         public void Design_components_entered_and_save_refused_by_the_gate()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string product = Item("منتج تصميم " + tag), c1 = Item("مكون أ " + tag), c2 = Item("مكون ب " + tag);
-            Design(Item("منتج سابق " + tag), c1, c2, tag);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string product = Site.Item("منتج تصميم " + tag), c1 = Site.Item("مكون أ " + tag), c2 = Site.Item("مكون ب " + tag);
+            Design(Site.Item("منتج سابق " + tag), c1, c2, tag);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 Assert.Contains("تصميم " + tag, s.Get("/pages/report_design.aspx?t=41"));
                 const string page = "/pages/add_design.aspx?t=41&id=0";
                 var f = Site.Inputs(s.Get(page));
-                string answer = s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(c1, 2, 3) + "," + Line(c2, 1, 4) + "]}");
+                string answer = s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Site.Line(c1, 2, 3) + "," + Site.Line(c2, 1, 4) + "]}");
                 Assert.Equal(2, Regex.Matches(answer, "dxgvDataRow").Count);
                 Assert.Equal(10m, Site.Scalar($"select sum(qty*price*u_val) from items_temp where item_id in ({c1},{c2})"));
                 // the product and its components saved: behind the licence gate

@@ -1,7 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Linq;
-using System.Net.Http;
 using System.Text.RegularExpressions;
 using Xunit;
 
@@ -11,19 +9,15 @@ namespace Tests
     // started program as the seeded admin.
     public class JournalTests
     {
-        static string Account(string name) =>
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',123,get_acc_no(123,1),1) returning id").ToString();
-
         [Fact]
         public void Journal_entry_saved_listed_printed_and_rate_added()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Account("مدين " + tag), b = Account("دائن " + tag);
+            string tag = Site.Tag();
+            string a = Site.Account("مدين " + tag), b = Site.Account("دائن " + tag);
             Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}')");
             string cur = Site.Scalar($"select id from currency where name='عملة {tag}'").ToString();
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_daily.aspx?id=0";
                 var f = Site.Inputs(s.Get(page));
                 string grid = Site.Owner(f, "ASPxGridView1"), panel = Site.Beside(f, "h_comp_id", "ASPxCallbackPanel1");
@@ -49,20 +43,18 @@ namespace Tests
                 Assert.Equal(-1, Site.Scalar($"select \"in\" from transactions where bill_id=-2 and cus_id={b}"));
                 Assert.Equal(0L, Site.Scalar("select count(*) from transactions where bill_id=-2 and out=7"));
                 Assert.Contains("قيد " + tag, s.Get("/pages/report_daily.aspx"));
-                var pdf = s.Http.GetAsync(Site.Root + "/pages/print_daily.aspx").Result;
-                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(pdf.Content.ReadAsByteArrayAsync().Result, 0, 4));
+                Assert.StartsWith("%PDF", s.Get("/pages/print_daily.aspx"));
             }
         }
 
         [Fact]
         public void Opening_balance_saved_and_reopened()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Account("افتتاحي " + tag);
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('رأس مال {tag}',211,get_acc_no(211,1),1)");
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string a = Site.Account("افتتاحي " + tag);
+            Site.Account("رأس مال " + tag, 211);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_open_tr.aspx";
                 var f = Site.Inputs(s.Get(page));
                 f[Site.Name(f, "hf")] = "{\"cbVal\":\"رأس مال " + tag + "\"}";
@@ -73,7 +65,7 @@ namespace Tests
                 const string st = "/pages/report_customer_details.aspx";
                 var l = Site.Inputs(s.Get(st));
                 string grid = Site.Owner(l, "ASPxGridView1");
-                l[grid] = "{\"f\":0,\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                l[grid] = Site.Focus(0);
                 string answer = s.Callback(st, l, grid, "CUSTOM|1", new Dictionary<string, string> { ["inp_cus_name_"] = a });
                 Assert.Contains("\"redirect\":\"/pages/add_open_tr.aspx\"", answer);
                 Assert.Matches("name=\"[^\"]*amount\"[^>]*value=\"250\"", s.Get(page));
@@ -83,11 +75,10 @@ namespace Tests
         [Fact]
         public void Receipt_voucher_lines_total_and_licence_gate()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string a = Account("عميل " + tag);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string a = Site.Account("عميل " + tag);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_doc.aspx?t=5&id=0";
                 var f = Site.Inputs(s.Get(page));
                 string answer = s.Callback(page, f, Site.Owner(f, "ASPxGridView1"),

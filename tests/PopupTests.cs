@@ -1,8 +1,4 @@
-using System;
 using System.Collections.Generic;
-using System.Linq;
-using System.Net.Http;
-using System.Text;
 using System.Text.RegularExpressions;
 using Xunit;
 
@@ -15,10 +11,9 @@ namespace Tests
         [Fact]
         public void Account_added_from_popup_is_taken_by_the_daily_entry()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8), name = "حساب " + tag;
-            using (var s = new Site())
+            string tag = Site.Tag(), name = "حساب " + tag;
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_daily.aspx?id=0";
                 string html = s.Get(page);
                 var f = Site.Inputs(html);
@@ -28,8 +23,7 @@ namespace Tests
                 Assert.Matches(new Regex("acc_parent_add\"[^>]*>((?!</select>).)*<option value=\"123\"", RegexOptions.Singleline), html);
                 // its add button calls the page method
                 string json = "{\"item_name_\":\"" + name + "\",\"item_type_\":\"123\"}";
-                string answer = s.Http.PostAsync(Site.Root + "/pages/add_daily.aspx/ProcessRequest_add_account",
-                    new StringContent(json, Encoding.UTF8, "application/json")).Result.Content.ReadAsStringAsync().Result;
+                string answer = s.Method("/pages/add_daily.aspx/ProcessRequest_add_account", json);
                 string id = Site.Scalar($"select id from customers where name='{name}' and acc_p_id=123 and acc_no>123000").ToString();
                 Assert.Equal("{\"d\":[\"" + id + "\",\"" + name + "\"]}", answer);
                 // the form now knows the account and takes it on a line
@@ -47,11 +41,10 @@ namespace Tests
         [Fact]
         public void Cash_account_added_from_popup_becomes_the_voucher_fund()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8), fund = "صندوق " + tag;
-            string a = Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('عميل {tag}',123,get_acc_no(123,1),1) returning id").ToString();
-            using (var s = new Site())
+            string tag = Site.Tag(), fund = "صندوق " + tag;
+            string a = Site.Account("عميل " + tag);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_doc.aspx?t=5&id=0";
                 var f = Site.Inputs(s.Get(page));
                 s.Callback(page, f, Site.Beside(f, "h_comp_id", "ASPxFormLayout1$ASPxGridView1"),

@@ -10,8 +10,6 @@ namespace Tests
     // through the started program as the seeded admin, on rows the tests write.
     public class ReportsTests
     {
-        static string Key(Dictionary<string, string> f, string id) => f.Keys.First(k => k == id || k.EndsWith("$" + id));
-
         // The page posted back with its date editors set ("%" leaves one out).
         static string Dated(Site s, string page, string from, string to)
         {
@@ -33,9 +31,6 @@ namespace Tests
         static string Row(string html, string name) =>
             Regex.Match(html, "<tr[^>]*data-visible-index[^>]*>(?:(?!</tr>).)*" + Regex.Escape(name) + ".*?</tr>", RegexOptions.Singleline).Value;
 
-        static string Account(string name, int tree) =>
-            Site.Scalar($"insert into customers(name,acc_p_id,acc_no,comp_id) values('{name}',{tree},get_acc_no({tree},1),1) returning id").ToString();
-
         static void Line(long p, string acc, int sign, int amount, string date, string curr = "0", string rate = "0") =>
             Site.Scalar($@"insert into transactions(p_id,cus_id,out,""in"",curr_id,curr_price,p_curr_id,bill_id,tr_type,date_,p_date,comp_id,user_id,r_user_id)
                 values({p},{acc},{amount},{sign},{curr},{rate},0,-2,-2,'{date}','{date}',1,1,1)");
@@ -43,18 +38,17 @@ namespace Tests
         [Fact]
         public void Trial_balance_income_statement_and_balance_sheet_from_journal_lines()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string tag = Site.Tag();
             int year = 2200 + new Random().Next(700);
             string d = year + "-03-", from = d + "01", to = d + "31";
-            string capital = Account("رأس مال " + tag, 211), expense = Account("مصروف " + tag, 31),
-                   customer = Account("عميل " + tag, 123), sales = Account("مبيعات " + tag, 41);
+            string capital = Site.Account("رأس مال " + tag, 211), expense = Site.Account("مصروف " + tag, 31),
+                   customer = Site.Account("عميل " + tag, 123), sales = Site.Account("مبيعات " + tag, 41);
             long p = 900000000L + new Random().Next(99999999);
             Line(p, "-3", 1, 300, d + "02"); Line(p, capital, -1, 300, d + "02");
             Line(p + 1, expense, 1, 50, d + "03"); Line(p + 1, "-3", -1, 50, d + "03");
             Line(p + 2, customer, 1, 200, d + "04"); Line(p + 2, sales, -1, 200, d + "04");
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 string tb = Dated(s, "/pages/report_trail_balance.aspx", from, to);
                 Assert.Equal(5, Rows(tb));
                 Assert.Contains(">250 <", Row(tb, "الصندوق"));
@@ -78,15 +72,14 @@ namespace Tests
         [Fact]
         public void Exchange_rate_differences_at_the_later_of_two_rates()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            string acc = Account("فرق عملة " + tag, 123);
+            string tag = Site.Tag();
+            string acc = Site.Account("فرق عملة " + tag, 123);
             string cur = Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}') returning id").ToString();
             string D(int days) => DateTime.Today.AddDays(days).ToString("yyyy-MM-dd");
             long p = 700000000L + new Random().Next(99999999);
             Line(p, acc, 1, 20, D(-2), cur, "3.75"); Line(p, "-3", -1, 75, D(-2));
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 // two open-ended rates through the entry form's rate pop-up: the later one closes the first
                 const string page = "/pages/add_daily.aspx?id=0";
                 var f = Site.Inputs(s.Get(page));
@@ -100,19 +93,17 @@ namespace Tests
         static string Callback(Site s, string page, string param, int focus = -1)
         {
             var f = Site.Inputs(s.Get(page));
-            string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
-            f[grid] = "{\"f\":" + focus + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
-            f["__CALLBACKID"] = grid;
-            f["__CALLBACKPARAM"] = param;
-            return s.Post(page, f);
+            string grid = Site.Owner(f, "ASPxGridView1");
+            f[grid] = Site.Focus(focus);
+            return s.Callback(page, f, grid, param);
         }
 
         [Fact]
         public void Every_other_report_answers_rows_and_print_table_prints_them()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
+            string tag = Site.Tag();
             string date = DateTime.Today.ToString("yyyy-MM-dd");
-            string cus = Account("عميل تقارير " + tag, 123), sup = Account("مورد تقارير " + tag, 221);
+            string cus = Site.Account("عميل تقارير " + tag, 123), sup = Site.Account("مورد تقارير " + tag, 221);
             string item = Site.Scalar($"insert into items(name,comp_id,is_active,unit_id) values('صنف {tag}',1,1,1) returning id").ToString();
             string br = Site.Scalar("select min(id) from branches").ToString();
             foreach (var b in new[] { new { t = 2, c = sup, q = 10, pr = 3 }, new { t = 1, c = cus, q = 4, pr = 5 } })
@@ -124,9 +115,8 @@ namespace Tests
             }
             long p = 800000000L + new Random().Next(99999999);
             Line(p, cus, 1, 40, date); Line(p, sup, -1, 40, date);
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 string R(string q) => "/pages/report_other_template.aspx?id=" + q + "&name=" + Uri.EscapeDataString("تقرير " + tag);
                 foreach (var q in new[] { "1", "3", "4", "6&t=1", "6&t=2", "9&t=1", "9&t=2", "10", "11", "12", "14", "15", "16" })
                 {
@@ -146,15 +136,11 @@ namespace Tests
                 string pdf = Callback(s, R("11"), "TOOLBAR|ExportToPDF");
                 Assert.StartsWith("%PDF", pdf);
                 var f = Site.Inputs(s.Get(R("11")));
-                string grid = f.Keys.First(k => k.EndsWith("$ASPxGridView1"));
-                f[f.Keys.First(k => k.EndsWith("$f_date_"))] = "1900-01-01";
-                f[f.Keys.First(k => k.EndsWith("$t_date"))] = "1900-01-02";
-                f["__CALLBACKID"] = grid; f["__CALLBACKPARAM"] = "TOOLBAR|ExportToPDF";
-                Assert.True(pdf.Length > s.Post(R("11"), f).Length);
+                Assert.True(pdf.Length > s.Callback(R("11"), f, Site.Owner(f, "ASPxGridView1"), "TOOLBAR|ExportToPDF",
+                    new Dictionary<string, string> { ["f_date_"] = "1900-01-01", ["t_date"] = "1900-01-02" }).Length);
                 // print_table prints the table the chart of accounts' print item hands over
                 Assert.Contains("print_table.aspx", Callback(s, "/pages/account_tree2.aspx", "TOOLBAR|Print"));
-                var table = s.Http.GetAsync(Site.Root + "/pages/print_table.aspx").Result.Content.ReadAsByteArrayAsync().Result;
-                Assert.Equal("%PDF", System.Text.Encoding.ASCII.GetString(table, 0, 4));
+                Assert.StartsWith("%PDF", s.Get("/pages/print_table.aspx"));
             }
         }
     }

@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using System.Linq;
 using System.Text.RegularExpressions;
 using Xunit;
 
@@ -14,19 +13,20 @@ namespace Tests
         static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null) =>
             Regex.Unescape(s.Callback(path, f, target, param, set));
 
+        // branches.is_active is an integer: the check column's value is saved as 1 / 0.
         [Fact]
-        public void Store_added_through_the_stores_grid()
+        public void Store_added_through_the_stores_grid_then_made_inactive()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            using (var s = new Site())
+            string name = "مخزن " + Site.Tag();
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_stock.aspx";
                 var f = Site.Inputs(s.Get(page));
-                string answer = Callback(s, page, f, Site.Owner(f, "ASPxGridView1"),
-                    "INSERT|{\"name\":\"مخزن " + tag + "\",\"address\":\"شارع 1\",\"gsm\":\"0500\",\"p_br_id2\":1}");
-                Assert.Equal(1, Site.Scalar($"select is_active from branches where name='مخزن {tag}' and comp_id=1"));
-                Assert.Contains("مخزن " + tag, answer);
+                string grid = Site.Owner(f, "ASPxGridView1");
+                Assert.Contains(name, Callback(s, page, f, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"شارع 1\",\"gsm\":\"0500\",\"is_active\":true,\"p_br_id2\":1}"));
+                object id = Site.Scalar($"select id from branches where name='{name}' and comp_id=1 and is_active=1");
+                Callback(s, page, f, grid, $"UPDATE|{id}|{{\"name\":\"{name}\",\"is_active\":false,\"p_br_id2\":{id}}}");
+                Assert.Equal(0, Site.Scalar($"select is_active from branches where id={id}"));
             }
         }
 
@@ -36,9 +36,8 @@ namespace Tests
             int no = new Random().Next(100000, 999999);
             object id = Site.Scalar("select coalesce(max(id),0)+1 from bills");
             Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,to_br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2) values({id},3,1,1,1,1,1,1,0,current_date,0,{no})");
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/report_move.aspx";
                 string html = s.Get(page);
                 Assert.Contains(no.ToString(), html);
@@ -48,59 +47,35 @@ namespace Tests
             }
         }
 
-        // A form's posted fields: inputs and the selected option of each select.
-        static Dictionary<string, string> Form(string html)
-        {
-            var f = Site.Inputs(html);
-            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]+)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
-            {
-                var o = Regex.Match(m.Groups[2].Value, "<option[^>]*selected[^>]*value=\"([^\"]*)\"|<option[^>]*value=\"([^\"]*)\"[^>]*selected");
-                f[System.Net.WebUtility.HtmlDecode(m.Groups[1].Value)] = o.Success ? System.Net.WebUtility.HtmlDecode(o.Groups[1].Value + o.Groups[2].Value) : "";
-            }
-            return f;
-        }
-
-        // The callback panel's UniqueID (it renders no input of its own): beside the hidden field hf.
-        static string Panel(Dictionary<string, string> f)
-        {
-            string hf = Site.Name(f, "hf");
-            return hf.Substring(0, hf.LastIndexOf('$') + 1) + "ASPxCallbackPanel1";
-        }
-
         // A new item (base unit حبة) and, when qty > 0, that many in the main store through an
         // increase adjustment written directly.
-        static int NewItem(string name, int qty)
+        static string NewItem(string name, int qty)
         {
-            int id = Convert.ToInt32(Site.Scalar($"insert into items(name,comp_id,is_active,item_type_id,unit_id) values('{name}',1,1,1,1) returning id"));
-            Site.Scalar($"insert into unit_item(item_id,unit_id,u_val) values({id},1,1)");
+            string id = Site.Item(name);
             if (qty > 0) Move(4, 1, "null", id, qty, 5);
             return id;
         }
 
         // A stock document of one line written directly: type tr_type from store br (to store to), an adjustment being an increase.
-        static void Move(int type, object br, string to, int item, int qty, int cost)
+        static void Move(int type, object br, string to, string item, int qty, int cost)
         {
             object bill = Site.Scalar("select coalesce(max(id),0)+1 from bills");
             Site.Scalar($"insert into bills(id,tr_type,bill_type,br_id,to_br_id,comp_id,user_id,r_user_id,curr_id,date_,amount,bill_no2,adj_id) values({bill},{type},0,{br},{to},1,1,1,0,current_date,0,{bill},2)");
             Site.Scalar($"insert into bill_transactions(bill_id,item_id,qty,qty_pr,u_val,unit_id,cost_price) values({bill},{item},{qty},{qty},1,1,{cost})");
         }
 
-        static string Line(int item, int qty) =>
-            "{\"item_id\":" + item + ",\"unit_id\":\"حبة\",\"qty\":" + qty + ",\"item_price\":5,\"tax_id\":-1}";
-
         [Fact]
         public void Adjustment_of_10_shows_in_the_item_balance_and_movement_reports()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            int item = NewItem("صنف " + tag, 0);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string item = NewItem("صنف " + tag, 0);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_adj.aspx";
-                var f = Form(s.Get(page));
+                var f = Site.Inputs(s.Get(page));
                 f[Site.Name(f, "ASPxRadioButtonList2")] = "2";
-                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 10) + "]}");
-                Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "adj " + tag }));
+                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Site.Line(item, 10) + "]}");
+                Assert.Contains("cp_bill_succ", Callback(s, page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "adj " + tag }));
                 Assert.Equal(10m, Site.Scalar($"select sum(t.qty) from bills b join bill_transactions t on t.bill_id=b.id where b.tr_type=4 and b.adj_id=2 and b.remarks='adj {tag}' and t.item_id={item}"));
 
                 const string report = "/pages/report_items_balance.aspx";
@@ -110,7 +85,7 @@ namespace Tests
                 Assert.Matches("<td>10 </td>", row.Groups[2].Value);
                 f = Site.Inputs(html);
                 string grid = Site.Owner(f, "ASPxGridView1");
-                f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                f[grid] = Site.Focus(row.Groups[1].Value);
                 Assert.Contains("report_items_details.aspx", Callback(s, report, f, grid, "CUSTOM|1"));
                 Assert.Contains("تسوية مخزنية", s.Get("/pages/report_items_details.aspx"));
             }
@@ -119,15 +94,14 @@ namespace Tests
         [Fact]
         public void Stocktake_saved_printed_and_matched_against_stock()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            int item = NewItem("صنف " + tag, 10);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string item = NewItem("صنف " + tag, 10);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 const string page = "/pages/add_inv.aspx";
-                var f = Form(s.Get(page));
-                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Line(item, 7) + "]}");
-                Assert.Contains("cp_bill_succ", Callback(s, page, f, Panel(f), "1", new Dictionary<string, string> { ["remarks"] = "inv " + tag }));
+                var f = Site.Inputs(s.Get(page));
+                Callback(s, page, f, Site.Owner(f, "ASPxGridView1"), "BATCH|{\"insert\":[" + Site.Line(item, 7) + "]}");
+                Assert.Contains("cp_bill_succ", Callback(s, page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1", new Dictionary<string, string> { ["remarks"] = "inv " + tag }));
                 object inv = Site.Scalar($"select b.id from bills2 b join bill_transactions2 t on t.bill_id=b.id where b.tr_type=7 and b.remarks='inv {tag}' and t.item_id={item} and t.qty=7");
                 Assert.NotNull(inv);
 
@@ -137,24 +111,25 @@ namespace Tests
                 Assert.True(row.Success);
                 f = Site.Inputs(html);
                 string grid = Site.Owner(f, "ASPxGridView1");
-                f[grid] = "{\"f\":" + row.Groups[1].Value + ",\"p\":0,\"s\":[],\"n\":false,\"e\":null}";
+                f[grid] = Site.Focus(row.Groups[1].Value);
                 Assert.Contains("print_inv.aspx", Callback(s, list, f, grid, "TOOLBAR|Print"));
                 s.Get("/pages/print_inv.aspx");
                 Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
 
                 const string check = "/pages/add_inv_check.aspx";
-                f = Form(s.Get(check));
+                f = Site.Inputs(s.Get(check));
+                string panel = Site.Beside(f, "hf", "ASPxCallbackPanel1");
                 f[Site.Name(f, "f_bill_no")] = inv.ToString();
                 f[Site.Name(f, "t_bill_no")] = inv.ToString();
-                string answer = Callback(s, check, f, Panel(f), "5");
+                string answer = Callback(s, check, f, panel, "5");
                 Assert.Contains("print_inv_check.aspx", answer);
                 Assert.Matches("data-key=\"" + item + "\\|\">\\s*<td>صنف " + tag + "</td><td>حبة</td><td>7 </td><td>10 </td><td>\\(3", answer);
                 s.Get("/pages/print_inv_check.aspx");
                 Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
 
                 // the difference posted as an adjustment, nothing is left to print: the page says so
-                Assert.Contains("cp_bill_succ", Callback(s, check, f, Panel(f), "1"));
-                answer = Callback(s, check, f, Panel(f), "5");
+                Assert.Contains("cp_bill_succ", Callback(s, check, f, panel, "1"));
+                answer = Callback(s, check, f, panel, "5");
                 Assert.Contains("لا توجد فروقات للطباعة", answer);
                 Assert.DoesNotContain("print_inv_check.aspx", answer);
             }
@@ -165,15 +140,14 @@ namespace Tests
         [Fact]
         public void Item_balance_values_agree_with_the_movement_report()
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            int item = NewItem("صنف " + tag, 0);
+            string tag = Site.Tag();
+            string item = NewItem("صنف " + tag, 0);
             object br = Site.Scalar($"insert into branches(name,is_active,comp_id) values('مخزن {tag}',1,1) returning id");
             Move(2, br, "null", item, 10, 6);
             Move(3, br, "1", item, 6, 5);
             Move(2, br, "null", item, 4, 9);
-            using (var s = new Site())
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
                 string html = s.Get("/pages/report_items_balance.aspx");
                 // in qty, in value, out qty, out value, available, unit cost, balance value
                 string row = "data-key=\"" + item + "\\|{0}\">\\s*(<td>[^<]*</td>){{3}}";
@@ -189,18 +163,17 @@ namespace Tests
         [InlineData("/pages/add_adj2.aspx?t=11")]
         public void Stock_out_lines_checked_against_the_balance_and_the_save_gated(string page)
         {
-            string tag = Guid.NewGuid().ToString("N").Substring(0, 8);
-            int item = NewItem("صنف " + tag, 10);
-            using (var s = new Site())
+            string tag = Site.Tag();
+            string item = NewItem("صنف " + tag, 10);
+            using (var s = Site.LoggedIn())
             {
-                s.LogIn();
-                var f = Form(s.Get(page));
+                var f = Site.Inputs(s.Get(page));
                 System.Threading.Thread.Sleep(1500); // the page works out the store's balances on a thread
                 string grid = Site.Owner(f, "ASPxGridView1");
-                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Line(item, 11)));
-                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Line(item, 4) + "]}");
+                Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Site.Line(item, 11)));
+                Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Site.Line(item, 4) + "]}");
                 Assert.Equal(4m, Site.Scalar($"select sum(qty) from items_temp where item_id={item}"));
-                Assert.Contains("\"redirect\":\"/pages/contact_us.aspx\"", Callback(s, page, f, Panel(f), "1"));
+                Assert.Contains("\"redirect\":\"/pages/contact_us.aspx\"", Callback(s, page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1"));
                 Assert.Equal(0L, Site.Scalar($"select count(*) from bills b join bill_transactions t on t.bill_id=b.id where t.item_id={item} and b.tr_type<>4"));
             }
         }
