@@ -13,7 +13,7 @@ namespace Tests
         static string Callback(Site s, string path, Dictionary<string, string> f, string target, string param, Dictionary<string, string> set = null) =>
             Regex.Unescape(s.Callback(path, f, target, param, set));
 
-        // branches.is_active is an integer: the check column's value is saved as 1 / 0.
+        // A new store is active (InitNewRow); branches.is_active is an integer: the check column's false is saved as 0.
         [Fact]
         public void Store_added_through_the_stores_grid_then_made_inactive()
         {
@@ -23,7 +23,7 @@ namespace Tests
                 const string page = "/pages/add_stock.aspx";
                 var f = Site.Inputs(s.Get(page));
                 string grid = Site.Owner(f, "ASPxGridView1");
-                Assert.Contains(name, Callback(s, page, f, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"شارع 1\",\"gsm\":\"0500\",\"is_active\":true,\"p_br_id2\":1}"));
+                Assert.Contains(name, Callback(s, page, f, grid, "INSERT|{\"name\":\"" + name + "\",\"address\":\"شارع 1\",\"gsm\":\"0500\",\"p_br_id2\":1}"));
                 object id = Site.Scalar($"select id from branches where name='{name}' and comp_id=1 and is_active=1");
                 Callback(s, page, f, grid, $"UPDATE|{id}|{{\"name\":\"{name}\",\"is_active\":false,\"p_br_id2\":{id}}}");
                 Assert.Equal(0, Site.Scalar($"select is_active from branches where id={id}"));
