@@ -1,7 +1,6 @@
 // Stand-in for DevExpress (commercial, not served): Bootstrap containers (callback panel, popup, form layout with
 // groups and items, page control). Each derives from its ASPx counterpart; CSS settings are stored.
 using System;
-using System.Linq;
 using System.Web.UI;
 using DevExpress.Web;
 
@@ -51,8 +50,6 @@ namespace DevExpress.Web.Bootstrap
     {
         public int ColSpanMd { get; set; }
         public int ColSpanSm { get; set; }
-        public int ColSpanLg { get; set; }
-        public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public BootstrapLayoutItemCaptionSettings CaptionSettings { get; } = new BootstrapLayoutItemCaptionSettings();
     }
 
@@ -60,11 +57,9 @@ namespace DevExpress.Web.Bootstrap
     {
         public int ColSpanMd { get; set; }
         public int ColSpanSm { get; set; }
-        public int ColSpanLg { get; set; }
         public BootstrapLayoutGroupDecoration Decoration { get; set; }
         public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public BootstrapLayoutItemCaptionSettings SettingsItemCaptions { get; } = new BootstrapLayoutItemCaptionSettings();
-        public BootstrapLayoutGroupItemSettings SettingsItems { get; } = new BootstrapLayoutGroupItemSettings();
         public new BootstrapLayoutItemCollection Items => (BootstrapLayoutItemCollection)base.Items;
         protected override LayoutItemCollection CreateItems() => new BootstrapLayoutItemCollection(this);
     }
@@ -72,9 +67,6 @@ namespace DevExpress.Web.Bootstrap
     /// <summary>Event args of the BootstrapLayoutItemDataBound expando handler (design_edit).</summary>
     public class BootstrapLayoutItemDataBindingEventArgs : EventArgs
     {
-        public BootstrapLayoutItemDataBindingEventArgs(LayoutItem item, object value) { LayoutItem = item; NestedControlValue = value; }
-        public LayoutItem LayoutItem { get; }
-        public object NestedControlValue { get; }
     }
 
     public class BootstrapFormLayout : ASPxFormLayout
@@ -90,9 +82,7 @@ namespace DevExpress.Web.Bootstrap
     // ---- page control ----
     public class BootstrapPageControlCssClasses
     {
-        public string Control { get; set; } = "";
         public string Tab { get; set; } = "";
-        public string Content { get; set; } = "";
     }
     public class BootstrapTabPage
     {
@@ -107,12 +97,9 @@ namespace DevExpress.Web.Bootstrap
         readonly Control host;
         internal BootstrapTabPageCollection(Control host) { this.host = host; }
         protected override void InsertItem(int index, BootstrapTabPage item) { base.InsertItem(index, item); item.ContentCollection.SetHost(host); }
-        public BootstrapTabPage FindByName(string name) => this.FirstOrDefault(p => p.Name == name);
     }
     public class TabControlCancelEventArgs : System.ComponentModel.CancelEventArgs
     {
-        public TabControlCancelEventArgs(BootstrapTabPage tab) { Tab = tab; }
-        public BootstrapTabPage Tab { get; }
     }
     public delegate void TabControlCancelEventHandler(object source, TabControlCancelEventArgs e);
 
@@ -130,7 +117,7 @@ namespace DevExpress.Web.Bootstrap
         void IPostBackEventHandler.RaisePostBackEvent(string eventArgument)
         {
             if (!int.TryParse(eventArgument, out int i) || i < 0 || i >= TabPages.Count) return;
-            var args = new TabControlCancelEventArgs(TabPages[i]);
+            var args = new TabControlCancelEventArgs();
             ActiveTabChanging?.Invoke(this, args);
             if (!args.Cancel) ActiveTabIndex = i;
         }

@@ -28,7 +28,6 @@ namespace DevExpress.Web.Bootstrap
     }
     public class BootstrapButtonBootstrapSpecificSettings : BootstrapButtonSettings
     {
-        public BootstrapSizing Sizing { get; set; }
     }
     public class BootstrapCustomControlSettings
     {
@@ -37,14 +36,12 @@ namespace DevExpress.Web.Bootstrap
 
     public class BootstrapTextBox : ASPxTextBox
     {
-        public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;
         protected override ValidationSettings CreateValidationSettings() => new BootstrapEditorValidationSettings();
     }
 
     public class BootstrapButtonEdit : ASPxButtonEdit
     {
-        public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public BootstrapClearButton ClearButton { get; } = new BootstrapClearButton();
         public new BootstrapEditButtonCollection Buttons => (BootstrapEditButtonCollection)base.Buttons;
         protected override EditButtonCollection CreateButtons() => new BootstrapEditButtonCollection();
@@ -54,10 +51,7 @@ namespace DevExpress.Web.Bootstrap
 
     public class BootstrapSpinEdit : ASPxSpinEdit
     {
-        public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public BootstrapSpinButtons SpinButtons { get; } = new BootstrapSpinButtons();
-        public BootstrapClearButton ClearButton { get; } = new BootstrapClearButton();
-        public new BootstrapEditButtonCollection Buttons => (BootstrapEditButtonCollection)base.Buttons;
         protected override EditButtonCollection CreateButtons() => new BootstrapEditButtonCollection();
         public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;
         protected override ValidationSettings CreateValidationSettings() => new BootstrapEditorValidationSettings();
@@ -66,7 +60,6 @@ namespace DevExpress.Web.Bootstrap
     public class BootstrapDateEdit : ASPxDateEdit
     {
         public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
-        public BootstrapClearButton ClearButton { get; } = new BootstrapClearButton();
         public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;
         protected override ValidationSettings CreateValidationSettings() => new BootstrapEditorValidationSettings();
     }
@@ -98,7 +91,6 @@ namespace DevExpress.Web.Bootstrap
     {
         public BootstrapControlCssClasses CssClasses { get; } = new BootstrapControlCssClasses();
         public BootstrapBadge Badge { get; } = new BootstrapBadge();
-        public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;
         protected override ValidationSettings CreateValidationSettings() => new BootstrapEditorValidationSettings();
     }
 
@@ -120,7 +112,6 @@ namespace DevExpress.Web.Bootstrap
     {
         public bool EnableDragAndDrop { get; set; }
         public bool EnableFileList { get; set; }
-        public bool EnableMultiSelect { get; set; }
     }
     public class BootstrapUploadButtonProperties
     {

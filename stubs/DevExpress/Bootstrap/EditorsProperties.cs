@@ -43,7 +43,6 @@ namespace DevExpress.Web.Bootstrap
     {
         protected internal override ListEditItem CreateItem() => new BootstrapListEditItem();
         public new BootstrapListEditItem FindByValue(object value) => base.FindByValue(value) as BootstrapListEditItem ?? AsBootstrap(base.FindByValue(value));
-        public new BootstrapListEditItem FindByText(string text) => AsBootstrap(base.FindByText(text));
         static BootstrapListEditItem AsBootstrap(ListEditItem i) => i == null ? null : i as BootstrapListEditItem ?? new BootstrapListEditItem(i.Text, i.Value);
     }
 
@@ -97,7 +96,6 @@ namespace DevExpress.Web.Bootstrap
         {
             if (source is BootstrapComboBoxProperties b) foreach (var f in b.Fields) Fields.Add(f.FieldName, f.SettingsMultiColumn.Caption);
         }
-        public new BootstrapEditButtonCollection Buttons => (BootstrapEditButtonCollection)base.Buttons;
         protected override EditButtonCollection CreateButtons() => new BootstrapEditButtonCollection();
         public new BootstrapEditorValidationSettings ValidationSettings => (BootstrapEditorValidationSettings)base.ValidationSettings;
         protected override ValidationSettings CreateValidationSettings() => new BootstrapEditorValidationSettings();

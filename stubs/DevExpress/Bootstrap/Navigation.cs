@@ -42,17 +42,14 @@ namespace DevExpress.Web.Bootstrap
     public class BootstrapTreeViewNode : TreeViewNode
     {
         public new BootstrapTreeViewNodeCollection Nodes => (BootstrapTreeViewNodeCollection)base.Nodes;
-        protected override TreeViewNodeCollection CreateNodes() => new BootstrapTreeViewNodeCollection(this);
+        protected override TreeViewNodeCollection CreateNodes() => new BootstrapTreeViewNodeCollection();
     }
     public class BootstrapTreeViewNodeCollection : TreeViewNodeCollection
     {
-        public BootstrapTreeViewNodeCollection() { }
-        public BootstrapTreeViewNodeCollection(TreeViewNode owner) : base(owner) { }
         public new BootstrapTreeViewNode this[int index] => (BootstrapTreeViewNode)base[index];
     }
     public class BootstrapTreeViewNodeEventArgs : EventArgs
     {
-        public BootstrapTreeViewNodeEventArgs(BootstrapTreeViewNode node) { Node = node; }
         public BootstrapTreeViewNode Node { get; }
     }
     public class BootstrapTreeViewVirtualModeCreateChildrenEventArgs : TreeViewVirtualModeCreateChildrenEventArgs
@@ -91,14 +88,10 @@ namespace DevExpress.Web.Bootstrap
     public class BootstrapAccordionGroupCollection : Collection<BootstrapAccordionGroup> { }
     public class BootstrapAccordionItemEventArgs : NavBarItemEventArgs
     {
-        public BootstrapAccordionItemEventArgs(BootstrapAccordionItem item) : base(item) { }
-        public new BootstrapAccordionItem Item => (BootstrapAccordionItem)base.Item;
     }
-    public delegate void BootstrapAccordionItemEventHandler(object source, BootstrapAccordionItemEventArgs e);
 
-    /// <summary>Accordion: groups with a header and their items as links; an item without NavigateUrl posts back
-    /// "group:item" and raises ItemClick.</summary>
-    public class BootstrapAccordion : ASPxWebControl, IPostBackEventHandler
+    /// <summary>Accordion: groups with a header and their items as links.</summary>
+    public class BootstrapAccordion : ASPxWebControl
     {
         public BootstrapAccordionGroupCollection Groups { get; } = new BootstrapAccordionGroupCollection();
         public ITemplate GroupHeaderTemplate { get; set; }
@@ -106,14 +99,6 @@ namespace DevExpress.Web.Bootstrap
         public BootstrapAccordionCssClasses CssClasses { get; } = new BootstrapAccordionCssClasses();
         public NavBarClientSideEvents ClientSideEvents => (NavBarClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new NavBarClientSideEvents();
-        public event BootstrapAccordionItemEventHandler ItemClick;
-
-        void IPostBackEventHandler.RaisePostBackEvent(string eventArgument)
-        {
-            var p = (eventArgument ?? "").Split(':');
-            if (p.Length == 2 && int.TryParse(p[0], out int g) && int.TryParse(p[1], out int i) && g >= 0 && g < Groups.Count && i >= 0 && i < Groups[g].Items.Count)
-                ItemClick?.Invoke(this, new BootstrapAccordionItemEventArgs(Groups[g].Items[i]));
-        }
         protected override void RenderContents(HtmlTextWriter w)
         {
             for (int g = 0; g < Groups.Count; g++)
@@ -128,7 +113,7 @@ namespace DevExpress.Web.Bootstrap
                     var item = group.Items[i];
                     if (!item.Visible) continue;
                     w.RenderBeginTag(HtmlTextWriterTag.Li);
-                    DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target, ItemClick != null ? g + ":" + i : null);
+                    DxLinks.Render(w, this, item.Text, item.NavigateUrl, item.Target, null);
                     w.RenderEndTag();
                 }
                 w.RenderEndTag();

@@ -12,8 +12,6 @@ namespace DevExpress.Data.Filtering
     {
         public static CriteriaOperator And(IEnumerable<CriteriaOperator> operands) => Group(GroupOperatorType.And, operands);
         public static CriteriaOperator Or(IEnumerable<CriteriaOperator> operands) => Group(GroupOperatorType.Or, operands);
-        public static CriteriaOperator And(params CriteriaOperator[] operands) => Group(GroupOperatorType.And, operands);
-        public static CriteriaOperator Or(params CriteriaOperator[] operands) => Group(GroupOperatorType.Or, operands);
         static CriteriaOperator Group(GroupOperatorType type, IEnumerable<CriteriaOperator> operands)
         {
             var list = operands.Where(o => !ReferenceEquals(o, null)).ToList();

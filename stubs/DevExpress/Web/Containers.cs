@@ -17,14 +17,10 @@ namespace DevExpress.Web
         public Unit Padding { get; set; }
         public Unit PaddingTop { get; set; }
         public Unit PaddingBottom { get; set; }
-        public Unit PaddingLeft { get; set; }
-        public Unit PaddingRight { get; set; }
     }
     public class Border
     {
         public Unit BorderWidth { get; set; }
-        public Color BorderColor { get; set; }
-        public BorderStyle BorderStyle { get; set; }
     }
     public class BorderWrapper : Border { }
     public class AppearanceStyleBase
@@ -35,7 +31,6 @@ namespace DevExpress.Web
         public BorderWrapper Border { get; } = new BorderWrapper();
         public Border BorderTop { get; } = new Border();
         public Border BorderBottom { get; } = new Border();
-        public Unit Width { get; set; }
     }
     public class PopupWindowContentStyle : AppearanceStyleBase { }
     public class SplitterPaneStyle : AppearanceStyleBase { }
@@ -97,8 +92,6 @@ namespace DevExpress.Web
     {
         public CallbackPanelClientSideEvents ClientSideEvents => (CallbackPanelClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new CallbackPanelClientSideEvents();
-        public bool ShowLoadingPanel { get; set; } = true;
-        public string SettingsLoadingPanelText { get; set; } = "";
         public event CallbackEventHandlerBase Callback;
         protected override string RaiseCallback(string parameter)
         {
@@ -112,7 +105,6 @@ namespace DevExpress.Web
     {
         public string PopUp { get => GetEventHandler("PopUp"); set => SetEventHandler("PopUp", value); }
         public string Shown { get => GetEventHandler("Shown"); set => SetEventHandler("Shown", value); }
-        public string CloseUp { get => GetEventHandler("CloseUp"); set => SetEventHandler("CloseUp", value); }
     }
 
     /// <summary>Popup window: rendered in place (hidden unless ShowOnPageLoad) with header, content and footer.</summary>
@@ -133,7 +125,6 @@ namespace DevExpress.Web
         public AnimationType PopupAnimationType { get; set; }
         public PopupHorizontalAlign PopupHorizontalAlign { get; set; }
         public PopupVerticalAlign PopupVerticalAlign { get; set; }
-        public string PopupElementID { get; set; } = "";
         public string PopupElementCssSelector { get; set; } = "";
         public string ContentUrl { get; set; } = "";
         public ITemplate HeaderTemplate { get; set; }
@@ -182,8 +173,6 @@ namespace DevExpress.Web
         public bool Visible { get; set; } = true;
         public bool ClientVisible { get; set; } = true;
         public FormLayoutHorizontalAlign HorizontalAlign { get; set; }
-        public int ColSpan { get; set; } = 1;
-        internal LayoutGroup ParentGroup { get; set; }
         internal Control Host { get; private set; }
         internal virtual void Attach(Control host) => Host = host;
         internal abstract void Render(HtmlTextWriter w, ASPxFormLayout layout);
@@ -200,7 +189,6 @@ namespace DevExpress.Web
         protected override void InsertItem(int index, LayoutItemBase item)
         {
             base.InsertItem(index, item);
-            item.ParentGroup = ownerGroup;
             if (Host != null) item.Attach(Host);
         }
         public LayoutItemBase FindByName(string name) => this.SelectMany(i => i.Descendants()).FirstOrDefault(i => i.Name == name);
@@ -211,7 +199,6 @@ namespace DevExpress.Web
         ContentControlCollection contents;
         public ContentControlCollection ContentCollection => contents ?? (contents = new ContentControlCollection());
         public string FieldName { get; set; } = "";
-        public string HelpText { get; set; } = "";
         public DefaultBoolean ShowCaption { get; set; } = DefaultBoolean.Default;
         public bool BeginRow { get; set; }
         internal override void Attach(Control host) { base.Attach(host); ContentCollection.SetHost(host); }
@@ -316,7 +303,6 @@ namespace DevExpress.Web
         public string ContentUrl { get; set; } = "";
         public string ContentUrlIFrameName { get; set; } = "";
         public bool AutoHeight { get; set; }
-        public Unit Size { get; set; }
         public ScrollBars ScrollBars { get; set; }
         public bool Visible { get; set; } = true;
         public SplitterPaneStyle PaneStyle { get; } = new SplitterPaneStyle();

@@ -101,7 +101,6 @@ namespace DevExpress.Web
     public class ASPxDataWebControlBase : ASPxWebControl
     {
         public ASPxDataWebControlBase() { }
-        protected ASPxDataWebControlBase(HtmlTextWriterTag tag) : base(tag) { }
 
         object dataSource;
         bool inited;
@@ -157,7 +156,6 @@ namespace DevExpress.Web
         readonly Dictionary<string, string> events = new Dictionary<string, string>();
         protected string GetEventHandler(string name) => events.TryGetValue(name, out var v) ? v : "";
         protected void SetEventHandler(string name, string value) => events[name] = value;
-        public IDictionary<string, string> GetEvents() => events;
     }
 
     public class ClientSideEvents : ClientSideEventsBase
@@ -165,13 +163,11 @@ namespace DevExpress.Web
         public string Init { get => GetEventHandler("Init"); set => SetEventHandler("Init", value); }
         public string BeginCallback { get => GetEventHandler("BeginCallback"); set => SetEventHandler("BeginCallback", value); }
         public string EndCallback { get => GetEventHandler("EndCallback"); set => SetEventHandler("EndCallback", value); }
-        public string CallbackError { get => GetEventHandler("CallbackError"); set => SetEventHandler("CallbackError", value); }
     }
 
     /// <summary>Generic item collection (DevExpress.Web.Collection(Of T)).</summary>
     public class Collection<T> : System.Collections.ObjectModel.Collection<T>
     {
-        public void AddRange(IEnumerable<T> items) { foreach (var i in items) Add(i); }
     }
 
     /// <summary>Small shared helpers: rendering an input, JSON.</summary>

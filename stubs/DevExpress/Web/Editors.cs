@@ -1,5 +1,5 @@
 // Stand-in for DevExpress (commercial, not served): DevExpress.Web editors. Each renders a plain HTML input named by
-// its UniqueID, reads the posted value back (IPostBackDataHandler) and raises its changed events.
+// its UniqueID and reads the posted value back (IPostBackDataHandler).
 using System;
 using System.Collections.Generic;
 using System.Collections.Specialized;
@@ -15,8 +15,7 @@ namespace DevExpress.Web
 {
     public class ValidationEventArgs : EventArgs
     {
-        public ValidationEventArgs(object value, bool isValid, string errorText) { Value = value; IsValid = isValid; ErrorText = errorText; }
-        public object Value { get; set; }
+        public ValidationEventArgs(bool isValid, string errorText) { IsValid = isValid; ErrorText = errorText; }
         public bool IsValid { get; set; }
         public string ErrorText { get; set; }
     }
@@ -47,7 +46,6 @@ namespace DevExpress.Web
         public bool AutoPostBack { get; set; }
         public bool IsValid { get; set; } = true;
         public string ErrorText { get => (string)ViewState["ErrorText"] ?? ""; set => ViewState["ErrorText"] = value; }
-        public event EventHandler ValueChanged;
         public event EventHandler<ValidationEventArgs> Validation;
 
         ValidationSettings validationSettings;
@@ -63,7 +61,6 @@ namespace DevExpress.Web
             Value = posted;
             return old != GetInputValue();
         }
-        protected virtual void OnValueChanged(EventArgs e) => ValueChanged?.Invoke(this, e);
         protected bool IsEmptyValue => Value == null || (Value is string s && s.Length == 0);
 
         bool IPostBackDataHandler.LoadPostData(string postDataKey, NameValueCollection postCollection) => LoadPostData(postCollection);
@@ -73,17 +70,16 @@ namespace DevExpress.Web
             var posted = post.GetValues(UniqueID);
             return posted != null && LoadPostedValue(posted[posted.Length - 1]);
         }
-        protected virtual void RaisePostDataChanged() => OnValueChanged(EventArgs.Empty);
+        protected virtual void RaisePostDataChanged() { }
 
         // ---- validation (joins Page.Validate) ----
         protected override void OnInit(EventArgs e) { base.OnInit(e); Page?.Validators.Add(this); }
         protected override void OnUnload(EventArgs e) { Page?.Validators.Remove(this); base.OnUnload(e); }
-        public string ValidationGroup => ValidationSettings.ValidationGroup;
         public virtual bool Validate()
         {
             var rf = ValidationSettings.RequiredField;
             bool valid = !(rf.IsRequired && IsEmptyValue);
-            var args = new ValidationEventArgs(Value, valid, valid ? "" : (rf.ErrorText.Length > 0 ? rf.ErrorText : ValidationSettings.ErrorText));
+            var args = new ValidationEventArgs(valid, valid ? "" : (rf.ErrorText.Length > 0 ? rf.ErrorText : ValidationSettings.ErrorText));
             Validation?.Invoke(this, args);
             IsValid = args.IsValid;
             if (!IsValid) ErrorText = args.ErrorText;
@@ -134,13 +130,10 @@ namespace DevExpress.Web
     {
         public virtual string Text { get => DxRender.ToStr(Value); set => Value = value; }
         public string DisplayFormatString { get; set; } = "";
-        public event EventHandler TextChanged;
-        protected override void OnValueChanged(EventArgs e) { base.OnValueChanged(e); TextChanged?.Invoke(this, e); }
     }
 
     public class ASPxTextBoxBase : ASPxTextEdit
     {
-        public int MaxLength { get; set; }
     }
 
     public class ASPxTextBox : ASPxTextBoxBase
@@ -151,19 +144,6 @@ namespace DevExpress.Web
         protected override void RenderEditor(HtmlTextWriter w) => RenderInput(w, Password ? "password" : "text", Password ? "" : GetInputValue());
     }
 
-    public class ASPxMemo : ASPxTextEdit
-    {
-        public int Rows { get; set; }
-        protected override void RenderEditor(HtmlTextWriter w)
-        {
-            w.AddAttribute(HtmlTextWriterAttribute.Name, UniqueID);
-            w.AddAttribute(HtmlTextWriterAttribute.Id, ClientID + "_I");
-            if (Rows > 0) w.AddAttribute(HtmlTextWriterAttribute.Rows, Rows.ToString());
-            w.RenderBeginTag(HtmlTextWriterTag.Textarea);
-            w.WriteEncodedText(Text);
-            w.RenderEndTag();
-        }
-    }
 
     /// <summary>Text editor with buttons; a pressed button posts UniqueID$B = its index and raises ButtonClick.</summary>
     public class ASPxButtonEditBase : ASPxTextBoxBase
@@ -220,7 +200,6 @@ namespace DevExpress.Web
         public decimal Increment { get; set; } = 1m;
         public SpinEditClientSideEvents ClientSideEvents => (SpinEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new SpinEditClientSideEvents();
-        public event EventHandler NumberChanged;
 
         public override object Value
         {
@@ -249,7 +228,6 @@ namespace DevExpress.Web
             Value = ParseNumber(posted);
             return old != Text;
         }
-        protected override void OnValueChanged(EventArgs e) { base.OnValueChanged(e); NumberChanged?.Invoke(this, e); }
     }
 
     /// <summary>Date editor: Date / Value (DateTime); Text and the input use EditFormatString (default yyyy-MM-dd).</summary>
@@ -259,7 +237,6 @@ namespace DevExpress.Web
         public EditFormat EditFormat { get; set; }
         public DateEditClientSideEvents ClientSideEvents => (DateEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new DateEditClientSideEvents();
-        public event EventHandler DateChanged;
 
         public override object Value
         {
@@ -290,7 +267,6 @@ namespace DevExpress.Web
             Value = ParseDate(posted);
             return old != Text;
         }
-        protected override void OnValueChanged(EventArgs e) { base.OnValueChanged(e); DateChanged?.Invoke(this, e); }
     }
 
     // ---------------- check box ----------------
@@ -303,7 +279,6 @@ namespace DevExpress.Web
         public string ValueUncheckedString { get; set; }
         public CheckEditClientSideEvents ClientSideEvents => (CheckEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new CheckEditClientSideEvents();
-        public event EventHandler CheckedChanged;
 
         public bool Checked { get => (bool?)ViewState["Checked"] ?? false; set => ViewState["Checked"] = value; }
         public CheckState CheckState { get => Checked ? CheckState.Checked : CheckState.Unchecked; set => Checked = value == CheckState.Checked; }
@@ -321,7 +296,6 @@ namespace DevExpress.Web
             Checked = posted.Contains("C");
             return old != Checked;
         }
-        protected override void OnValueChanged(EventArgs e) { base.OnValueChanged(e); CheckedChanged?.Invoke(this, e); }
         protected override void RenderEditor(HtmlTextWriter w)
         {
             DxRender.Input(w, "hidden", UniqueID, null, "U");
@@ -350,7 +324,6 @@ namespace DevExpress.Web
     {
         public string Text { get => (string)ViewState["Text"] ?? ""; set => ViewState["Text"] = value; }
         public bool EncodeHtml { get; set; } = true;
-        public string AssociatedControlID { get; set; } = "";
         public override object Value { get => Text; set => Text = DxRender.ToStr(value); }
         protected override void RenderContents(HtmlTextWriter w) { if (EncodeHtml) w.WriteEncodedText(Text); else w.Write(Text); }
     }
@@ -361,7 +334,6 @@ namespace DevExpress.Web
         public string Text { get => (string)ViewState["Text"] ?? ""; set => ViewState["Text"] = value; }
         public string NavigateUrl { get => (string)ViewState["NavigateUrl"] ?? ""; set => ViewState["NavigateUrl"] = value; }
         public string Target { get; set; } = "";
-        public string ImageUrl { get; set; } = "";
         public string Cursor { get; set; } = "";
         public override object Value { get => Text; set => Text = DxRender.ToStr(value); }
         protected override HtmlTextWriterTag TagKey => HtmlTextWriterTag.A;
@@ -387,8 +359,6 @@ namespace DevExpress.Web
     public class ButtonClientSideEvents : ClientSideEvents
     {
         public string Click { get => GetEventHandler("Click"); set => SetEventHandler("Click", value); }
-        public string GotFocus { get => GetEventHandler("GotFocus"); set => SetEventHandler("GotFocus", value); }
-        public string LostFocus { get => GetEventHandler("LostFocus"); set => SetEventHandler("LostFocus", value); }
     }
 
     /// <summary>Button: posts back (submit input named by UniqueID, or __doPostBack) and raises Click / Command.
@@ -404,7 +374,6 @@ namespace DevExpress.Web
         public string CommandName { get; set; } = "";
         public string CommandArgument { get; set; } = "";
         public string GroupName { get; set; } = "";
-        public bool Checked { get; set; }
         public ButtonClientSideEvents ClientSideEvents => (ButtonClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new ButtonClientSideEvents();
         public event EventHandler Click;
@@ -440,21 +409,13 @@ namespace DevExpress.Web
         public UploadedFile(HttpPostedFile file) { this.file = file; }
         public string FileName => file == null ? "" : System.IO.Path.GetFileName(file.FileName);
         public long ContentLength => file?.ContentLength ?? 0;
-        public string ContentType => file?.ContentType ?? "";
-        public System.IO.Stream FileContent => file?.InputStream;
-        public byte[] FileBytes { get { var b = new byte[ContentLength]; if (file != null) { file.InputStream.Position = 0; file.InputStream.Read(b, 0, b.Length); } return b; } }
-        public bool IsValid { get; internal set; } = true;
-        public HttpPostedFile PostedFile => file;
         public void SaveAs(string fileName) => file.SaveAs(fileName);
-        public void SaveAs(string fileName, bool allowOverwrite) { if (allowOverwrite || !System.IO.File.Exists(fileName)) file.SaveAs(fileName); }
     }
 
     public class FileUploadCompleteEventArgs : EventArgs
     {
-        public FileUploadCompleteEventArgs(UploadedFile file) { UploadedFile = file; IsValid = file.IsValid; }
+        public FileUploadCompleteEventArgs(UploadedFile file) { UploadedFile = file; }
         public UploadedFile UploadedFile { get; }
-        public bool IsValid { get; set; }
-        public string ErrorText { get; set; } = "";
         /// <summary>Sent back in the callback answer's js as "callbackData".</summary>
         public string CallbackData { get; set; } = "";
     }
@@ -464,18 +425,13 @@ namespace DevExpress.Web
     {
         public string[] AllowedFileExtensions { get; set; } = new string[0];
         public long MaxFileSize { get; set; }
-        public string NotAllowedFileExtensionErrorText { get; set; } = "";
-        public string MaxFileSizeErrorText { get; set; } = "";
     }
 
     /// <summary>File upload: an &lt;input type=file&gt; named by UniqueID. The file (multipart form field UniqueID) is
-    /// taken on a postback or on a client callback to this control, checked and given to FileUploadComplete.</summary>
+    /// taken on a postback or on a client callback to this control and given to FileUploadComplete.</summary>
     public class ASPxUploadControl : ASPxWebControl
     {
         public UploadControlUploadMode UploadMode { get; set; }
-        public bool ShowUploadButton { get; set; }
-        public bool ShowProgressPanel { get; set; }
-        public string NullText { get; set; } = "";
         public UploadControlClientSideEvents ClientSideEvents => (UploadControlClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new UploadControlClientSideEvents();
         UploadControlValidationSettings validationSettings;
@@ -483,7 +439,6 @@ namespace DevExpress.Web
         protected virtual UploadControlValidationSettings CreateValidationSettings() => new UploadControlValidationSettings();
         public event FileUploadCompleteEventHandler FileUploadComplete;
         public UploadedFile UploadedFile { get; private set; }
-        public bool HasFile => UploadedFile != null && UploadedFile.ContentLength > 0;
 
         protected override void OnLoad(EventArgs e)
         {
@@ -501,15 +456,7 @@ namespace DevExpress.Web
             var posted = Context?.Request.Files[UniqueID];
             if (posted == null || posted.ContentLength == 0 && string.IsNullOrEmpty(posted.FileName)) return null;
             UploadedFile = new UploadedFile(posted);
-            var vs = ValidationSettings;
-            string error = null;
-            var ext = System.IO.Path.GetExtension(UploadedFile.FileName);
-            if (vs.AllowedFileExtensions != null && vs.AllowedFileExtensions.Length > 0 && !vs.AllowedFileExtensions.Any(x => string.Equals(x, ext, StringComparison.OrdinalIgnoreCase)))
-                error = vs.NotAllowedFileExtensionErrorText.Length > 0 ? vs.NotAllowedFileExtensionErrorText : "File extension not allowed";
-            else if (vs.MaxFileSize > 0 && UploadedFile.ContentLength > vs.MaxFileSize)
-                error = vs.MaxFileSizeErrorText.Length > 0 ? vs.MaxFileSizeErrorText : "File too large";
-            UploadedFile.IsValid = error == null;
-            var args = new FileUploadCompleteEventArgs(UploadedFile) { ErrorText = error ?? "" };
+            var args = new FileUploadCompleteEventArgs(UploadedFile);
             FileUploadComplete?.Invoke(this, args);
             return args;
         }

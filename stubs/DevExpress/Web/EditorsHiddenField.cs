@@ -15,11 +15,7 @@ namespace DevExpress.Web
         public object Get(string propertyName) => values.TryGetValue(propertyName, out var v) ? v : null;
         public bool TryGet(string propertyName, out object value) => values.TryGetValue(propertyName, out value);
         public void Set(string propertyName, object value) { values[propertyName] = value is DBNull ? null : value; Changed(); }
-        public void Add(string propertyName, object value) { values.Add(propertyName, value is DBNull ? null : value); Changed(); }
         public bool Contains(string propertyName) => values.ContainsKey(propertyName);
-        public bool Remove(string propertyName) { var r = values.Remove(propertyName); Changed(); return r; }
-        public void Clear() { values.Clear(); Changed(); }
-        public int Count => values.Count;
         public object this[string propertyName] { get => Get(propertyName); set => Set(propertyName, value); }
 
         /// <summary>In a callback, a changed field is sent back in the answer's "hiddenFields" member.</summary>

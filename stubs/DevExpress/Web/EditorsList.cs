@@ -43,7 +43,6 @@ namespace DevExpress.Web
         public string ValueField { get => ListProperties.ValueField; set => ListProperties.ValueField = value; }
         public string TextFormatString { get => ListProperties.TextFormatString; set => ListProperties.TextFormatString = value; }
         public Type ValueType { get => ListProperties.ValueType; set => ListProperties.ValueType = value; }
-        public event EventHandler SelectedIndexChanged;
 
         bool loaded, boundFromID;
         public ListEditItemCollection Items { get { EnsureItems(); return ListProperties.Items; } }
@@ -77,7 +76,6 @@ namespace DevExpress.Web
         }
         public ListEditItem SelectedItem { get => Value == null ? null : Items.FindByValue(Value); set => Value = value?.Value; }
 
-        protected override void OnValueChanged(EventArgs e) { base.OnValueChanged(e); SelectedIndexChanged?.Invoke(this, e); }
 
         // Items that were not bound from DataSourceID survive postbacks in the view state (text, value pairs).
         protected override object SaveViewState()
@@ -102,7 +100,6 @@ namespace DevExpress.Web
     public class ASPxCheckListBase : ASPxListEdit
     {
         public RepeatDirection RepeatDirection { get; set; } = RepeatDirection.Vertical;
-        public int RepeatColumns { get; set; }
         public ListEditClientSideEvents ClientSideEvents => (ListEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new ListEditClientSideEvents();
     }
@@ -145,7 +142,6 @@ namespace DevExpress.Web
         public bool EnableMultiColumn { get; set; }
         public bool AllowNull { get; set; } = true;
         public IncrementalFilteringMode IncrementalFilteringMode { get; set; }
-        public int IncrementalFilteringDelay { get; set; }
         [TemplateContainer(typeof(ListEditItemTemplateContainer))]
         public ITemplate ItemTemplate { get; set; }
         public ComboBoxClientSideEvents ClientSideEvents => (ComboBoxClientSideEvents)GetClientSideEvents();

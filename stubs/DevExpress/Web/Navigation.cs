@@ -29,7 +29,6 @@ namespace DevExpress.Web
         public bool BeginGroup { get; set; }
         public MenuItemImageProperties Image { get; } = new MenuItemImageProperties();
         public ITemplate Template { get; set; }
-        public object DataItem { get; set; }
         public Style ItemStyle { get; } = new Style();
         public MenuItem Parent { get; internal set; }
         public int Index => Parent != null ? Parent.Items.IndexOf(this) : -1;
@@ -46,7 +45,6 @@ namespace DevExpress.Web
         public MenuItem Add(string text, string name = null, string imageUrl = null, string navigateUrl = null, string target = null)
         { var i = new MenuItem(text, name, imageUrl, navigateUrl, target); Add(i); return i; }
         public MenuItem FindByName(string name) => DxItems.Find(this, i => i.Name == name, i => i.HasItems ? i.Items : null);
-        public MenuItem FindByText(string text) => DxItems.Find(this, i => i.Text == text, i => i.HasItems ? i.Items : null);
         protected override void InsertItem(int index, MenuItem item) { item.Parent = owner; base.InsertItem(index, item); }
     }
 
@@ -199,8 +197,7 @@ namespace DevExpress.Web
                 {
                     Text = DxHierarchy.Get(node, TextField, "Text", "Title"),
                     NavigateUrl = DxHierarchy.Get(node, NavigateUrlField, "NavigateUrl", "Url"),
-                    Name = DxHierarchy.Get(node, NameField, "Name", "Key"),
-                    DataItem = node is IHierarchyData hd ? hd.Item : node
+                    Name = DxHierarchy.Get(node, NameField, "Name", "Key")
                 };
                 target.Add(item);
                 if (node is IHierarchyData h && h.HasChildren) Fill(item.Items, h.GetChildren());

@@ -28,22 +28,12 @@ namespace DevExpress.Web
         public string TextCssClass { get; set; } = "";
         public bool Expanded { get; set; }
         public bool Visible { get; set; } = true;
-        public object DataItem { get; set; }
-        public TreeViewNode Parent { get; internal set; }
         TreeViewNodeCollection nodes;
         public TreeViewNodeCollection Nodes => nodes ?? (nodes = CreateNodes());
-        protected virtual TreeViewNodeCollection CreateNodes() => new TreeViewNodeCollection(this);
+        protected virtual TreeViewNodeCollection CreateNodes() => new TreeViewNodeCollection();
         internal bool HasNodes => nodes != null && nodes.Count > 0;
     }
-    public class TreeViewNodeCollection : Collection<TreeViewNode>
-    {
-        readonly TreeViewNode owner;
-        public TreeViewNodeCollection() { }
-        public TreeViewNodeCollection(TreeViewNode owner) { this.owner = owner; }
-        public TreeViewNode Add(string text, string name = null) { var n = new TreeViewNode(text, name); Add(n); return n; }
-        public TreeViewNode FindByName(string name) => DxItems.Find(this, n => n.Name == name, n => n.HasNodes ? n.Nodes : null);
-        protected override void InsertItem(int index, TreeViewNode item) { item.Parent = owner; base.InsertItem(index, item); }
-    }
+    public class TreeViewNodeCollection : Collection<TreeViewNode> { }
 
     public class TreeViewVirtualNode : TreeViewNode
     {
@@ -98,7 +88,6 @@ namespace DevExpress.Web
                 node.Text = DxHierarchy.Get(n, TextField, "Text", "Title");
                 node.NavigateUrl = DxHierarchy.Get(n, NavigateUrlField, "NavigateUrl", "Url");
                 node.Name = DxHierarchy.Get(n, NameField, "Name", "Key");
-                node.DataItem = n is IHierarchyData hd ? hd.Item : n;
                 target.Add(node);
                 if (n is IHierarchyData h && h.HasChildren) Fill(node.Nodes, h.GetChildren());
             }
@@ -155,17 +144,14 @@ namespace DevExpress.Web
     }
     public class NavBarItemEventArgs : EventArgs
     {
-        public NavBarItemEventArgs(NavBarItem item) { Item = item; }
         public NavBarItem Item { get; }
     }
-    public delegate void NavBarItemEventHandler(object source, NavBarItemEventArgs e);
 
     // ---- site map ----
     public class SiteMapColumn
     {
         public string CssClass { get; set; } = "";
         public Paddings Paddings { get; } = new Paddings();
-        public int StartingNodeIndex { get; set; }
     }
     public class SiteMapColumnCollection : Collection<SiteMapColumn> { }
     public class ColumnSeparatorStyle
