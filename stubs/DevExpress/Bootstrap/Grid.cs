@@ -39,7 +39,6 @@ namespace DevExpress.Web.Bootstrap
         public BootstrapGridViewCssClasses CssClasses { get; } = new BootstrapGridViewCssClasses();
 
         public new event EventHandler<BootstrapGridViewToolbarItemClickEventArgs> ToolbarItemClick;
-        public new event EventHandler<BootstrapGridViewCustomCellMergeEventArgs> CustomCellMerge;
 
         internal override ASPxGridToolbarItemClickEventArgs CreateToolbarItemClickArgs(GridToolbarItem item) => new BootstrapGridViewToolbarItemClickEventArgs(item);
         internal override void RaiseToolbarItemClick(ASPxGridToolbarItemClickEventArgs e)
@@ -81,8 +80,6 @@ namespace DevExpress.Web.Bootstrap
     public class BootstrapGridViewDataColumn : GridViewDataColumn
     {
         public BootstrapGridViewDataColumn() { }
-        public BootstrapGridViewDataColumn(string fieldName) : base(fieldName) { }
-        public BootstrapGridViewDataColumn(string fieldName, string caption) : base(fieldName, caption) { }
         public new BootstrapGridViewDataColumnSettings Settings => (BootstrapGridViewDataColumnSettings)base.Settings;
         protected override GridViewDataColumnSettings CreateSettings() => new BootstrapGridViewDataColumnSettings();
         public BootstrapGridColumnEditFormSettings SettingsEditForm => (BootstrapGridColumnEditFormSettings)EditFormSettings;
@@ -225,7 +222,5 @@ namespace DevExpress.Web.Bootstrap
 
     public class BootstrapGridViewCustomCellMergeEventArgs : ASPxGridViewCustomCellMergeEventArgs
     {
-        internal BootstrapGridViewCustomCellMergeEventArgs(GridViewDataColumn column, int rowVisibleIndex1, int rowVisibleIndex2, object value1, object value2)
-            : base(column, rowVisibleIndex1, rowVisibleIndex2, value1, value2) { }
     }
 }

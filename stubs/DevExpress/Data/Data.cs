@@ -12,19 +12,15 @@ namespace DevExpress.Data
     {
         readonly Func<string, object> getValue;
         /// <param name="getValue">reads a field of the current row (Calculate); null for Start / Finalize.</param>
-        public CustomSummaryEventArgs(CustomSummaryProcess process, object item, int rowHandle, object fieldValue, Func<string, object> getValue, bool isTotalSummary = true)
+        public CustomSummaryEventArgs(CustomSummaryProcess process, object item, object fieldValue, Func<string, object> getValue)
         {
-            SummaryProcess = process; Item = item; RowHandle = rowHandle; FieldValue = fieldValue; this.getValue = getValue; IsTotalSummary = isTotalSummary;
+            SummaryProcess = process; Item = item; FieldValue = fieldValue; this.getValue = getValue;
         }
         public CustomSummaryProcess SummaryProcess { get; }
         /// <summary>The summary item (ASPxSummaryItem) being computed.</summary>
         public object Item { get; }
-        public int RowHandle { get; }
         public object FieldValue { get; }
-        public bool IsTotalSummary { get; }
-        public bool IsGroupSummary => !IsTotalSummary;
         public object TotalValue { get; set; }
-        public bool TotalValueReady { get; set; }
         public object GetValue(string fieldName) => getValue?.Invoke(fieldName);
     }
 }

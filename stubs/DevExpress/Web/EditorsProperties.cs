@@ -16,10 +16,8 @@ namespace DevExpress.Web
         public string GotFocus { get => GetEventHandler("GotFocus"); set => SetEventHandler("GotFocus", value); }
         public string LostFocus { get => GetEventHandler("LostFocus"); set => SetEventHandler("LostFocus", value); }
         public string Validation { get => GetEventHandler("Validation"); set => SetEventHandler("Validation", value); }
-        public string ValueChanged { get => GetEventHandler("ValueChanged"); set => SetEventHandler("ValueChanged", value); }
         public string KeyDown { get => GetEventHandler("KeyDown"); set => SetEventHandler("KeyDown", value); }
         public string KeyUp { get => GetEventHandler("KeyUp"); set => SetEventHandler("KeyUp", value); }
-        public string KeyPress { get => GetEventHandler("KeyPress"); set => SetEventHandler("KeyPress", value); }
         public string TextChanged { get => GetEventHandler("TextChanged"); set => SetEventHandler("TextChanged", value); }
     }
     public class TextBoxClientSideEvents : EditClientSideEvents { }
@@ -134,7 +132,6 @@ namespace DevExpress.Web
     public class ListEditItemCollection : Collection<ListEditItem>
     {
         protected internal virtual ListEditItem CreateItem() => new ListEditItem();
-        public ListEditItem Add(string text, object value) { var i = new ListEditItem(text, value); Add(i); return i; }
         public ListEditItem FindByValue(object value)
         {
             var s = DxRender.ToStr(value);
@@ -152,7 +149,6 @@ namespace DevExpress.Web
     {
         public string ClientInstanceName { get; set; } = "";
         public string DisplayFormatString { get; set; } = "";
-        public string NullText { get; set; } = "";
         public Unit Width { get; set; }
         ValidationSettings validationSettings;
         public ValidationSettings ValidationSettings => validationSettings ?? (validationSettings = CreateValidationSettings());
@@ -168,7 +164,6 @@ namespace DevExpress.Web
     public class TextBoxProperties : EditPropertiesBase
     {
         public bool Password { get; set; }
-        public int MaxLength { get; set; }
         public TextBoxClientSideEvents ClientSideEvents => (TextBoxClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new TextBoxClientSideEvents();
     }
@@ -178,7 +173,6 @@ namespace DevExpress.Web
         EditButtonCollection buttons;
         public EditButtonCollection Buttons => buttons ?? (buttons = CreateButtons());
         protected virtual EditButtonCollection CreateButtons() => new EditButtonCollection();
-        public new ButtonEditClientSideEvents ClientSideEvents => (ButtonEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new ButtonEditClientSideEvents();
     }
 
@@ -186,7 +180,6 @@ namespace DevExpress.Web
     {
         public decimal MaxValue { get; set; }
         public decimal MinValue { get; set; }
-        public decimal Increment { get; set; } = 1m;
         public new SpinEditClientSideEvents ClientSideEvents => (SpinEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new SpinEditClientSideEvents();
     }
@@ -195,7 +188,6 @@ namespace DevExpress.Web
     {
         public EditFormat EditFormat { get; set; }
         public string EditFormatString { get; set; } = "";
-        public new DateEditClientSideEvents ClientSideEvents => (DateEditClientSideEvents)GetClientSideEvents();
         protected override ClientSideEventsBase CreateClientSideEvents() => new DateEditClientSideEvents();
         public override string GetDisplayText(object value) =>
             value is DateTime d && string.IsNullOrEmpty(DisplayFormatString) ? d.ToString("yyyy-MM-dd") : base.GetDisplayText(value);
@@ -220,7 +212,6 @@ namespace DevExpress.Web
         public int CallbackPageSize { get; set; } = 100;
         public bool EnableCallbackMode { get; set; }
         public int IncrementalFilteringDelay { get; set; }
-        public IncrementalFilteringMode IncrementalFilteringMode { get; set; }
         public DefaultBoolean EnableSynchronization { get; set; } = DefaultBoolean.Default;
         [TemplateContainer(typeof(ListEditItemTemplateContainer))]
         public ITemplate ItemTemplate { get; set; }
@@ -293,7 +284,6 @@ namespace DevExpress.Web
     /// <summary>Naming container of a list item template (Eval reads the item's bound row).</summary>
     public class ListEditItemTemplateContainer : Control, IDataItemContainer, INamingContainer
     {
-        public ListEditItemTemplateContainer(ListEditItem item) { Item = item; }
         public ListEditItem Item { get; }
         public object DataItem => Item?.DataItem;
         public int ItemIndex => Item?.Index ?? -1;

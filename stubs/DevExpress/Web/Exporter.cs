@@ -61,14 +61,14 @@ namespace DevExpress.Web
                 s.Rows.Add(cols.Select(c =>
                 {
                     var v = DxData.GetValue(row, c.FieldName);
-                    var text = grid.DisplayText(c, i, row, out _);
+                    var text = grid.DisplayText(c, row, out _);
                     // numbers stay numbers when the grid shows the number (not a list item's text or the page's own text)
                     return IsNumber(v) && text == DxRender.ToStr(v, c.EditProperties?.DisplayFormatString) ? v : (object)text;
                 }).ToArray());
             }
             if (grid.TotalSummary.Count > 0)
                 s.Totals = cols.Select(c => string.Join(" ", grid.TotalSummary.Where(t => t.Visible && (t.TargetColumn(false) == c.FieldName || t.TargetColumn(false) == c.Name))
-                    .Select(t => grid.SummaryText(t, grid.GetTotalSummaryValue(t), -1, false)))).ToArray();
+                    .Select(t => grid.SummaryText(t, grid.GetTotalSummaryValue(t), false)))).ToArray();
             return s;
         }
 
@@ -153,11 +153,8 @@ namespace DevExpress.Web
         }
 
         // ---- to the response ----
-        public void WritePdfToResponse() => WritePdfToResponse(null);
         public void WritePdfToResponse(string fileName) => ToResponse(fileName, "pdf", "application/pdf", WritePdf);
-        public void WriteXlsToResponse() => WriteXlsToResponse(null);
         public void WriteXlsToResponse(string fileName) => ToResponse(fileName, "xls", "application/vnd.ms-excel", WriteXls);
-        public void WriteXlsxToResponse() => WriteXlsxToResponse(null);
         public void WriteXlsxToResponse(string fileName) => ToResponse(fileName, "xlsx", "application/vnd.openxmlformats-officedocument.spreadsheetml.sheet", WriteXlsx);
 
         void ToResponse(string fileName, string ext, string contentType, Action<Stream> write)

@@ -39,7 +39,6 @@ namespace DevExpress.Web
         public event EventHandler<ASPxDataDeletingEventArgs> RowDeleting;
         public event EventHandler<ASPxDataDeletedEventArgs> RowDeleted;
         public event EventHandler<ASPxStartRowEditingEventArgs> StartRowEditing;
-        public event EventHandler<ASPxParseValueEventArgs> ParseValue;
 
         // ---- data ----
         protected override void PerformDataBinding(IEnumerable data)
@@ -174,14 +173,6 @@ namespace DevExpress.Web
         // ---- edit operations (raise the events, then run the data source's command unless cancelled) ----
         internal DataSourceView DataView => DxData.GetView(this, DataSource, DataSourceID, DataMember);
 
-        internal object ParseFieldValue(string field, object value, object keyValue)
-        {
-            if (ParseValue == null) return value;
-            var e = new ASPxParseValueEventArgs(field, value, keyValue);
-            ParseValue(this, e);
-            return e.Value;
-        }
-
         internal OrderedDictionary RaiseInitNewRow()
         {
             var e = new ASPxDataInitNewRowEventArgs(new OrderedDictionary());
@@ -189,9 +180,9 @@ namespace DevExpress.Web
             return e.NewValues;
         }
 
-        internal bool RaiseStartRowEditing(object key)
+        internal bool RaiseStartRowEditing()
         {
-            var e = new ASPxStartRowEditingEventArgs(key);
+            var e = new ASPxStartRowEditingEventArgs();
             StartRowEditing?.Invoke(this, e);
             return !e.Cancel;
         }
@@ -201,9 +192,9 @@ namespace DevExpress.Web
         internal virtual void ValidateEditors(ASPxDataValidationEventArgs e) { }
 
         /// <summary>The editors' settings, then RowValidating; true when there is no error.</summary>
-        internal bool Validate(bool isNew, OrderedDictionary keys, OrderedDictionary oldValues, OrderedDictionary newValues)
+        internal bool Validate(bool isNew, OrderedDictionary oldValues, OrderedDictionary newValues)
         {
-            var e = new ASPxDataValidationEventArgs(isNew, keys, oldValues, newValues);
+            var e = new ASPxDataValidationEventArgs(isNew, oldValues, newValues);
             ValidateEditors(e);
             RowValidating?.Invoke(this, e);
             if (e.HasErrors) { OnValidationErrors(e); return false; }
@@ -213,14 +204,14 @@ namespace DevExpress.Web
         /// <summary>Inserts a row: RowValidating, RowInserting, then DataSourceView.Insert and RowInserted. True when done or handled.</summary>
         internal bool InsertRow(OrderedDictionary newValues, bool validate = true)
         {
-            if (validate && !Validate(true, new OrderedDictionary(), new OrderedDictionary(), newValues)) return false;
+            if (validate && !Validate(true, new OrderedDictionary(), newValues)) return false;
             var e = new ASPxDataInsertingEventArgs(newValues);
             RowInserting?.Invoke(this, e);
             if (e.Cancel) return true;
             var view = DataView ?? throw new HttpException("The grid '" + ID + "' has no data source to insert into.");
             view.Insert(e.NewValues, (affected, ex) =>
             {
-                var a = new ASPxDataInsertedEventArgs(affected, ex, e.NewValues);
+                var a = new ASPxDataInsertedEventArgs();
                 RowInserted?.Invoke(this, a);
                 return ex == null || a.ExceptionHandled;
             });
@@ -234,14 +225,14 @@ namespace DevExpress.Web
             var old = RowValues(RowAt(FindVisibleIndexByKeyValue(keyValue)));
             var merged = new OrderedDictionary();
             foreach (DictionaryEntry d in newValues) merged[d.Key] = d.Value;
-            if (validate && !Validate(false, keys, old, merged)) return false;
+            if (validate && !Validate(false, old, merged)) return false;
             var e = new ASPxDataUpdatingEventArgs(keys, old, merged);
             RowUpdating?.Invoke(this, e);
             if (e.Cancel) return true;
             var view = DataView ?? throw new HttpException("The grid '" + ID + "' has no data source to update.");
             view.Update(e.Keys, e.NewValues, e.OldValues, (affected, ex) =>
             {
-                var a = new ASPxDataUpdatedEventArgs(affected, ex, e.Keys, e.OldValues, e.NewValues);
+                var a = new ASPxDataUpdatedEventArgs();
                 RowUpdated?.Invoke(this, a);
                 return ex == null || a.ExceptionHandled;
             });
@@ -259,7 +250,7 @@ namespace DevExpress.Web
             var view = DataView ?? throw new HttpException("The grid '" + ID + "' has no data source to delete from.");
             view.Delete(e.Keys, e.Values, (affected, ex) =>
             {
-                var a = new ASPxDataDeletedEventArgs(affected, ex, e.Keys, e.Values);
+                var a = new ASPxDataDeletedEventArgs();
                 RowDeleted?.Invoke(this, a);
                 return ex == null || a.ExceptionHandled;
             });
@@ -284,9 +275,9 @@ namespace DevExpress.Web
             foreach (var k in deletes) e.DeleteValues.Add(new ASPxDataDeleteValues(KeysOf(k), RowValues(RowAt(FindVisibleIndexByKeyValue(k)))));
             // Every inserted and updated row is validated first; a row with errors stops the batch.
             foreach (var v in e.InsertValues)
-                if (!Validate(true, new OrderedDictionary(), new OrderedDictionary(), v.NewValues)) { Invalidate(); return; }
+                if (!Validate(true, new OrderedDictionary(), v.NewValues)) { Invalidate(); return; }
             foreach (var u in e.UpdateValues)
-                if (!Validate(false, u.Keys, u.OldValues, u.NewValues)) { Invalidate(); return; }
+                if (!Validate(false, u.OldValues, u.NewValues)) { Invalidate(); return; }
             BatchUpdate?.Invoke(this, e);
             if (!e.Handled)
             {
@@ -328,19 +319,7 @@ namespace DevExpress.Web
             }
             set => grid.State["Selection"] = new ArrayList(value);
         }
-        public int Count => Keys.Count;
-        public void SelectRow(int visibleIndex) => SelectRowByKey(grid.GetRowKey(visibleIndex));
-        public void UnselectRow(int visibleIndex) => UnselectRowByKey(grid.GetRowKey(visibleIndex));
-        public void SelectRowByKey(object keyValue)
-        {
-            if (keyValue == null || IsRowSelectedByKey(keyValue)) return;
-            var k = Keys; k.Add(keyValue); Keys = k;
-        }
-        public void UnselectRowByKey(object keyValue) { var k = Keys; k.RemoveAll(x => ASPxGridBase.SameKey(x, keyValue)); Keys = k; }
-        public bool IsRowSelected(int visibleIndex) => IsRowSelectedByKey(grid.GetRowKey(visibleIndex));
         public bool IsRowSelectedByKey(object keyValue) => Keys.Any(x => ASPxGridBase.SameKey(x, keyValue));
-        public void SelectAll() { Keys = grid.OrderedRows.Select(grid.KeyOf).Where(k => k != null).ToList(); }
-        public void UnselectAll() => Keys = new List<object>();
     }
 
     /// <summary>Expanded detail rows, kept as key values.</summary>
@@ -353,9 +332,7 @@ namespace DevExpress.Web
             get => grid.State["DetailRows"] is ArrayList l ? l.Cast<object>().ToList() : new List<object>();
             set => grid.State["DetailRows"] = new ArrayList(value);
         }
-        public int VisibleCount => Keys.Count;
         public bool IsVisible(int visibleIndex) { var k = grid.GetRowKey(visibleIndex); return k != null && Keys.Any(x => ASPxGridBase.SameKey(x, k)); }
-        public void ExpandRow(int visibleIndex) => ExpandRowByKey(grid.GetRowKey(visibleIndex));
         public void CollapseRow(int visibleIndex) { var k = grid.GetRowKey(visibleIndex); Keys = Keys.Where(x => !ASPxGridBase.SameKey(x, k)).ToList(); }
         public void ExpandRowByKey(object keyValue)
         {
@@ -363,7 +340,5 @@ namespace DevExpress.Web
             var keys = grid.SettingsDetail.AllowOnlyOneMasterRowExpanded ? new List<object>() : Keys.Where(x => !ASPxGridBase.SameKey(x, keyValue)).ToList();
             keys.Add(keyValue); Keys = keys;
         }
-        public void CollapseAllRows() => Keys = new List<object>();
-        public void ExpandAllRows() => Keys = grid.OrderedRows.Select(grid.KeyOf).Where(k => k != null).ToList();
     }
 }

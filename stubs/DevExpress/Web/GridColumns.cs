@@ -23,12 +23,10 @@ namespace DevExpress.Web
         public TableItemStyle HeaderStyle { get; } = new TableItemStyle();
         public TableItemStyle CellStyle { get; } = new TableItemStyle();
         public ITemplate FooterTemplate { get; set; }
-        public ITemplate HeaderTemplate { get; set; }
         /// <summary>Child columns (band columns use them).</summary>
         public GridViewColumnCollection Columns => columns ?? (columns = CreateColumns());
         protected virtual GridViewColumnCollection CreateColumns() => new GridViewColumnCollection(Grid, this);
         internal bool HasChildren => columns != null && columns.Count > 0;
-        internal GridViewColumn ParentColumn { get; set; }
         internal ASPxGridView Grid => owner?.Grid;
         internal GridViewColumnCollection owner;
         internal BootstrapGridViewColumnCssClasses CssInternal => Css ?? (Css = new BootstrapGridViewColumnCssClasses());
@@ -40,8 +38,6 @@ namespace DevExpress.Web
     {
         public DefaultBoolean Visible { get; set; } = DefaultBoolean.Default;
         public DefaultBoolean ShowCaption { get; set; } = DefaultBoolean.Default;
-        public int VisibleIndex { get; set; } = -1;
-        public string Caption { get; set; } = "";
     }
 
     public class GridViewHeaderFilterSettings
@@ -52,7 +48,6 @@ namespace DevExpress.Web
     public class GridViewDataColumnSettings
     {
         public DefaultBoolean AllowHeaderFilter { get; set; } = DefaultBoolean.Default;
-        public DefaultBoolean AllowSort { get; set; } = DefaultBoolean.Default;
         public AutoFilterCondition AutoFilterCondition { get; set; }
         public ColumnFilterMode FilterMode { get; set; }
     }
@@ -64,7 +59,6 @@ namespace DevExpress.Web
 
         public GridViewDataColumn() { }
         public GridViewDataColumn(string fieldName) { FieldName = fieldName; }
-        public GridViewDataColumn(string fieldName, string caption) { FieldName = fieldName; Caption = caption; }
 
         public string FieldName { get; set; } = "";
         public bool ReadOnly { get; set; }
@@ -168,7 +162,6 @@ namespace DevExpress.Web
     public class GridViewCommandColumnCustomButtonCollection : Collection<GridViewCommandColumnCustomButton>
     {
         public void Add(params GridViewCommandColumnCustomButton[] buttons) { foreach (var b in buttons) base.Add(b); }
-        public GridViewCommandColumnCustomButton this[string id] => this.FirstOrDefault(b => b.ID == id);
     }
 
     public class GridViewCommandColumn : GridViewColumn
@@ -178,7 +171,6 @@ namespace DevExpress.Web
         public bool ShowEditButton { get; set; }
         public bool ShowNewButton { get; set; }
         public bool ShowNewButtonInHeader { get; set; }
-        public bool ShowSelectCheckbox { get; set; }
         public GridCommandButtonRenderMode ButtonRenderMode { get; set; }
         public GridViewCommandColumnCustomButtonCollection CustomButtons => customButtons ?? (customButtons = CreateCustomButtons());
         protected virtual GridViewCommandColumnCustomButtonCollection CreateCustomButtons() => new GridViewCommandColumnCustomButtonCollection();
@@ -206,12 +198,12 @@ namespace DevExpress.Web
 
         protected override void InsertItem(int index, GridViewColumn item)
         {
-            item.owner = this; item.ParentColumn = OwnerColumn;
+            item.owner = this;
             base.InsertItem(index, item);
         }
         protected override void SetItem(int index, GridViewColumn item)
         {
-            item.owner = this; item.ParentColumn = OwnerColumn;
+            item.owner = this;
             base.SetItem(index, item);
         }
     }

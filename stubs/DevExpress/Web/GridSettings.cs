@@ -1,7 +1,6 @@
 // Stand-in for DevExpress (commercial, not served): ASPxGridView settings, styles, templates, summary items,
 // format conditions and client-side event holders. Client-only settings are stored, not run.
 using System;
-using System.Linq;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 using DevExpress.Data;
@@ -14,7 +13,6 @@ namespace DevExpress.Web
     public class ASPxGridViewBehaviorSettings
     {
         public bool AllowFocusedRow { get; set; }
-        public bool AllowSelectByRowClick { get; set; }
         public bool AllowSort { get; set; } = true;
         public bool AutoExpandAllGroups { get; set; }
         public bool ConfirmDelete { get; set; }
@@ -67,7 +65,6 @@ namespace DevExpress.Web
     public class ASPxGridViewSearchPanelSettings
     {
         public string CustomEditorID { get; set; } = "";
-        public bool Visible { get; set; }
     }
 
     public class ASPxGridViewSettings
@@ -77,7 +74,6 @@ namespace DevExpress.Web
         public bool ShowFilterRowMenu { get; set; }
         public bool ShowFooter { get; set; }
         public GridViewGroupFooterMode ShowGroupFooter { get; set; }
-        public bool ShowGroupPanel { get; set; }
         public bool ShowHeaderFilterButton { get; set; }
         public GridViewStatusBarMode ShowStatusBar { get; set; }
         public bool ShowTitlePanel { get; set; }
@@ -146,7 +142,6 @@ namespace DevExpress.Web
     public class GridViewStyles
     {
         public TableItemStyle Header { get; } = new TableItemStyle();
-        public TableItemStyle Row { get; } = new TableItemStyle();
         public TableItemStyle FocusedRow { get; } = new TableItemStyle();
         public TableItemStyle Footer { get; } = new TableItemStyle();
     }
@@ -173,7 +168,6 @@ namespace DevExpress.Web
         public ITemplate FooterRow { get; set; }
         public ITemplate StatusBar { get; set; }
         public ITemplate DetailRow { get; set; }
-        public ITemplate TitlePanel { get; set; }
     }
 
     public class ASPxSummaryItem
@@ -194,18 +188,12 @@ namespace DevExpress.Web
 
     public class ASPxSummaryItemCollection : Collection<ASPxSummaryItem>
     {
-        public ASPxSummaryItem Add(string fieldName, SummaryItemType summaryType)
-        {
-            var i = new ASPxSummaryItem(fieldName, summaryType); Add(i); return i;
-        }
-        public ASPxSummaryItem this[string fieldName] => this.FirstOrDefault(s => s.FieldName == fieldName);
     }
 
     public abstract class GridViewFormatConditionBase
     {
         public bool Enabled { get; set; } = true;
         public string FieldName { get; set; } = "";
-        public string ShowInColumn { get; set; } = "";
     }
 
     public class GridViewFormatConditionHighlight : GridViewFormatConditionBase

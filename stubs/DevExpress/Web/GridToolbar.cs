@@ -28,7 +28,6 @@ namespace DevExpress.Web
     public class GridViewToolbarItemCollection : Collection<GridViewToolbarItem>
     {
         public GridViewToolbarItem FindByName(string name) => Find(this, name);
-        public GridViewToolbarItem FindByText(string text) => this.FirstOrDefault(i => i.Text == text);
         internal static GridViewToolbarItem Find(System.Collections.Generic.IEnumerable<GridViewToolbarItem> items, string name)
         {
             foreach (var i in items)
@@ -42,7 +41,6 @@ namespace DevExpress.Web
 
     public class GridToolbarAdaptivitySettings
     {
-        public bool Enabled { get; set; }
         public bool EnableCollapseRootItemsToIcons { get; set; }
     }
 
@@ -61,7 +59,6 @@ namespace DevExpress.Web
 
     public class GridViewToolbarCollection : Collection<GridViewToolbar>
     {
-        public GridViewToolbar FindByName(string name) => this.FirstOrDefault(t => t.Name == name);
         /// <summary>Finds an item by name in every toolbar.</summary>
         internal GridViewToolbarItem FindItem(string name) =>
             this.Select(t => GridViewToolbarItemCollection.Find(t.Items, name)).FirstOrDefault(i => i != null);

@@ -71,7 +71,6 @@ namespace DevExpress.Web
         // ---- events ----
         public event EventHandler<ASPxGridViewEditorEventArgs> CellEditorInitialize;
         public event EventHandler<ASPxGridViewCustomCallbackEventArgs> CustomCallback;
-        public event EventHandler<ASPxGridViewCustomButtonCallbackEventArgs> CustomButtonCallback;
         public event EventHandler<ASPxGridViewCustomButtonEventArgs> CustomButtonInitialize;
         public event EventHandler<ASPxGridViewCommandButtonEventArgs> CommandButtonInitialize;
         public event EventHandler<ASPxGridViewColumnDisplayTextEventArgs> CustomColumnDisplayText;
@@ -83,9 +82,7 @@ namespace DevExpress.Web
         public event EventHandler<ASPxGridViewTableDataCellEventArgs> HtmlDataCellPrepared;
         public event EventHandler<ASPxGridViewTableRowEventArgs> HtmlRowCreated;
         public event EventHandler<ASPxGridViewTableRowEventArgs> HtmlRowPrepared;
-        public event EventHandler<ASPxGridViewCustomCellMergeEventArgs> CustomCellMerge;
         public event EventHandler<ASPxGridToolbarItemClickEventArgs> ToolbarItemClick;
-        public event EventHandler CancelRowEditing;
 
         // ---- state ----
         public int PageIndex
@@ -106,7 +103,6 @@ namespace DevExpress.Web
         internal int PageStart => CurrentPage < 0 || SettingsPager.Mode == GridViewPagerMode.ShowAllRecords ? 0 : CurrentPage * SettingsPager.PageSize;
         internal int PageEnd => CurrentPage < 0 || SettingsPager.Mode == GridViewPagerMode.ShowAllRecords || SettingsPager.PageSize <= 0
             ? OrderedRows.Count : Math.Min(OrderedRows.Count, PageStart + SettingsPager.PageSize);
-        public int VisibleStartIndex { get { EnsureRows(); return PageStart; } }
 
         /// <summary>The focused row (with AllowFocusedRow the first row until another is focused).</summary>
         public int FocusedRowIndex
@@ -141,13 +137,12 @@ namespace DevExpress.Web
         public void StartEdit(int visibleIndex)
         {
             var key = GetRowKey(visibleIndex);
-            if (key == null || !SettingsDataSecurity.AllowEdit || !RaiseStartRowEditing(key)) return;
+            if (key == null || !SettingsDataSecurity.AllowEdit || !RaiseStartRowEditing()) return;
             ViewState["NewRow"] = false; ViewState["EditingKey"] = key;
             ChildControlsCreated = false;
         }
         public void CancelEdit()
         {
-            if (IsEditing) CancelRowEditing?.Invoke(this, EventArgs.Empty);
             ViewState["NewRow"] = false; ViewState["EditingKey"] = null;
             ChildControlsCreated = false;
         }
@@ -158,11 +153,6 @@ namespace DevExpress.Web
             var values = EditorValues();
             bool done = IsNewRowEditing ? InsertRow(values) : UpdateRow(ViewState["EditingKey"], values);
             if (done) CancelEdit();
-        }
-        public void DeleteRow(int visibleIndex)
-        {
-            var key = GetRowKey(visibleIndex);
-            if (key != null && SettingsDataSecurity.AllowDelete) DeleteRow(key);
         }
 
         // ---- grouping, sorting ----
@@ -175,7 +165,6 @@ namespace DevExpress.Web
         {
             if (column is GridViewDataColumn d) { d.GroupIndex = value; groupColumns = null; orderedRows = null; }
         }
-        public void UnGroup(GridViewColumn column) => GroupBy(column, -1);
         public void ClearSort() { orderedRows = null; }
         public void ExpandAll() { ViewState["Expanded"] = true; }
         public void CollapseAll() { ViewState["Expanded"] = false; }
@@ -208,7 +197,6 @@ namespace DevExpress.Web
             }
         }
 
-        internal object FieldValue(int visibleIndex, string field) => DxData.GetValue(RowAt(visibleIndex), field);
 
         // ---- summaries ----
         readonly Dictionary<ASPxSummaryItem, object> summaryCache = new Dictionary<ASPxSummaryItem, object>();
@@ -217,14 +205,14 @@ namespace DevExpress.Web
         {
             EnsureRows();
             if (item == null) return null;
-            if (!summaryCache.TryGetValue(item, out var v)) summaryCache[item] = v = ComputeSummary(item, OrderedRows, 0, true);
+            if (!summaryCache.TryGetValue(item, out var v)) summaryCache[item] = v = ComputeSummary(item, OrderedRows);
             return v;
         }
 
         public object GetGroupSummaryValue(int visibleIndex, ASPxSummaryItem item)
         {
             var range = GroupRange(visibleIndex, GroupCount - 1);
-            return ComputeSummary(item, OrderedRows.Skip(range.Item1).Take(range.Item2 - range.Item1).ToList(), range.Item1, false);
+            return ComputeSummary(item, OrderedRows.Skip(range.Item1).Take(range.Item2 - range.Item1).ToList());
         }
 
         /// <summary>Rows [start, end) of the group at <paramref name="level"/> that contains the row.</summary>
@@ -238,21 +226,21 @@ namespace DevExpress.Web
             return Tuple.Create(s, e);
         }
 
-        internal object ComputeSummary(ASPxSummaryItem item, IList<object> set, int firstIndex, bool total)
+        internal object ComputeSummary(ASPxSummaryItem item, IList<object> set)
         {
             if (item.SummaryType == SummaryItemType.Custom)
             {
-                var start = new CustomSummaryEventArgs(CustomSummaryProcess.Start, item, -1, null, null, total);
+                var start = new CustomSummaryEventArgs(CustomSummaryProcess.Start, item, null, null);
                 CustomSummaryCalculate?.Invoke(this, start);
                 object value = start.TotalValue;
                 for (int i = 0; i < set.Count; i++)
                 {
                     var row = set[i];
-                    var e = new CustomSummaryEventArgs(CustomSummaryProcess.Calculate, item, firstIndex + i, DxData.GetValue(row, item.FieldName), f => DxData.GetValue(row, f), total) { TotalValue = value };
+                    var e = new CustomSummaryEventArgs(CustomSummaryProcess.Calculate, item, DxData.GetValue(row, item.FieldName), f => DxData.GetValue(row, f)) { TotalValue = value };
                     CustomSummaryCalculate?.Invoke(this, e);
                     value = e.TotalValue;
                 }
-                var fin = new CustomSummaryEventArgs(CustomSummaryProcess.Finalize, item, -1, null, null, total) { TotalValue = value };
+                var fin = new CustomSummaryEventArgs(CustomSummaryProcess.Finalize, item, null, null) { TotalValue = value };
                 CustomSummaryCalculate?.Invoke(this, fin);
                 return fin.TotalValue;
             }
@@ -269,7 +257,7 @@ namespace DevExpress.Web
         }
 
         /// <summary>The text of a summary: DisplayFormat ("{0:n2}", "Sum = {0}" or a .NET format), then SummaryDisplayText.</summary>
-        internal string SummaryText(ASPxSummaryItem item, object value, int visibleIndex, bool group)
+        internal string SummaryText(ASPxSummaryItem item, object value, bool group)
         {
             string t;
             var f = item.DisplayFormat;
@@ -279,7 +267,7 @@ namespace DevExpress.Web
             else t = value is IFormattable fm ? fm.ToString(f, CultureInfo.CurrentCulture) : DxRender.ToStr(value);
             if (SummaryDisplayText != null)
             {
-                var e = new ASPxGridViewSummaryDisplayTextEventArgs(item, value, t, visibleIndex, group);
+                var e = new ASPxGridViewSummaryDisplayTextEventArgs(item, value, t, group);
                 SummaryDisplayText(this, e);
                 t = e.Text;
             }
@@ -287,14 +275,14 @@ namespace DevExpress.Web
         }
 
         // ---- display text, client state ----
-        internal string DisplayText(GridViewDataColumn column, int visibleIndex, object row, out bool encode)
+        internal string DisplayText(GridViewDataColumn column, object row, out bool encode)
         {
             var value = DxData.GetValue(row, column.FieldName);
             var text = column.FormatValue(value);
             encode = true;
             if (CustomColumnDisplayText != null)
             {
-                var e = new ASPxGridViewColumnDisplayTextEventArgs(column, visibleIndex, value, text, f => DxData.GetValue(row, f));
+                var e = new ASPxGridViewColumnDisplayTextEventArgs(column, value, text);
                 CustomColumnDisplayText(this, e);
                 text = e.DisplayText; encode = e.EncodeHtml;
             }
@@ -318,12 +306,6 @@ namespace DevExpress.Web
             ["n"] = IsNewRowEditing, ["e"] = ViewState["EditingKey"],
         });
 
-        public List<object> GetSelectedFieldValues(params string[] fieldNames)
-        {
-            var r = new List<object>();
-            foreach (var k in Selection.Keys) { var v = GetRowValuesByKeyValue(k, fieldNames); if (v != null) r.Add(v); }
-            return r;
-        }
 
         // ---- master-detail ----
         public object GetMasterRowKeyValue()
@@ -340,9 +322,6 @@ namespace DevExpress.Web
         public Control FindRowCellTemplateControl(int visibleIndex, GridViewDataColumn column, string id) => CellContainer(visibleIndex, column)?.FindControl(id);
         public Control FindRowCellTemplateControlByKey(object keyValue, GridViewDataColumn column, string id) =>
             FindRowCellTemplateControl(FindVisibleIndexByKeyValue(keyValue), column, id);
-        public Control FindEditFormTemplateControl(string id) { EnsureChildControls(); return editForm?.FindControl(id); }
-        public Control FindFooterCellTemplateControl(GridViewColumn column, string id) { EnsureChildControls(); return footerCells.TryGetValue(column, out var c) ? c.FindControl(id) : null; }
-        public Control FindToolbarItemTemplateControl(GridToolbarItem item, string id) { EnsureChildControls(); return toolbarContainers.TryGetValue(item, out var c) ? c.FindControl(id) : null; }
 
         internal virtual ASPxGridToolbarItemClickEventArgs CreateToolbarItemClickArgs(GridToolbarItem item) => new ASPxGridToolbarItemClickEventArgs(item);
         internal virtual void RaiseToolbarItemClick(ASPxGridToolbarItemClickEventArgs e) => ToolbarItemClick?.Invoke(this, e);
@@ -354,7 +333,7 @@ namespace DevExpress.Web
         internal bool DetailButtonVisible(int visibleIndex)
         {
             if (DetailRowGetButtonVisibility == null) return true;
-            var e = new ASPxGridViewDetailRowButtonEventArgs(visibleIndex, GetRowKey(visibleIndex), DetailRows.IsVisible(visibleIndex));
+            var e = new ASPxGridViewDetailRowButtonEventArgs(visibleIndex);
             DetailRowGetButtonVisibility(this, e);
             return e.ButtonState != GridViewDetailRowButtonState.Hidden;
         }
@@ -381,7 +360,7 @@ namespace DevExpress.Web
                     {
                         if (!IsEditing) break;
                         var values = EditorValues();
-                        foreach (DictionaryEntry d in ParseValues(JsonObject(arg), ViewState["EditingKey"])) values[d.Key] = d.Value;
+                        foreach (DictionaryEntry d in ParseValues(JsonObject(arg))) values[d.Key] = d.Value;
                         if (IsNewRowEditing)
                         {
                             var all = NewRowValues ?? RaiseInitNewRow();
@@ -394,7 +373,7 @@ namespace DevExpress.Web
                 case "INSERT":
                     {
                         var values = RaiseInitNewRow();
-                        foreach (DictionaryEntry d in ParseValues(JsonObject(arg), null)) values[d.Key] = d.Value;
+                        foreach (DictionaryEntry d in ParseValues(JsonObject(arg))) values[d.Key] = d.Value;
                         if (InsertRow(values)) CancelEdit();
                         break;
                     }
@@ -402,29 +381,22 @@ namespace DevExpress.Web
                     {
                         int b = arg.IndexOf('|');
                         var key = ParseKey(b < 0 ? arg : arg.Substring(0, b));
-                        if (UpdateRow(key, ParseValues(JsonObject(b < 0 ? "{}" : arg.Substring(b + 1)), key))) CancelEdit();
+                        if (UpdateRow(key, ParseValues(JsonObject(b < 0 ? "{}" : arg.Substring(b + 1))))) CancelEdit();
                         break;
                     }
                 case "DELETE": DeleteRow(ParseKey(arg)); break;
                 case "BATCH": Batch(JsonObject(arg)); break;
-                case "CUSTOMBUTTON":
-                    {
-                        int b = arg.LastIndexOf('|');
-                        CustomButtonCallback?.Invoke(this, new ASPxGridViewCustomButtonCallbackEventArgs(b < 0 ? arg : arg.Substring(0, b),
-                            b < 0 ? -1 : int.Parse(arg.Substring(b + 1), CultureInfo.InvariantCulture)));
-                        break;
-                    }
                 case "TOOLBAR":
                     {
                         var item = Toolbars.FindItem(arg) ?? throw new ArgumentException("No toolbar item named '" + arg + "'.");
                         RaiseToolbarItemClick(CreateToolbarItemClickArgs(item));
                         break;
                     }
-                case "EXPANDDETAIL": DetailRows.ExpandRowByKey(ParseKey(arg)); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs(FindVisibleIndexByKeyValue(ParseKey(arg)), true)); break;
+                case "EXPANDDETAIL": DetailRows.ExpandRowByKey(ParseKey(arg)); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs()); break;
                 case "COLLAPSEDETAIL":
                     {
                         int i = FindVisibleIndexByKeyValue(ParseKey(arg));
-                        DetailRows.CollapseRow(i); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs(i, false)); break;
+                        DetailRows.CollapseRow(i); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs()); break;
                     }
                 default: throw new ArgumentException("Unknown grid callback command '" + cmd + "'.");
             }
@@ -443,8 +415,8 @@ namespace DevExpress.Web
             return i >= 0 ? GetRowKey(i) : s;
         }
 
-        /// <summary>Values by field name, converted to the columns' value types (ParseValue raised for each).</summary>
-        internal OrderedDictionary ParseValues(IDictionary<string, object> json, object key)
+        /// <summary>Values by field name, converted to the columns' value types.</summary>
+        internal OrderedDictionary ParseValues(IDictionary<string, object> json)
         {
             var d = new OrderedDictionary();
             var cols = DataColumns;
@@ -452,8 +424,7 @@ namespace DevExpress.Web
             {
                 var col = cols.FirstOrDefault(c => c.FieldName == kv.Key);
                 (col?.EditProperties as ComboBoxProperties)?.EnsureItems(this); // handlers read the column's items by value
-                object v = col != null ? col.ParseValue(kv.Value) : kv.Value;
-                d[kv.Key] = ParseFieldValue(kv.Key, v, key);
+                d[kv.Key] = col != null ? col.ParseValue(kv.Value) : kv.Value;
             }
             return d;
         }
@@ -464,12 +435,12 @@ namespace DevExpress.Web
             var updates = new List<KeyValuePair<object, OrderedDictionary>>();
             var deletes = new List<object>();
             if (json.TryGetValue("insert", out var ins) && ins is IEnumerable il)
-                foreach (var o in il) inserts.Add(ParseValues((IDictionary<string, object>)o, null));
+                foreach (var o in il) inserts.Add(ParseValues((IDictionary<string, object>)o));
             if (json.TryGetValue("update", out var upd) && upd is IEnumerable ul)
                 foreach (IDictionary<string, object> o in ul)
                 {
                     var key = ParseKey(DxRender.ToStr(o["key"]));
-                    updates.Add(new KeyValuePair<object, OrderedDictionary>(key, ParseValues((IDictionary<string, object>)o["values"], key)));
+                    updates.Add(new KeyValuePair<object, OrderedDictionary>(key, ParseValues((IDictionary<string, object>)o["values"])));
                 }
             if (json.TryGetValue("delete", out var del) && del is IEnumerable dl)
                 foreach (var o in dl) deletes.Add(ParseKey(DxRender.ToStr(o)));

@@ -57,7 +57,7 @@ namespace DevExpress.Web
                 foreach (var item in ToolbarItems(tb.Items))
                 {
                     if (item.Template == null) { i++; continue; }
-                    var c = new GridViewToolbarItemTemplateContainer(this, item) { ID = "DXTB" + t + "_" + i++ };
+                    var c = new GridViewToolbarItemTemplateContainer(this) { ID = "DXTB" + t + "_" + i++ };
                     item.Template.InstantiateIn(c);
                     toolbarContainers[item] = c; Controls.Add(c); created.Add(c);
                 }
@@ -68,7 +68,7 @@ namespace DevExpress.Web
             {
                 if (col.FooterTemplate != null)
                 {
-                    var c = new GridViewFooterCellTemplateContainer(this, col) { ID = "DXFC" + n };
+                    var c = new GridViewFooterCellTemplateContainer(this) { ID = "DXFC" + n };
                     col.FooterTemplate.InstantiateIn(c);
                     footerCells[col] = c; Controls.Add(c); created.Add(c);
                 }
@@ -129,7 +129,7 @@ namespace DevExpress.Web
                 editors.Controls.Add(editor);
                 SetEditorValue(editor, value is DBNull ? null : value);
                 editors.Editors[col] = editor;
-                RaiseCellEditorInitialize(new ASPxGridViewEditorEventArgs(col, vi, editor, key, value));
+                RaiseCellEditorInitialize(new ASPxGridViewEditorEventArgs(col, vi, editor, key));
             }
             return list;
         }
@@ -323,7 +323,7 @@ namespace DevExpress.Web
                     if (!col.Width.IsEmpty) cell.Width = col.Width;
                     cell.RenderBeginTag(w);
                     if (col is GridViewCommandColumn cc && cc.ShowNewButtonInHeader && SettingsDataSecurity.AllowInsert)
-                        RenderCommandButton(w, "ADDNEW", SettingsCommandButton.NewButton, SettingsText.CommandNew, cc, ColumnCommandButtonType.New, -1);
+                        RenderCommandButton(w, "ADDNEW", SettingsCommandButton.NewButton, SettingsText.CommandNew, ColumnCommandButtonType.New);
                     else w.WriteEncodedText(col.HeaderText);
                     cell.RenderEndTag(w);
                 }
@@ -352,12 +352,12 @@ namespace DevExpress.Web
                 bool starts = i == PageStart || g.Take(level + 1).Any(c => !Equals(DxData.GetValue(r[i], c.FieldName), DxData.GetValue(r[i - 1], c.FieldName)));
                 if (!starts) continue;
                 var col = g[level];
-                var text = col.HeaderText + ": " + DisplayText(col, i, r[i], out _);
-                var sums = GroupSummary.Where(s => s.Visible).Select(s => SummaryText(s, GetGroupSummaryValue(i, s), i, true)).Where(s => s.Length > 0).ToList();
+                var text = col.HeaderText + ": " + DisplayText(col, r[i], out _);
+                var sums = GroupSummary.Where(s => s.Visible).Select(s => SummaryText(s, GetGroupSummaryValue(i, s), true)).Where(s => s.Length > 0).ToList();
                 if (sums.Count > 0) text += " (" + string.Join(", ", sums) + ")";
                 var row = new TableRow { CssClass = "dxgvGroupRow" };
                 row.Cells.Add(new TableCell { ColumnSpan = Math.Max(1, leaves.Count), Text = HttpUtility.HtmlEncode(text) });
-                var e = new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Group, i, null, f => FieldValue(i, f));
+                var e = new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Group, null);
                 RaiseHtmlRow(e);
                 RenderRow(w, row, null);
                 if (!GroupsExpanded) return true;
@@ -375,7 +375,7 @@ namespace DevExpress.Web
             if (SettingsBehavior.AllowFocusedRow && i == FocusedRowIndex) row.CssClass = JoinCss(row.CssClass, "dxgvFocusedRow", FocusedRowCss);
             if (Selection.IsRowSelectedByKey(key)) row.CssClass = JoinCss(row.CssClass, "dxgvSelectedRow");
             var content = new Dictionary<TableCell, Control>();
-            var rowArgs = new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Data, i, key, f => DxData.GetValue(data, f));
+            var rowArgs = new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Data, key);
             foreach (var col in leaves)
             {
                 var cell = new TableCell();
@@ -387,11 +387,11 @@ namespace DevExpress.Web
                     if (tc != null) content[cell] = tc;
                     else
                     {
-                        var text = DisplayText(dc, i, data, out bool encode);
+                        var text = DisplayText(dc, data, out bool encode);
                         cell.Text = encode ? HttpUtility.HtmlEncode(text) : text;
                     }
                     ApplyFormatConditions(row, cell, dc, data);
-                    RaiseHtmlDataCellPrepared(new ASPxGridViewTableDataCellEventArgs(cell, dc, i, key, DxData.GetValue(data, dc.FieldName), f => DxData.GetValue(data, f)));
+                    RaiseHtmlDataCellPrepared(new ASPxGridViewTableDataCellEventArgs(cell, dc, key, f => DxData.GetValue(data, f)));
                 }
                 else if (col is GridViewCommandColumn cc)
                 {
@@ -435,14 +435,14 @@ namespace DevExpress.Web
             var sw = new System.IO.StringWriter();
             var w = new HtmlTextWriter(sw);
             if (cc.ShowEditButton && SettingsDataSecurity.AllowEdit)
-                RenderCommandButton(w, "STARTEDIT|" + i, SettingsCommandButton.EditButton, SettingsText.CommandEdit, cc, ColumnCommandButtonType.Edit, i);
+                RenderCommandButton(w, "STARTEDIT|" + i, SettingsCommandButton.EditButton, SettingsText.CommandEdit, ColumnCommandButtonType.Edit);
             if (cc.ShowNewButton && SettingsDataSecurity.AllowInsert)
-                RenderCommandButton(w, "ADDNEW", SettingsCommandButton.NewButton, SettingsText.CommandNew, cc, ColumnCommandButtonType.New, i);
+                RenderCommandButton(w, "ADDNEW", SettingsCommandButton.NewButton, SettingsText.CommandNew, ColumnCommandButtonType.New);
             if (cc.ShowDeleteButton && SettingsDataSecurity.AllowDelete)
-                RenderCommandButton(w, "DELETE|" + DxRender.ToStr(GetRowKey(i)), SettingsCommandButton.DeleteButton, SettingsText.CommandDelete, cc, ColumnCommandButtonType.Delete, i);
+                RenderCommandButton(w, "DELETE|" + DxRender.ToStr(GetRowKey(i)), SettingsCommandButton.DeleteButton, SettingsText.CommandDelete, ColumnCommandButtonType.Delete);
             foreach (var b in cc.CustomButtons.Where(b => b.Visible))
             {
-                var e = new ASPxGridViewCustomButtonEventArgs(cc, b, i, GridViewTableCommandCellType.Data);
+                var e = new ASPxGridViewCustomButtonEventArgs(cc, b, i);
                 RaiseCustomButtonInitialize(e);
                 if (e.Visible == DefaultBoolean.False) continue;
                 w.AddAttribute(HtmlTextWriterAttribute.Type, "button");
@@ -458,9 +458,9 @@ namespace DevExpress.Web
             return sw.ToString();
         }
 
-        void RenderCommandButton(HtmlTextWriter w, string callback, GridViewCommandButtonSettings s, string text, GridViewCommandColumn cc, ColumnCommandButtonType type, int i)
+        void RenderCommandButton(HtmlTextWriter w, string callback, GridViewCommandButtonSettings s, string text, ColumnCommandButtonType type)
         {
-            var e = new ASPxGridViewCommandButtonEventArgs(cc, type, i);
+            var e = new ASPxGridViewCommandButtonEventArgs(type);
             RaiseCommandButtonInitialize(e);
             if (!e.Visible) return;
             w.AddAttribute(HtmlTextWriterAttribute.Type, "button");
@@ -482,7 +482,7 @@ namespace DevExpress.Web
             var content = new Dictionary<TableCell, Control>();
             var form = new GridEditFormRender(this);
             content[cell] = form;
-            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.EditForm, i, GetRowKey(i), f => FieldValue(i, f)));
+            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.EditForm, GetRowKey(i)));
             RenderRow(w, row, content);
         }
 
@@ -535,10 +535,10 @@ namespace DevExpress.Web
                     }
                     break;
                 case GridViewTemplateReplacementType.EditFormUpdateButton:
-                    RenderCommandButton(w, "UPDATEEDIT", SettingsCommandButton.UpdateButton, SettingsText.CommandUpdate, null, ColumnCommandButtonType.Update, EditingRowVisibleIndex);
+                    RenderCommandButton(w, "UPDATEEDIT", SettingsCommandButton.UpdateButton, SettingsText.CommandUpdate, ColumnCommandButtonType.Update);
                     break;
                 case GridViewTemplateReplacementType.EditFormCancelButton:
-                    RenderCommandButton(w, "CANCELEDIT", SettingsCommandButton.CancelButton, SettingsText.CommandCancel, null, ColumnCommandButtonType.Cancel, EditingRowVisibleIndex);
+                    RenderCommandButton(w, "CANCELEDIT", SettingsCommandButton.CancelButton, SettingsText.CommandCancel, ColumnCommandButtonType.Cancel);
                     break;
             }
         }
@@ -558,7 +558,7 @@ namespace DevExpress.Web
             var row = new TableRow { CssClass = "dxgvDetailRow" };
             var cell = new TableCell { ColumnSpan = Math.Max(1, span) };
             row.Cells.Add(cell);
-            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Detail, i, GetRowKey(i), f => FieldValue(i, f)));
+            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Detail, GetRowKey(i)));
             RenderRow(w, row, new Dictionary<TableCell, Control> { [cell] = c });
         }
 
@@ -574,12 +574,12 @@ namespace DevExpress.Web
                 else
                 {
                     var texts = TotalSummary.Where(s => s.Visible && MatchesColumn(col, s.TargetColumn(false)))
-                        .Select(s => SummaryText(s, GetTotalSummaryValue(s), -1, false)).Where(t => t.Length > 0);
+                        .Select(s => SummaryText(s, GetTotalSummaryValue(s), false)).Where(t => t.Length > 0);
                     cell.Text = string.Join("<br/>", texts.Select(HttpUtility.HtmlEncode));
                 }
                 row.Cells.Add(cell);
             }
-            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Footer, -1, null, null));
+            RaiseHtmlRow(new ASPxGridViewTableRowEventArgs(row, GridViewRowType.Footer, null));
             RenderRow(w, row, content);
             w.RenderEndTag();
         }

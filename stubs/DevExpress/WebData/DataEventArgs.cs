@@ -16,12 +16,7 @@ namespace DevExpress.Web.Data
 
     public class ASPxDataInsertedEventArgs : EventArgs
     {
-        public ASPxDataInsertedEventArgs(int affectedRecords, Exception exception, OrderedDictionary newValues)
-        { AffectedRecords = affectedRecords; Exception = exception; NewValues = newValues; }
-        public int AffectedRecords { get; private set; }
-        public Exception Exception { get; private set; }
         public bool ExceptionHandled { get; set; }
-        public OrderedDictionary NewValues { get; private set; }
     }
 
     public class ASPxDataUpdatingEventArgs : CancelEventArgs
@@ -37,14 +32,7 @@ namespace DevExpress.Web.Data
 
     public class ASPxDataUpdatedEventArgs : EventArgs
     {
-        public ASPxDataUpdatedEventArgs(int affectedRecords, Exception exception, OrderedDictionary keys, OrderedDictionary oldValues, OrderedDictionary newValues)
-        { AffectedRecords = affectedRecords; Exception = exception; Keys = keys; OldValues = oldValues; NewValues = newValues; }
-        public int AffectedRecords { get; private set; }
-        public Exception Exception { get; private set; }
         public bool ExceptionHandled { get; set; }
-        public OrderedDictionary Keys { get; private set; }
-        public OrderedDictionary OldValues { get; private set; }
-        public OrderedDictionary NewValues { get; private set; }
     }
 
     public class ASPxDataDeletingEventArgs : CancelEventArgs
@@ -57,13 +45,7 @@ namespace DevExpress.Web.Data
 
     public class ASPxDataDeletedEventArgs : EventArgs
     {
-        public ASPxDataDeletedEventArgs(int affectedRecords, Exception exception, OrderedDictionary keys, OrderedDictionary values)
-        { AffectedRecords = affectedRecords; Exception = exception; Keys = keys; Values = values; }
-        public int AffectedRecords { get; private set; }
-        public Exception Exception { get; private set; }
         public bool ExceptionHandled { get; set; }
-        public OrderedDictionary Keys { get; private set; }
-        public OrderedDictionary Values { get; private set; }
     }
 
     public class ASPxDataInitNewRowEventArgs : EventArgs
@@ -74,15 +56,14 @@ namespace DevExpress.Web.Data
 
     public class ASPxDataValidationEventArgs : EventArgs
     {
-        public ASPxDataValidationEventArgs(bool isNewRow, OrderedDictionary keys, OrderedDictionary oldValues, OrderedDictionary newValues)
+        public ASPxDataValidationEventArgs(bool isNewRow, OrderedDictionary oldValues, OrderedDictionary newValues)
         {
-            IsNewRow = isNewRow; Keys = keys ?? new OrderedDictionary(); OldValues = oldValues ?? new OrderedDictionary(); NewValues = newValues ?? new OrderedDictionary();
+            IsNewRow = isNewRow; OldValues = oldValues ?? new OrderedDictionary(); NewValues = newValues ?? new OrderedDictionary();
             Errors = new Dictionary<GridViewColumn, string>();
             EditorPropertiesErrors = new Dictionary<GridViewColumn, string>();
             RowError = "";
         }
         public bool IsNewRow { get; private set; }
-        public OrderedDictionary Keys { get; private set; }
         public OrderedDictionary OldValues { get; private set; }
         public OrderedDictionary NewValues { get; private set; }
         public Dictionary<GridViewColumn, string> Errors { get; private set; }
@@ -130,15 +111,9 @@ namespace DevExpress.Web.Data
 
     public class ASPxParseValueEventArgs : EventArgs
     {
-        public ASPxParseValueEventArgs(string fieldName, object value, object keyValue) { FieldName = fieldName; Value = value; KeyValue = keyValue; }
-        public string FieldName { get; private set; }
-        public object Value { get; set; }
-        public object KeyValue { get; private set; }
     }
 
     public class ASPxStartRowEditingEventArgs : CancelEventArgs
     {
-        public ASPxStartRowEditingEventArgs(object editingKeyValue) { EditingKeyValue = editingKeyValue; }
-        public object EditingKeyValue { get; private set; }
     }
 }
