@@ -244,8 +244,6 @@ namespace DevExpress.Web
             var item = Items.FindByValue(value);
             return item != null ? item.Text : base.GetDisplayText(value);
         }
-        /// <summary>The display text of a value, binding the items through the owner first.</summary>
-        internal string GetDisplayText(object value, Control owner) { EnsureItems(owner); return GetDisplayText(value); }
     }
 
     /// <summary>Fills list items from rows.</summary>

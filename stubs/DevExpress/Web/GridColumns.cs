@@ -81,7 +81,6 @@ namespace DevExpress.Web
         internal string FormatValue(object value)
         {
             var p = EditProperties;
-            if (p is ComboBoxProperties combo && Grid != null) return combo.GetDisplayText(value, Grid);
             return p != null ? p.GetDisplayText(value) : DxRender.ToStr(value);
         }
 

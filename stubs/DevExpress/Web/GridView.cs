@@ -423,7 +423,6 @@ namespace DevExpress.Web
             foreach (var kv in json)
             {
                 var col = cols.FirstOrDefault(c => c.FieldName == kv.Key);
-                (col?.EditProperties as ComboBoxProperties)?.EnsureItems(this); // handlers read the column's items by value
                 d[kv.Key] = col != null ? col.ParseValue(kv.Value) : kv.Value;
             }
             return d;
