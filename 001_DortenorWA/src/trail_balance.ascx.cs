@@ -5,10 +5,13 @@ using System.Web.UI.WebControls;
 using DevExpress.Web;
 using DevExpress.Data;
 
-// Code-behind of ~/userControls/trail_balance.ascx (trial balance, page 19): the grid reads
-// get_trail_bal(comp_id, f_date, t_date); the footer shows the debit and credit totals.
-public partial class userControls_trail_balance : dortenor.ControlBase
+// The account totals reports (trial balance, income statement): the grid reads the report's function
+// for (comp_id, f_date, t_date); a row opens the account's statement; the footer sums its debits and credits.
+public abstract class account_totals_report : dortenor.ControlBase
 {
+    protected abstract string name { get; }
+    protected abstract double total(string field, double debit, double credit);
+    protected abstract string total_text(string field, string value);
     private ASPxDateEdit f_date_, t_date_;
     private string comp_id = "0";
     private string user_id = "1";
@@ -25,7 +28,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
         get_user_info();
         if (!IsPostBack)
         {
-            this.Page.Title = "ميزان المراجعة";
+            this.Page.Title = name;
         }
         bind_gv();
     }
@@ -41,7 +44,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
         SqlDataSource1.SelectParameters["f_date"].DefaultValue = f;
         SqlDataSource1.SelectParameters["t_date"].DefaultValue = t;
         SqlDataSource1.SelectParameters["round"].DefaultValue = get_web_conf("round").ToString();
-        ASPxGridView1.Columns["title"].Caption = get_header("تقرير ميزان المراجعة", f, t);
+        ASPxGridView1.Columns["title"].Caption = get_header("تقرير " + name, f, t);
         ASPxGridView1.DataBind();
     }
     private string get_header(string name_, string f_date, string t_date)
@@ -60,7 +63,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
 
     protected void ASPxGridView1_ToolbarItemClick(object source, DevExpress.Web.Bootstrap.BootstrapGridViewToolbarItemClickEventArgs e)
     {
-        string name_ = "ميزان المراجعة";
+        string name_ = name;
         switch (((GridToolbarItem)e.Item).Name)
         {
             case "ExportToPDF":
@@ -81,7 +84,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
                 break;
         }
     }
-    // Parameter "1" (row double click) and the "Edit" item open the focused account's statement.
+    // Parameter "1" (row double click) and the "Edit" item (where the toolbar has one) open the focused account's statement.
     protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
     {
         if (e.Parameters == "1") open_account();
@@ -93,7 +96,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
         Session["cus_details_name"] = ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, "f1").ToString();
         ASPxWebControl.RedirectOnCallback("report_customer_details.aspx");
     }
-    // Footer: total debit (cr_l), total credit (db_l), and on the name column the difference.
+    // Footer: debits (cr_l) and credits (db_l) of the accounts shown, summed; the totals are the report's own.
     protected void ASPxGridView1_CustomSummaryCalculate(object sender, CustomSummaryEventArgs e)
     {
         if (e.SummaryProcess == CustomSummaryProcess.Start)
@@ -108,10 +111,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
         }
         if (e.SummaryProcess == CustomSummaryProcess.Finalize)
         {
-            string field = ((ASPxSummaryItem)e.Item).FieldName;
-            if (field == "cr_l") e.TotalValue = round_number(totalSumDebit);
-            else if (field == "db_l") e.TotalValue = round_number(totalSumCredit);
-            else e.TotalValue = round_number(totalSumDebit - totalSumCredit);
+            e.TotalValue = round_number(total(((ASPxSummaryItem)e.Item).FieldName, totalSumDebit, totalSumCredit));
         }
     }
     static double num(object v)
@@ -122,7 +122,7 @@ public partial class userControls_trail_balance : dortenor.ControlBase
     {
         if (e.IsTotalSummary)
         {
-            e.Text = e.Item.FieldName == "f5" ? "الفرق  : " + format_number(e.Value) : format_number(e.Value);
+            e.Text = total_text(e.Item.FieldName, format_number(e.Value));
         }
     }
     protected void ASPxGridView1_CustomColumnDisplayText(object sender, ASPxGridViewColumnDisplayTextEventArgs e)
@@ -139,5 +139,21 @@ public partial class userControls_trail_balance : dortenor.ControlBase
     protected void t_date_Load(object sender, EventArgs e)
     {
         t_date_ = sender as ASPxDateEdit;
+    }
+}
+
+// Code-behind of ~/userControls/trail_balance.ascx (trial balance, page 19): the grid reads
+// get_trail_bal(comp_id, f_date, t_date); the footer shows the debit and credit totals.
+public partial class userControls_trail_balance : account_totals_report
+{
+    protected override string name { get { return "ميزان المراجعة"; } }
+    // total debit (cr_l), total credit (db_l), and on the name column the difference
+    protected override double total(string field, double debit, double credit)
+    {
+        return field == "cr_l" ? debit : field == "db_l" ? credit : debit - credit;
+    }
+    protected override string total_text(string field, string value)
+    {
+        return field == "f5" ? "الفرق  : " + value : value;
     }
 }
