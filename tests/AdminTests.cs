@@ -45,7 +45,15 @@ namespace Tests
                 foreach (var kv in Site.Inputs(EditForm(s.Callback("/Test.aspx", f, grid, "ADDNEW")))) f[kv.Key] = kv.Value;
                 s.Callback("/Test.aspx", f, grid, "UPDATEEDIT|{\"name\":\"" + name + "\",\"username\":\"" + name
                     + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}");
+                // a second one with the box unticked (only its hidden "U" posted) is saved inactive
+                f = Site.Inputs(s.Get("/Test.aspx"));
+                foreach (var kv in Site.Inputs(EditForm(s.Callback("/Test.aspx", f, grid, "ADDNEW")))) f[kv.Key] = kv.Value;
+                f[Site.Name(f, "is_active")] = "U";
+                s.Callback("/Test.aspx", f, grid, "UPDATEEDIT|{\"name\":\"x" + name + "\",\"username\":\"x" + name
+                    + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}");
             }
+            Assert.Equal("0", Str(Site.Scalar("select is_active from users where username='x" + name + "'")));
+            using (var s = Site.LoggedIn("x" + name, "secret1")) Assert.False(s.SignedIn);
             Assert.Equal(Str(Site.Scalar("select md5('secret1')")), Str(Site.Scalar("select pw from users where username='" + name + "'")));
             using (var s = Site.LoggedIn(name, "secret1"))
             {

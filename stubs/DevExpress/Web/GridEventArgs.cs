@@ -141,6 +141,9 @@ namespace DevExpress.Web
     public class GridViewEditItemTemplateContainer : GridViewDataItemTemplateContainer
     {
         public GridViewEditItemTemplateContainer(ASPxGridView grid, int visibleIndex, object dataItem, GridViewDataColumn column, string text) : base(grid, visibleIndex, dataItem, column, text) { }
+        // Bound once, when made: the grid's binding later in the request (a callback re-reads its rows) leaves what was posted into its editors.
+        bool dataBound;
+        public override void DataBind() { if (dataBound) return; dataBound = true; base.DataBind(); }
     }
 
     public class GridViewFooterCellTemplateContainer : GridViewBaseTemplateContainer
