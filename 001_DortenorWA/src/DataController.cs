@@ -278,8 +278,8 @@ public static class DataProvider
         //get item balance 
         System.Data.DataTable dt = HttpContext.Current.Session["item_balance"] as System.Data.DataTable;
         System.Data.DataRow[] rows = null;
-        rows = dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
-        rows = dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
+        rows = dt == null ? new System.Data.DataRow[0] : dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
+        rows = dt == null ? new System.Data.DataRow[0] : dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
 
         foreach (var r in rows)
         {
@@ -299,7 +299,7 @@ public static class DataProvider
 
         }
 
-        rows = dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
+        rows = dt == null ? new System.Data.DataRow[0] : dt.Select(String.Format("item_name={0} and br_id={1}", item_id_, branch_id_));
         foreach (var r in rows)
         {
             if (double.Parse(r["item_qty"].ToString()) != 0 )
