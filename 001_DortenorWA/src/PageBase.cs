@@ -24,8 +24,17 @@ public class PageBase : System.Web.UI.Page {
         Theme = "MyDefault";
     }
 
-    public PageBase(int page_id) {
-        VerifyPermission(page_id);
+    private int? page_id_;
+
+    public PageBase(int page_id) : this() {
+        page_id_ = page_id;
+    }
+
+    protected override void OnInit(EventArgs e) {
+        base.OnInit(e);
+        if (page_id_.HasValue) {
+            VerifyPermission(page_id_.Value);
+        }
     }
 
     protected virtual void Page_Init(object sender, EventArgs e) {
