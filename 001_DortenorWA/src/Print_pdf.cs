@@ -912,7 +912,7 @@ where a.bill_id={0}
 and a.item_id=b.id and a.unit_id=c.id
  ", sql_num(p_tr_id),get_web_conf("round"));
 
-        if (offer_flag == 8 || (offer_flag == 7 && ext_params == null))
+        if (offer_flag == 8 || offer_flag == 9 || (offer_flag == 7 && ext_params == null))
         {
 
             query = string.Format(@"select b.name item_name,c.name unit_name
@@ -3190,7 +3190,7 @@ and a.p_id={2}
         System.Web.HttpContext.Current.Response.ClearHeaders();
         System.Web.HttpContext.Current.Response.ContentType = "application/pdf";
         System.Web.HttpContext.Current.Response.Charset = string.Empty;
-        System.Web.HttpContext.Current.Response.Cache.SetCacheability(HttpCacheability.Public);
+        System.Web.HttpContext.Current.Response.Cache.SetCacheability(HttpCacheability.Private);
         System.Net.Mime.ContentDisposition cd = new
          System.Net.Mime.ContentDisposition
         {
