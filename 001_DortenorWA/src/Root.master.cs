@@ -153,9 +153,10 @@ public partial class RootMaster : MasterBase
     /// </summary>
     protected void HeadLoginStatus_LoggingOut(object sender, LoginCancelEventArgs e)
     {
-        if (WebApiConfig.pages_dt != null && !string.IsNullOrEmpty(WebApiConfig.user_id))
+        DataTable pages_ = Session["pages"] as DataTable;
+        if (pages_ != null && Request.IsAuthenticated)
         {
-            DataRow[] drr = WebApiConfig.pages_dt.Select("id=23");
+            DataRow[] drr = pages_.Select("id=23");
             if (drr != null && drr.Length > 0)
             {
                 ScriptManager.RegisterStartupScript(this, this.GetType(), "startBackup", "startBackup();", true);
@@ -175,7 +176,7 @@ public partial class RootMaster : MasterBase
     {
         HttpContext.Current.Session.Clear();
         HttpContext.Current.Session.Abandon();
-        WebApiConfig.user_id = "";
+        if (WebApiConfig.user_id == HttpContext.Current.User.Identity.GetUserId()) WebApiConfig.user_id = "";
         HttpCookie sessionCookie = new HttpCookie("ASP.NET_SessionId", "");
         sessionCookie.Expires = DateTime.Now.AddYears(-1);
         HttpContext.Current.Response.Cookies.Add(sessionCookie);
