@@ -21,9 +21,9 @@ public partial class _Default2 : PageBase
         if (!IsPostBack)
         {
 
-            // This runs on its own thread so the page does not wait for the upgrade and remote
-            // checks. Repeat work is limited by the Application dates, not by this call.
-            update_db_thread();
+            // This runs on the request thread so update_link is set before the page renders.
+            // Repeat work is limited by the Application dates, not by this call.
+            update_db();
             reset_sessions_info();
             DB.fun fu = define_db();
             FillThemesMenu();
