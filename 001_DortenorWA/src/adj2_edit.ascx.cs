@@ -336,6 +336,7 @@ and c.id= " + br_id_ + @" and c.comp_id= " + comp_id_ +
         ThreadStart job = new ThreadStart(update_item_qty);
         Thread thread = new Thread(job);
         thread.Start();
+        thread.Join();
     }
     private void update_item_qty()
     {
@@ -423,7 +424,7 @@ and c.id= " + br_id_ + @" and c.comp_id= " + comp_id_ +
     }
     string update_p_remarks()
     {
-        string sql1 = string.Format("update tr_p_temps set remarks='" + remarks.Text?.Replace("'", "''") + "' where (remarks is null or remarks='') and user_id={0} and session_id='{1}' and p_id='" + tr_id.Text + "' ", user_id, Session["session_id"]);
+        string sql1 = string.Format("update tr_p_temps set remarks='" + remarks.Text?.Replace("'", "''") + "' where (remarks is null or remarks='') and user_id={0} and session_id='{1}' and p_id='" + tr_id.Text?.Replace("'", "''") + "' ", user_id, Session["session_id"]);
         return sql1;
     }
     void get_temp_TRS(string session_id, string comp_id_, string user_id_, string tr_id_)
@@ -808,7 +809,7 @@ where no_='{16}' and session_id='{11}' and user_id={10};", obj);
 
 
         object[] obj = { tr_id.Text,
-                       GetTotalSummaryValue_total(), remarks.Text?.Replace("'", "''"), doc_ref_no.Text, date_.Text, null, null, null, Session["session_id"],user_id,comp_id,user_id,Session["tr_type"]
+                       GetTotalSummaryValue_total(), remarks.Text?.Replace("'", "''"), doc_ref_no.Text?.Replace("'", "''"), date_.Text?.Replace("'", "''"), null, null, null, Session["session_id"],user_id,comp_id,user_id,Session["tr_type"]
 ,Math.Abs(double.Parse(GetTotalSummaryValue2().ToString()))
 ,discount_type.Value,GetTotalSummaryValue3()
 ,cus_name.Value,curr.Value,br_name.Value,null,null,null,cus_name.Text?.Replace("'", "''"),cost2.Text.Length == 0? "0":cost2.Text,null,cost_id.Value,discount.Text.Length == 0? "0":discount.Text
@@ -931,11 +932,16 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
             redirect_login();
             return;
         }
-        object[] obj = { tr_id.Text,
+        int tr_id_num;
+        if (!int.TryParse(tr_id.Text, out tr_id_num))
+        {
+            return;
+        }
+        object[] obj = { tr_id_num,
                        GetTotalSummaryValue(), remarks.Text,doc_ref_no.Text ,date_.Text, "-3",Session["tr_type"],null,Session["session_id"],user_id,comp_id};
         string sql1 = string.Format(@"delete from bill_transactions 
 where bill_id={0} and  
-exists(select * from bills b where b.id=bill_transactions.bill_id and b.tr_type={6})
+exists(select * from bills b where b.id=bill_transactions.bill_id and b.tr_type={6} and b.comp_id='{10}' and check_user(b.r_user_id,{9}))
 ", obj);
         string sql2 = string.Format(@"delete from bills 
 where id={0} and comp_id='{10}'  and tr_type={6} and check_user(r_user_id,{9})
