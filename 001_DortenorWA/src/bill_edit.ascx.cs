@@ -330,12 +330,7 @@ public partial class userControls_bill_edit : dortenor.ControlBase
     }
     void item_qty_thread()
     {
-        ThreadStart ts = new ThreadStart(async () =>
-        {
-            this.update_item_qty();
-        });
-        Thread myThread = new Thread(ts);
-        myThread.Start();
+        Task.Run(() => this.update_item_qty()).GetAwaiter().GetResult();
     }
     async Task update_item_qty()
     {
@@ -584,12 +579,12 @@ where bill_id={0}  ", tr_id_, comp_id_, session_id, user_id_);
             || NewValues["item_price"] == null) return 0;
         DB.fun db = define_db();
         object[] values = new object[16] {
-            NewValues["item_id"],
+            sql_number(NewValues["item_id"]),
             sql_text(NewValues["unit_id"]),
             Math.Abs(double.Parse( NewValues["qty"].ToString())),
             Math.Abs(double.Parse(NewValues["item_price"].ToString())),
             NewValues["remark"] == null?"": sql_text(NewValues["remark"]),
-            NewValues["tax_id"],
+            NewValues["tax_id"] == null ? null : sql_number(NewValues["tax_id"]),
             NewValues["item_total"],
             comp_id,
             null,
@@ -634,12 +629,12 @@ get_tax_value({5},{2}*{3}),(select tax_type_id from tax where id={5}),{13},
         DB.fun db = define_db();
 
         object[] values = new object[20] {
-                        NewValues["item_id"],
+                        sql_number(NewValues["item_id"]),
             sql_text(NewValues["unit_id"]),
             Math.Abs(double.Parse(NewValues["qty"].ToString())),
              Math.Abs(double.Parse(NewValues["item_price"].ToString())),
              NewValues["remark"] == null?"": sql_text(NewValues["remark"]),
-            NewValues["tax_id"],
+            NewValues["tax_id"] == null ? null : sql_number(NewValues["tax_id"]),
             NewValues["item_total"],
             comp_id,null,null,user_id,Session["session_id"],curr.Value,
             null,null,null,
@@ -988,19 +983,19 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
             return;
         if (!this.pageDelete) { redirect_login(); return; }
         object[] values = new object[11] {
-            tr_id.Text,
+            sql_number(tr_id.Text),
             GetTotalSummaryValue(),
             remarks.Text,
             doc_ref_no.Text,
             date_.Text,
-       "-3",Session["tr_type"]
+       "-3",sql_number(Session["tr_type"])
              ,fund_name.Text,
             Session["session_id"],
             user_id,
             comp_id
             };
         string query3 = string.Format(@"delete from bill_transactions 
-where bill_id={0}
+where bill_id={0} and exists(select 1 from bills where id={0} and comp_id='{10}' and tr_type={6} and check_user(r_user_id,{9}))
 ", values);
         string query = string.Format(@"delete from bills 
 where id={0} and comp_id='{10}'  and tr_type={6} and check_user(r_user_id,{9})
