@@ -45,7 +45,7 @@ namespace dortenor
 
             foreach (System.Web.UI.Control uc in this.Controls)
             {
-                foreach (System.Web.UI.Control uc_ in FindAllControls(uc))
+                foreach (System.Web.UI.Control uc_ in FindAllControls(uc).Concat(new[] { uc }))
                 {
                     if (uc_ is System.Web.UI.WebControls.SqlDataSource)
                     {
