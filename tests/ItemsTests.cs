@@ -92,7 +92,7 @@ namespace Tests
             using (var s = Site.LoggedIn())
             {
                 string a = "مستورد " + Site.Tag(), b = a + " ب";
-                string answer = s.Import("/pages/excel_import.aspx", new[] { a, "مستوردة", "5", "2" }, new[] { b, "مستوردة", "", "" });
+                string answer = s.Import("/pages/excel_import.aspx", new[] { a, "مستوردة", "5", "2", "", "", "", "", "", "ملاحظة" }, new[] { b, "مستوردة", "", "" });
                 Assert.Contains("items.aspx", answer);
                 Assert.Equal(2, Site.Int("select count(*) from items where name in ('" + a + "','" + b + "')"));
 

@@ -5,6 +5,7 @@ using System.Web.UI;
 using System.Web.UI.WebControls;
 using Excel = Microsoft.Office.Interop.Excel;
 using System.IO;
+using System.Runtime.InteropServices;
 using DevExpress.Web;
 using dortenor;
 
@@ -75,9 +76,16 @@ f7 text,f8 text,user_id integer,error text)";
 
         if (xlApp != null)
         {
-            Excel.Workbook xlWorkbook = xlApp.Workbooks.Open(file_name, 0, true, 5, "", "", true, Excel.XlPlatform.xlWindows, "\t", false, false, 0, true, 1, 0);
-            Excel.Worksheet xlWorksheet = (Excel.Worksheet)xlWorkbook.Sheets[1];
-            Excel.Range xlRange = xlWorksheet.UsedRange;
+            Excel.Workbooks xlWorkbooks = null;
+            Excel.Workbook xlWorkbook = null;
+            Excel.Worksheet xlWorksheet = null;
+            Excel.Range xlRange = null;
+            try
+            {
+            xlWorkbooks = xlApp.Workbooks;
+            xlWorkbook = xlWorkbooks.Open(file_name, 0, true, 5, "", "", true, Excel.XlPlatform.xlWindows, "\t", false, false, 0, true, 1, 0);
+            xlWorksheet = (Excel.Worksheet)xlWorkbook.Sheets[1];
+            xlRange = xlWorksheet.UsedRange;
             int rowCount = xlRange.Rows.Count;
             int colCount = xlRange.Columns.Count;
              DB.fun db= define_db();
@@ -89,10 +97,18 @@ f7 text,f8 text,user_id integer,error text)";
                 fs[2] = "0";
                 fs[3] = "0";
                 fs[9] = user_id;
-                for (int j = 1; j <= colCount; j++)
+                for (int j = 1; j <= Math.Min(colCount, 9); j++)
                 {
                     Excel.Range cellValue = xlWorksheet.Cells[i, j] as Excel.Range;
-                    string sa = cellValue.Value == null ? "" : cellValue.Value.ToString().Trim();
+                    string sa;
+                    try
+                    {
+                        sa = cellValue.Value == null ? "" : cellValue.Value.ToString().Trim();
+                    }
+                    finally
+                    {
+                        if (cellValue != null) release_com(cellValue);
+                    }
                       fs[j-1]= sa.Replace("'", "''");
                 }
                 string qq = @"insert into excel_log(f1,f2,f3,f4,f5,f6,f7,f8,f9,user_id) values('{0}',
@@ -103,12 +119,29 @@ f7 text,f8 text,user_id integer,error text)";
             }
 
 
-            xlWorkbook.Close();
-            xlApp.Quit();
-
+            }
+            finally
+            {
+                if (xlRange != null) release_com(xlRange);
+                if (xlWorksheet != null) release_com(xlWorksheet);
+                if (xlWorkbook != null)
+                {
+                    xlWorkbook.Close();
+                    release_com(xlWorkbook);
+                }
+                if (xlWorkbooks != null) release_com(xlWorkbooks);
+                xlApp.Quit();
+                release_com(xlApp);
+            }
         }
     }
 
+
+    // Excel's COM objects are released; the Excel stand-in's objects are not COM objects.
+    static void release_com(object o)
+    {
+        if (Marshal.IsComObject(o)) Marshal.ReleaseComObject(o);
+    }
 
     protected void ASPxGridView1_CustomCallback(object sender, ASPxGridViewCustomCallbackEventArgs e)
     {
