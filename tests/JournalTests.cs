@@ -92,6 +92,10 @@ namespace Tests
                 var cur = Site.Scalar($"insert into currency(name,code_name) values('عملة {tag}','C{tag}') returning id");
                 s.Callback(page, f, Site.Owner(f, "ASPxGridView1"), $"BATCH|{{\"insert\":[{{\"cus_name\":\"{a}\",\"curr_name\":{cur},\"amount\":20}}]}}");
                 Assert.Contains("\"cp_add_curr\":\"عملة " + tag, s.Callback(page, f, Site.Beside(f, "hf", "ASPxCallbackPanel1"), "1"));
+                // the payment vouchers' list opens a new payment voucher
+                var l = Site.Inputs(s.Get("/pages/report_docs.aspx?t=6"));
+                s.Callback("/pages/report_docs.aspx?t=6", l, Site.Owner(l, "ASPxGridView1"), "TOOLBAR|New");
+                Assert.EndsWith("/pages/add_doc.aspx?t=6", s.Last.RequestMessage.RequestUri.PathAndQuery);
             }
         }
     }

@@ -90,7 +90,7 @@ public class userControls_docs_list : ControlBase
                 break;
             case "New":
                 Session["doc_tr_id"] = null;
-                Response.Redirect("add_doc.aspx?t=5");
+                Response.Redirect("add_doc.aspx?t=" + Request.QueryString["t"]);
                 break;
             case "Edit":
                 Session["doc_tr_id"] = ASPxGridView1.GetRowValues(ASPxGridView1.FocusedRowIndex, new string[] { "p_id" }).ToString();
