@@ -152,7 +152,7 @@ public class userControls_design_list : ControlBase
         }
         DB.fun db = define_db();
         string query = string.Format(@"delete from bill_transactions3 
-where bill_id={0}
+where bill_id in (select id from bills3 where id={0} and comp_id='{10}'  and tr_type={6} and check_user(r_user_id,{9}))
 ", e.Keys["id"], null, null, null, null, null, trType, null, null, Session["user_id"], Session["comp_id"]);
      
         string query1 = string.Format(@"delete from bills3 
