@@ -600,6 +600,7 @@ and bb.id=bill_transactions3.bill_id )  ", "0", sql_text(item_id_), comp_id_, us
 
         fun db1 = define_db();
         object[] o = new object[16];
+        o[12] = sql_text(order_id.Text);
         o[0] = sql_text(NewValues["item_id"]);
         o[1] = sql_text(NewValues["unit_id"]);
         o[2] = Math.Abs(Double.Parse(NewValues["qty"].ToString()));
@@ -619,7 +620,7 @@ base_unit,qty_pr,tax_id,t_val,
 user_id,session_id)
             values('{0}',(select item_type_id from items where id='{0}'),'{2}','{2}',
 get_item_base_price('{0}','{1}',{3})
-,'{12}','{4}',(select id from units where name='{1}')
+,(select curr_id from bills3 where comp_id={7} and bill_no2='{12}' and tr_type=41),'{4}',(select id from units where name='{1}')
             ,(select u_val from unit_item where item_id='{0}' and unit_id=(select id from units where name='{1}')),
 (select unit_id from items where id='{0}'),{2},'{5}',
 get_tax_value('{5}',{2}*{3}),
@@ -643,6 +644,7 @@ get_tax_value('{5}',{2}*{3}),
 
         fun db1 = define_db();
         object[] o = new object[20];
+        o[12] = sql_text(order_id.Text);
         o[0] = sql_text(NewValues["item_id"]);
         o[1] = sql_text(NewValues["unit_id"]);
         o[2] = Math.Abs(Double.Parse(NewValues["qty"].ToString()));
@@ -679,7 +681,7 @@ price=get_item_base_price('{0}','{1}',{3})
 u_val=(select u_val from unit_item where item_id='{0}' 
 and unit_id=(select id from units where name='{1}')
 )
-,curr_id={12},
+,curr_id=(select curr_id from bills3 where comp_id={7} and bill_no2='{12}' and tr_type=41),
 tax_id='{5}',t_val=get_tax_value('{5}',{2}*{3})
 
 ,user_id='{10}',session_id='{11}'
@@ -905,7 +907,7 @@ unit_id='{25}',base_unit=(select unit_id from items where id='{16}' and comp_id=
 u_val=(select u_val from unit_item where item_id='{16}' and unit_id='{25}'),
 item_id='{16}',tran_status=2,bill_type=2,
 bill_no2='{3}',remarks='{2}',
-bill_no={20},user_id={10} ,param2='{22}'
+bill_no={20},user_id={11} ,param2='{22}'
 ,cost_t='{29}',order_id='{30}',br_id3='{31}'
 ,br_id1={34},br_id2={35}
 ,cost1=(select cost1*'{32}' from bills3 where comp_id={10} and bill_no2='{33}'  and tr_type=41)
@@ -1027,7 +1029,8 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
         o[10] = comp_id;
 
         String cmd2 = string.Format(@"delete from bill_transactions3 
-where bill_id='{0}'
+where bill_id='{0}' and exists(select 1 from bills3 b where b.id=bill_transactions3.bill_id
+and b.comp_id='{10}' and b.tr_type='{6}' and check_user(b.r_user_id,{9}))
 ", o);
 
 
