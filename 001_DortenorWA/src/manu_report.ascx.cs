@@ -86,11 +86,11 @@ public partial class userControls_manu_report : ControlBase
         DB.fun f = define_db();
 
 
-        // Only argument {0} is used by this format; the user and company arguments are ignored.
+        // Lines are removed only when their bill header matches the same user, company and type guards.
         string sql = string.Format(@"delete from bill_transactions3 
-where bill_id={0}
+where bill_id={0} and exists (select 1 from bills3 where id={0} and comp_id='{2}' and tr_type={3} and check_user(r_user_id,{1}))
 ", sql_number(e.Keys["id"])
-            , Session["user_id"], Session["comp_id"]);
+            , sql_number(Session["user_id"]), Session["comp_id"], sql_number(Session["tr_type"]));
 
         // Placeholders {6}, {9} and {10} pick the transaction type, user and company; the null
         // arguments only fill unused positions.
