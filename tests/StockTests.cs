@@ -168,7 +168,6 @@ namespace Tests
             using (var s = Site.LoggedIn())
             {
                 var f = Site.Inputs(s.Get(page));
-                System.Threading.Thread.Sleep(1500); // the page works out the store's balances on a thread
                 string grid = Site.Owner(f, "ASPxGridView1");
                 Assert.Contains("الكمية المتاحة : 10", Callback(s, page, f, grid, "INSERT|" + Site.Line(item, 11)));
                 Callback(s, page, f, grid, "BATCH|{\"insert\":[" + Site.Line(item, 4) + "]}");

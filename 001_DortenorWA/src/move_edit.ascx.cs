@@ -144,9 +144,7 @@ public class userControls_move_edit : dortenor.ControlBase
     }
     void item_qty_thread()
     {
-        ThreadStart threadDelegate = new ThreadStart(update_item_qty);
-        Thread newThread = new Thread(threadDelegate);
-        newThread.Start();
+        update_item_qty();
     }
     void update_item_qty()
     {
@@ -397,7 +395,7 @@ where no_='{16}' and session_id='{11}' and user_id={10};", p);
         ,null
         ,user_id
         ,Session["session_id"]
-        ,sql_text(NewValues["id"])
+        ,sql_text(Keys["id"])
         };
 
         string sql_stmt = string.Format(@"delete from  items_temp  where no_='{12}' and session_id='{11}'
@@ -654,7 +652,7 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
 
         string sql_delPayment = string.Format(
 @"delete from bill_transactions 
-where bill_id={0}
+where bill_id={0} and bill_id in (select id from bills where id={0} and comp_id='{10}'  and tr_type={6} and check_user(r_user_id,{9}))
 ", p);
         string sql_delbills_ =
 string.Format(@"delete from bills 
@@ -909,7 +907,7 @@ where id={0} and comp_id='{10}'  and tr_type={6} and check_user(r_user_id,{9})
         {
             return;
         }
-        if (e.NewValues["item_id"] == null || e.NewValues["unit_id"] == null)
+        if (e.NewValues["item_id"] == null || e.NewValues["unit_id"] == null || e.NewValues["qty"] == null)
         {
             return;
         }
