@@ -156,6 +156,11 @@ public class userControls_transactions_doc_in : ControlBase
     {
         GridViewFeaturesHelper.SetupGlobalGridViewBehavior(ASPxGridView1, "", false);
     }
+    protected override void OnUnload(EventArgs e)
+    {
+        if (conn != null) conn.Dispose();
+        base.OnUnload(e);
+    }
 
 
     public void hide_controls(bool b)
@@ -909,7 +914,7 @@ where p_id={0} and comp_id='{10}' and bill_id=-3 and p_id<>0 and tr_type={6}
             {
                 if (!is_number(e.Parameter.ToString()) && check_cus_exist(e.Parameter.ToString(), comp_id) == 0)
                 {
-                    if (ASPxRadioButtonList2.Value != Request.QueryString["t"])
+                    if (ASPxRadioButtonList2.Value?.ToString() != Request.QueryString["t"])
                     {
                         ASPxFormLayout1.DataBind();
                         reset_fields(true);
