@@ -130,10 +130,16 @@ public class userControls_offer_list : ControlBase
     }
     protected void ASPxGridView1_RowDeleting(object sender, DevExpress.Web.Data.ASPxDataDeletingEventArgs e)
     {
+        check_permissions();
+        if (!pageDelete)
+        {
+            e.Cancel = true;
+            return;
+        }
         DB.fun fn = this.define_db();
         int tr_type = int.Parse(Session["tr_type"].ToString(), System.Globalization.CultureInfo.InvariantCulture);
 
-        string sql = string.Format("delete from bill_transactions2 \r\nwhere bill_id={0}\r\n"
+        string sql = string.Format("delete from bill_transactions2 \r\nwhere bill_id={0} and bill_id in (select id from bills2 where id={0} and comp_id='{10}' and tr_type={6} and check_user(r_user_id,{9}))\r\n"
                                      , e.Keys["id"]
                                      , null
                                      , null
