@@ -1142,7 +1142,7 @@ round(( case when ( (a.tr_type in(2,21) and a.is_back=0)
 from items_cost_calc a,tran_type b,items c,branches d  
                   where a.tr_type=b.id and a.item_id=c.id and a.br_id=d.id 
 				  and a.item_id=@item_id and d.id=@br_id and c.comp_id=@comp_id "+
-(end_date_flag?" and COALESCE(a.e_date::text,'')=trim(?) ":"")
+(end_date_flag?" and COALESCE(a.e_date::text,'')=trim(@e_date) ":"")
 + date_query("a.date_", f_date, t_date) + " order by a.item_id,a.date_,a.bill_id ";
         return sql;
     }
