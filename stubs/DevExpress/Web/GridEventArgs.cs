@@ -49,6 +49,8 @@ namespace DevExpress.Web
 
     public class ASPxGridViewDetailRowEventArgs : EventArgs
     {
+        public ASPxGridViewDetailRowEventArgs(int visibleIndex) { VisibleIndex = visibleIndex; }
+        public int VisibleIndex { get; }
     }
 
     public enum GridViewDetailRowButtonState { Default = 0, Visible, Hidden }

@@ -392,11 +392,11 @@ namespace DevExpress.Web
                         RaiseToolbarItemClick(CreateToolbarItemClickArgs(item));
                         break;
                     }
-                case "EXPANDDETAIL": DetailRows.ExpandRowByKey(ParseKey(arg)); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs()); break;
+                case "EXPANDDETAIL": DetailRows.ExpandRowByKey(ParseKey(arg)); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs(FindVisibleIndexByKeyValue(ParseKey(arg)))); break;
                 case "COLLAPSEDETAIL":
                     {
                         int i = FindVisibleIndexByKeyValue(ParseKey(arg));
-                        DetailRows.CollapseRow(i); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs()); break;
+                        DetailRows.CollapseRow(i); DetailRowExpandedChanged?.Invoke(this, new ASPxGridViewDetailRowEventArgs(i)); break;
                     }
                 default: throw new ArgumentException("Unknown grid callback command '" + cmd + "'.");
             }
