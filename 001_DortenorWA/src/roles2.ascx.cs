@@ -271,9 +271,9 @@ id as acc_id, name as acc_name, parent_id::text,
         }
         protected void ASPxGridView1_DetailRowExpandedChanged(object sender, ASPxGridViewDetailRowEventArgs e)
         {
-            var x = ASPxGridView1.FindDetailRowTemplateControl(ASPxGridView1.FindVisibleIndexByKeyValue(ASPxGridView1.GetMasterRowKeyValue()), "ASPxGridView2") as ASPxVerticalGrid;
+            var x = ASPxGridView1.FindDetailRowTemplateControl(e.VisibleIndex, "ASPxGridView2") as ASPxVerticalGrid;
 
-            x.DataBind();
+            if (x != null) x.DataBind();
         }
 
         protected void ASPxGridView1_CustomCellMerge(object sender, BootstrapGridViewCustomCellMergeEventArgs e)
