@@ -157,12 +157,12 @@ public partial class userControls_stock_list : ControlBase
     protected void ASPxGridView1_RowUpdating(object sender, ASPxDataUpdatingEventArgs e)
     {
         DB.fun f = define_db();
-        // An update removes every price row of the item, across all units, before inserting a
-        // single row without a unit.
-        string sql = string.Format(@"delete from item_price where item_id={0}", sql_number(e.NewValues["item_id"]), sql_number(e.NewValues["sls_u_price"]), sql_number(e.NewValues["curr_id"]), DateTime.Parse(e.NewValues["date_"].ToString()).ToString("yyyy-MM-dd"));
+        // An update removes the price row of the same item and unit before inserting the new
+        // row for that unit.
+        string sql = string.Format(@"delete from item_price where item_id={0} and unit_id={4}", sql_number(e.NewValues["item_id"]), sql_number(e.NewValues["sls_u_price"]), sql_number(e.NewValues["curr_id"]), DateTime.Parse(e.NewValues["date_"].ToString()).ToString("yyyy-MM-dd"), sql_number(e.NewValues["unit_id"]));
         // Unlike insert, the price is stored as abs value with no division by unit size.
-        string sql1 = string.Format(@"insert into item_price(item_id,sls_u_price,date_,curr_id
-) values({0},abs({1}),date('{3}'),{2})", sql_number(e.NewValues["item_id"]), sql_number(e.NewValues["sls_u_price"]), sql_number(e.NewValues["curr_id"]), DateTime.Parse(e.NewValues["date_"].ToString()).ToString("yyyy-MM-dd"));
+        string sql1 = string.Format(@"insert into item_price(item_id,unit_id,sls_u_price,date_,curr_id
+) values({0},{4},abs({1}),date('{3}'),{2})", sql_number(e.NewValues["item_id"]), sql_number(e.NewValues["sls_u_price"]), sql_number(e.NewValues["curr_id"]), DateTime.Parse(e.NewValues["date_"].ToString()).ToString("yyyy-MM-dd"), sql_number(e.NewValues["unit_id"]));
 
         int cnt = f.ExecuteTransaction(new[] { sql, sql1 });
         if (cnt > 0)
