@@ -281,6 +281,7 @@ public partial class userControls_design_edit : dortenor.ControlBase
     {
         Thread th = new Thread(update_item_qty);
         th.Start();
+        th.Join();
     }
     private void update_item_qty()
     {
@@ -910,8 +911,13 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
         }
 
 
+        int tr_id_num;
+        if (!int.TryParse(tr_id.Text, out tr_id_num))
+        {
+            return;
+        }
         object[] vars = new object[] {
-                 tr_id.Text,GetTotalSummaryValue(),
+                 tr_id_num,GetTotalSummaryValue(),
                  remarks.Text,
                 doc_ref_no.Text,
                 date_.Text,
@@ -921,7 +927,7 @@ qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,disco
              user_id ,comp_id
            };
         string sqldel = string.Format(@"delete from bill_transactions3 
-where bill_id={0}
+where bill_id={0} and exists(select 1 from bills3 where id={0} and comp_id='{10}' and tr_type={6} and check_user(r_user_id,{9}))
 ", vars);
 
         string sqlupd3 = string.Format(@"delete from bills3 
