@@ -1,4 +1,4 @@
--- Reports (issue 11): the balance sheet of ~/userControls/balance_sheet.ascx. Idempotent.
+-- Reports: the balance sheet of ~/userControls/balance_sheet.ascx. Idempotent.
 -- Balance sheet up to a date ('%' = all): per account of the tree's assets (codes 1...) its net debit
 -- balance in f2, per account of liabilities and equity (codes 2...) its net credit balance in f3; the
 -- stock value at the date (get_items_cost_total) as an asset row, and the result of the revenue and

@@ -4,7 +4,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Issue 9: chart of accounts, cost centres, statements, importing accounts.
+    // Chart of accounts, cost centres, statements, importing accounts.
     public class AccountsTests
     {
         static string Json(string name, string parent, string type) =>
@@ -26,7 +26,7 @@ namespace Tests
             }
         }
 
-        // Issue 18: the seeded accounts' row keys (customers.id_no) are not tree node ids.
+        // The seeded accounts' row keys (customers.id_no) are not tree node ids.
         [Fact]
         public void Seeded_account_edited_in_the_chart_changes_that_account_and_not_a_node()
         {
@@ -82,7 +82,7 @@ namespace Tests
                 p + "," + dr + "," + cr + "," + amount + ",0,-2,'" + date + "',1,1,2,'t'," + cc + ")");
 
         // The title names the account; the footer gives the period's totals and the closing balance;
-        // a journal line's cost centre shows (issue 18).
+        // a journal line's cost centre shows.
         [Fact]
         public void Account_statement_has_its_name_the_running_balance_the_totals_the_cost_centre_and_writes_the_print_inputs()
         {

@@ -5,7 +5,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Bills, offers, thermal/e-invoice downloads, product design and production (issue 14), through the
+    // Bills, offers, thermal/e-invoice downloads, product design and production, through the
     // started program as the seeded admin.
     public class BillsTests
     {

@@ -7,7 +7,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Issue 13: items, units, item units, prices, importing items, the add-item pop-up.
+    // Items, units, item units, prices, importing items, the add-item pop-up.
     public class ItemsTests
     {
         // A grid callback ("ASPxGridView1") on the page as opened.

@@ -5,7 +5,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Journal entries, opening balances, vouchers and the exchange-rate pop-up (issue 10), through the
+    // Journal entries, opening balances, vouchers and the exchange-rate pop-up, through the
     // started program as the seeded admin.
     public class JournalTests
     {

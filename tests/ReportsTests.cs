@@ -6,7 +6,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Trial balance, income statement, balance sheet, the other reports and print_table (issue 11),
+    // Trial balance, income statement, balance sheet, the other reports and print_table,
     // through the started program as the seeded admin, on rows the tests write.
     public class ReportsTests
     {

@@ -5,7 +5,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Stores, stock transfers, adjustments, issues, stocktakes and item balances (issue 12), through
+    // Stores, stock transfers, adjustments, issues, stocktakes and item balances, through
     // the started program as the seeded admin.
     public class StockTests
     {
