@@ -76,7 +76,7 @@ Namespace Global.ASP
             ' A top-level node has no parent, so a click on it collapses every branch and then
             ' toggles that node, which leaves one branch open at a time. A click on a child node
             ' shows the client object ASPxLoadingPanel1 while the target loads.
-            events.NodeClick = "function(s, e) {" & vbCrLf & "       // alert(e.node.parent);" & vbCrLf & "        if(e.node.parent ==null)" & vbCrLf & "        {" & vbCrLf & "        s.CollapseAll();" & vbCrLf & "    e.node.SetExpanded(!e.node.GetExpanded());" & vbCrLf & "    }" & vbCrLf & "        else{" & vbCrLf & "        ASPxLoadingPanel1.Show();" & vbCrLf & "        }" & vbCrLf & "        }" & vbCrLf & "        "
+            events.NodeClick = "function(s, e) {" & vbCrLf & "       // alert(e.node.parent);" & vbCrLf & "        if(e.node.parent ==null)" & vbCrLf & "        {" & vbCrLf & "        var expanded = e.node.GetExpanded();" & vbCrLf & "        s.CollapseAll();" & vbCrLf & "    e.node.SetExpanded(!expanded);" & vbCrLf & "    }" & vbCrLf & "        else{" & vbCrLf & "        ASPxLoadingPanel1.Show();" & vbCrLf & "        }" & vbCrLf & "        }" & vbCrLf & "        "
         End Sub
 
         <DebuggerNonUserCode()>
