@@ -362,8 +362,8 @@ Public Class [MyDefault]
         Dim __ctrl As DevExpress.Web.Bootstrap.BootstrapSpinEdit = CType((ctrl), DevExpress.Web.Bootstrap.BootstrapSpinEdit)
 
 
-        ' A zero increment is set as the default for every themed spin editor.
-        __ctrl.Increment = 0D
+        ' An increment of one is set as the default for every themed spin editor.
+        __ctrl.Increment = 1D
 
         Return __ctrl
 
