@@ -408,7 +408,7 @@ Public Class usercontrols_adj2_edit_ascx : Inherits Global.userControls_adj2_edi
         __ctrl.SelectedIndexChanged = "function(s,e){" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "if(s.GetSelectedIndex()!=-1) {" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "s.SetButtonVisible(0,true);" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "}" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "else{" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "s.SetButtonVisible(0,false);" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "}" & vbCrLf & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & vbTab & "}"
         ' The report opens in a new tab only when the value is numeric. The id and the displayed
         ' name are passed in the query string.
-        __ctrl.ButtonClick = "function(s,e){" & vbCrLf & vbCrLf & "                 " & vbCrLf & " if(isNumeric(cus_name.GetValue())==false) return;" & vbCrLf & "                          window.open('report_customer_details.aspx?id='+cus_name.GetValue()" & vbCrLf & "                          +'&name='+cus_name.GetText()" & vbCrLf & "                          , '_blank');" & vbCrLf & "                          }"
+        __ctrl.ButtonClick = "function(s,e){" & vbCrLf & vbCrLf & "                 " & vbCrLf & " if(isNumeric(cus_name.GetValue())==false) return;" & vbCrLf & "                          window.open('report_customer_details.aspx?id='+cus_name.GetValue()" & vbCrLf & "                          +'&name='+encodeURIComponent(cus_name.GetText())" & vbCrLf & "                          , '_blank');" & vbCrLf & "                          }"
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>
@@ -934,7 +934,7 @@ Public Class usercontrols_adj2_edit_ascx : Inherits Global.userControls_adj2_edi
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Sub __BuildControl__control84(ByVal __ctrl As BootstrapComboBoxProperties)
         __ctrl.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control85))
-        __ctrl.DropDownStyle = DropDownStyle.DropDownList
+        __ctrl.DropDownStyle = DropDownStyle.DropDown
         __ctrl.DataSourceID = "SqlDataSource_items"
         __ctrl.TextField = "name"
         __ctrl.ValueField = "item_id"
