@@ -207,7 +207,7 @@ Public Class usercontrols_header_bill_ascx
         __ctrl.Text = "القيود"
         __ctrl.CssClasses.Control = "px-1 mx-1"
         __ctrl.AutoPostBack = False
-        __ctrl.ClientInstanceName = "btn_print"
+        __ctrl.ClientInstanceName = "btn_info"
         Me.__BuildControl__control6(__ctrl.ClientSideEvents)
         Return __ctrl
     End Function
