@@ -165,7 +165,7 @@ Namespace Global.ASP
             button.Text = "القيود"
             button.CssClasses.Control = "px-1 mx-1"
             button.AutoPostBack = False
-            button.ClientInstanceName = "btn_print"
+            button.ClientInstanceName = "btn_info"
             BuildInfoEvents(button.ClientSideEvents)
             Return button
         End Function
