@@ -116,8 +116,12 @@ namespace Tests
                 s.Get("/pages/print_inv.aspx");
                 Assert.Equal("application/pdf", s.Last.Content.Headers.ContentType.MediaType);
 
+                // a second stocktake of the same branch: the branch is offered once
+                Site.Scalar($"insert into bills2(id,tr_type,comp_id,br_id) select 900000+id,7,comp_id,br_id from bills2 where id={inv}");
                 const string check = "/pages/add_inv_check.aspx";
-                f = Site.Inputs(s.Get(check));
+                html = s.Get(check);
+                Assert.Single(Regex.Matches(Regex.Match(html, "br_name_0_I\">(.*?)</select>", RegexOptions.Singleline).Groups[1].Value, "<option"));
+                f = Site.Inputs(html);
                 string panel = Site.Beside(f, "hf", "ASPxCallbackPanel1");
                 f[Site.Name(f, "f_bill_no")] = inv.ToString();
                 f[Site.Name(f, "t_bill_no")] = inv.ToString();

@@ -138,7 +138,7 @@ Public Class usercontrols_inv_check_edit_ascx
         Dim source As New SqlDataSource()
         SqlDataSource_branches_inv = source
         source.ID = "SqlDataSource_branches_inv"
-        source.SelectCommand = "select b.id,b.name as name,b.id br_id from bills2 a,branches b where a.comp_id=b.comp_id and a.comp_id=@comp_id and tr_type=7 and a.br_id=b.id order by b.id desc"
+        source.SelectCommand = "select distinct b.id,b.name as name,b.id br_id from bills2 a,branches b where a.comp_id=b.comp_id and a.comp_id=@comp_id and tr_type=7 and a.br_id=b.id order by b.id desc"
         BuildBranchesSelectParameters(source.SelectParameters)
         source.ProviderName = Convert.ToString(ConnectionStringsExpressionBuilder.GetConnectionStringProviderName("ConnectionString"), CultureInfo.CurrentCulture)
         Return source
