@@ -795,7 +795,7 @@ Namespace Global.ASP
         Public Sub __DataBind__control77(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As ListEditItemTemplateContainer = CType(target.BindingContainer, ListEditItemTemplateContainer)
-            target.SetDataBoundString(0, Convert.ToString(MyBase.Eval("name"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(MyBase.Eval("name"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>
