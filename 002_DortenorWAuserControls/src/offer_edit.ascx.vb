@@ -530,14 +530,13 @@ Public Class usercontrols_offer_edit_ascx
             StrDup(15, vbTab) & "}" & vbCrLf &
             StrDup(15, vbTab) & "}"
         ' The header customer value may be param2 text instead of an id, so the report opens only
-        ' for numeric values. The id and name are concatenated into the query string without URL
-        ' encoding.
+        ' for numeric values. The id and name are URL-encoded into the query string.
         __ctrl.ButtonClick = "function(s,e){" & vbCrLf &
             vbCrLf &
             "                 " & vbCrLf &
             " if(isNumeric(cus_name.GetValue())==false) return;" & vbCrLf &
-            "                          window.open('report_customer_details.aspx?id='+cus_name.GetValue()" & vbCrLf &
-            "                          +'&name='+cus_name.GetText()" & vbCrLf &
+            "                          window.open('report_customer_details.aspx?id='+encodeURIComponent(cus_name.GetValue())" & vbCrLf &
+            "                          +'&name='+encodeURIComponent(cus_name.GetText())" & vbCrLf &
             "                          , '_blank');" & vbCrLf &
             "                          }"
     End Sub
@@ -1059,7 +1058,7 @@ Public Class usercontrols_offer_edit_ascx
     <DebuggerNonUserCode()>
     Private Sub __BuildControl__control85(__ctrl As BootstrapComboBoxProperties)
         __ctrl.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control86))
-        __ctrl.DropDownStyle = DropDownStyle.DropDownList
+        __ctrl.DropDownStyle = DropDownStyle.DropDown
         __ctrl.DataSourceID = "SqlDataSource_items"
         __ctrl.TextField = "name"
         __ctrl.ValueField = "item_id"
