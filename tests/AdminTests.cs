@@ -44,7 +44,9 @@ namespace Tests
                 string grid = Site.Owner(f, "grid");
                 foreach (var kv in Site.Inputs(EditForm(s.Callback("/Test.aspx", f, grid, "ADDNEW")))) f[kv.Key] = kv.Value;
                 s.Callback("/Test.aspx", f, grid, "UPDATEEDIT|{\"name\":\"" + name + "\",\"username\":\"" + name
-                    + "\",\"pw\":\"secret1\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}");
+                    + "\",\"pw\":\"secret1\",\"phone\":\"0551234567\",\"role_id\":" + role + ",\"comp_id\":1,\"br_id\":1}");
+                // the grid shows the phone that was saved
+                Assert.Contains("<td>0551234567</td>", s.Get("/Test.aspx"));
                 // a second one with the box unticked (only its hidden "U" posted) is saved inactive
                 f = Site.Inputs(s.Get("/Test.aspx"));
                 foreach (var kv in Site.Inputs(EditForm(s.Callback("/Test.aspx", f, grid, "ADDNEW")))) f[kv.Key] = kv.Value;

@@ -800,9 +800,9 @@ Partial Public Class usercontrols_users_ascx
             "and c.role_id=d.id" & vbCrLf &
             "        and (b.comp_id=@comp_id or 0=@user_id)" & vbCrLf &
             "order by c.username"
-        dataSource.UpdateCommand = "update users set name=@name,username=@username,pw=md5(@pw),phone=@phone,address=@address,email=@email,is_active=@is_active," & vbCrLf &
+        dataSource.UpdateCommand = "update users set name=@name,username=@username,pw=md5(@pw),gsm=@phone,address=@address,email=@email,is_active=@is_active," & vbCrLf &
             "        role_id=@role_id,br_id=@br_id,all_br=@all_br,admin_br=@admin_br where id=@id"
-        dataSource.InsertCommand = "insert into users(name,username,pw,phone,address,email,is_active,role_id,br_id,all_br,admin_br)" & vbCrLf &
+        dataSource.InsertCommand = "insert into users(name,username,pw,gsm,address,email,is_active,role_id,br_id,all_br,admin_br)" & vbCrLf &
             "         values(@name,@username,md5(@pw),@phone,@address,@email,@is_active,@role_id,@br_id,@all_br,@admin_br)"
         dataSource.DeleteCommand = "delete from users where id=@id"
         Me.__BuildControl__control49(dataSource.SelectParameters)
