@@ -1343,7 +1343,7 @@ from items_cost_calc a,tran_type b,items c,branches d
                 // The customer name and report name travel in the URL because report 8 builds its
                 // caption from them.
                 ASPxWebControl.RedirectOnCallback("report_other_template.aspx?id=8&cus=" +
-                    Session["cus_name_inp"].ToString()+"&name="+Request.QueryString["name"]);
+                    Server.UrlEncode(Session["cus_name_inp"].ToString())+"&name="+Request.QueryString["name"]);
             }
             else if (Request.QueryString["id"] == "6")
             {

@@ -244,7 +244,7 @@ Partial Public Class usercontrols_bill_edit_ascx
             "                 " & vbCrLf &
             " if(isNumeric(cus_name.GetValue())==false) return;" & vbCrLf &
             "                          window.open('report_customer_details.aspx?id='+cus_name.GetValue()" & vbCrLf &
-            "                          +'&name='+cus_name.GetText()" & vbCrLf &
+            "                          +'&name='+encodeURIComponent(cus_name.GetText())" & vbCrLf &
             "                          , '_blank');" & vbCrLf &
             "                          }"
         __ctrl.Validation = "function cus_validation(s,e){ " & vbCrLf &
