@@ -903,7 +903,7 @@ Public Class usercontrols_adj2_edit_ascx : Inherits Global.userControls_adj2_edi
     Public Sub __DataBind__control86(ByVal sender As Object, ByVal e As EventArgs)
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim Container As ListEditItemTemplateContainer = CType(target.BindingContainer, ListEditItemTemplateContainer)
-        target.SetDataBoundString(0, Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

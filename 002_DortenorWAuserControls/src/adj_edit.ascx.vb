@@ -831,7 +831,7 @@ Namespace Global.ASP
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As ListEditItemTemplateContainer = CType(target.BindingContainer, ListEditItemTemplateContainer)
             ' A null name becomes an empty string.
-            target.SetDataBoundString(0, Convert.ToString(Eval("name"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Eval("name"), CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>

@@ -321,7 +321,7 @@ Partial Public Class usercontrols_bill_edit_ascx
     Public Sub __DataBind__control115(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim c As System.Web.UI.DataBoundLiteralControl = CType(sender, System.Web.UI.DataBoundLiteralControl)
         Dim Container As DevExpress.Web.ListEditItemTemplateContainer = CType(c.BindingContainer, DevExpress.Web.ListEditItemTemplateContainer)
-        c.SetDataBoundString(0, System.Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture))
+        c.SetDataBoundString(0, HttpUtility.HtmlEncode(System.Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode>

@@ -964,7 +964,7 @@ Partial Class usercontrols_design_edit_ascx
         Dim ctrl As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim container As ListEditItemTemplateContainer = CType(ctrl.BindingContainer, ListEditItemTemplateContainer)
         ' Eval reads the name of the combo item being rendered.
-        ctrl.SetDataBoundString(0, Convert.ToString(Eval("name"), CultureInfo.CurrentCulture))
+        ctrl.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(Eval("name"), CultureInfo.CurrentCulture)))
     End Sub
 
     <DebuggerNonUserCode()>

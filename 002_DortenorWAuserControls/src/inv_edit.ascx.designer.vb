@@ -674,7 +674,7 @@ Public Class usercontrols_inv_edit_ascx
     Public Sub __DataBind__control68(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim target As System.Web.UI.DataBoundLiteralControl = CType(sender, System.Web.UI.DataBoundLiteralControl)
         Dim Container As DevExpress.Web.ListEditItemTemplateContainer = CType(target.BindingContainer, DevExpress.Web.ListEditItemTemplateContainer)
-        target.SetDataBoundString(0, System.Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, HttpUtility.HtmlEncode(System.Convert.ToString(MyBase.Eval("name"), System.Globalization.CultureInfo.CurrentCulture)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCode()>

@@ -996,7 +996,7 @@ Public Class usercontrols_offer_edit_ascx
     Public Sub __DataBind__control87(sender As Object, e As EventArgs)
         Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
         Dim container As ListEditItemTemplateContainer = CType(target.BindingContainer, ListEditItemTemplateContainer)
-        target.SetDataBoundString(0, Convert.ToString(MyBase.Eval("name"), CultureInfo.CurrentCulture))
+        target.SetDataBoundString(0, HttpUtility.HtmlEncode(Convert.ToString(MyBase.Eval("name"), CultureInfo.CurrentCulture)))
     End Sub
 
     <DebuggerNonUserCode()>
