@@ -11,4 +11,4 @@ with zipfile.ZipFile('build/feed/microsoft.web.infrastructure.1.0.0.nupkg', 'w')
     z.write('build/feed-src/Microsoft.Web.Infrastructure.nuspec', 'Microsoft.Web.Infrastructure.nuspec')
     z.write('build/feed-src/lib/net40/_._', 'lib/net40/_._')
 PY
-dotnet build -nologo -v q -clp:ErrorsOnly 002_DortenorWAuserControls/src/DortenorWAuserControls.vbproj "$@"
+dotnet build -nologo -v q -clp:ErrorsOnly DortenorWAuserControls/src/DortenorWAuserControls.vbproj "$@"

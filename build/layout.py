@@ -5,8 +5,8 @@
 import glob, os, re, shutil, sys
 root = os.path.dirname(os.path.dirname(os.path.abspath(__file__)))
 site = os.path.join(root, 'run', 'site')
-src = os.path.join(root, '001_DortenorWA', 'src')
-vbsrc = os.path.join(root, '002_DortenorWAuserControls', 'src')
+src = os.path.join(root, 'DortenorWA', 'src')
+vbsrc = os.path.join(root, 'DortenorWAuserControls', 'src')
 vbproj = os.path.join(vbsrc, 'DortenorWAuserControls.vbproj')
 shutil.rmtree(site, ignore_errors=True)
 os.makedirs(os.path.join(site, 'bin'))

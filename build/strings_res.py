@@ -5,7 +5,7 @@
 import glob, os, re, struct
 root = os.path.dirname(os.path.dirname(os.path.abspath(__file__)))
 size = 1
-for f in glob.glob(os.path.join(root, '002_DortenorWAuserControls', 'src', '**', '*.vb'), recursive=True):
+for f in glob.glob(os.path.join(root, 'DortenorWAuserControls', 'src', '**', '*.vb'), recursive=True):
     text = open(f, encoding='utf-8-sig').read()
     for o, s in re.findall(r'(?:CreateResourceBasedLiteralControl\(|WriteUTF8ResourceString\(\w+, )(\d+), (\d+)', text):
         size = max(size, int(o) + int(s))

@@ -7,7 +7,7 @@ using DevExpress.Web.Data;
 using DevExpress.Web.Bootstrap;
 
 // Companies and branches (tab of /pages/users.aspx). Its generated class is
-// 002_DortenorWAuserControls/src/comp_branch.ascx.vb (not in the first commit).
+// DortenorWAuserControls/src/comp_branch.ascx.vb (not in the first commit).
 public partial class userControls_comp_branch : dortenor.ControlBase
 {
     protected void Page_Load(object sender, EventArgs e)
