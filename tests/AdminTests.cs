@@ -7,7 +7,7 @@ using Xunit;
 
 namespace Tests
 {
-    // Issue "Administration": currencies, users and roles, companies and branches, settings, backup,
+    // Administration: currencies, users and roles, companies and branches, settings, backup,
     // logs, upgrade, subscription, under construction.
     public class AdminTests
     {

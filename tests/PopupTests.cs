@@ -4,7 +4,7 @@ using Xunit;
 
 namespace Tests
 {
-    // The entry forms' quick-add pop-ups (job 49): add_account (with the page method its button calls) and
+    // The entry forms' quick-add pop-ups: add_account (with the page method its button calls) and
     // add_cash_account, through the started program as the seeded admin.
     public class PopupTests
     {
