@@ -152,6 +152,12 @@ namespace Tests
                 Assert.StartsWith("PGDMP", s.Submit("/pages/backup_db.aspx", s.Get("/pages/backup_db.aspx"), "btn_save"));
                 Assert.StartsWith("PGDMP", s.Get("/api/session/backup"));
                 byte[] dump = s.Last.Content.ReadAsByteArrayAsync().Result;
+                // a client that has not logged in gets neither the admin's state nor a backup
+                using (var other = new Site())
+                {
+                    Assert.Contains("false", other.Get("/api/session/status"));
+                    Assert.DoesNotContain("PGDMP", other.Get("/api/session/backup"));
+                }
                 Assert.NotNull(Str(Site.Scalar("select value_ from sys_conf where id=22")));
 
                 string file = Path.GetTempFileName(), db = "restore_test_" + Process.GetCurrentProcess().Id;

@@ -39,6 +39,12 @@ namespace ASP {
             GlobalConfiguration.Configure(DortenorWA.OLD_App_Code.WebApiConfig.Register);
         }
         
+        // The api controllers read the login state from the session (WebApiConfig), which Mono gives
+        // only to a handler that asks for it.
+        protected void Application_PostMapRequestHandler(object sender, System.EventArgs e) {
+            if (Context.Handler is System.Web.Http.WebHost.HttpControllerHandler) Context.Handler = new DortenorWA.OLD_App_Code.WebApiConfig.SessionHandler(Request.RequestContext.RouteData);
+        }
+        
         private void Application_End(object sender, System.EventArgs e) {
         }
         
