@@ -106,19 +106,21 @@ LANGUAGE sql STABLE AS $$
   LEFT JOIN c ON c.item_id = s.item_id AND c.br_id = s.br_id
   ORDER BY br.name, i.name $$;
 
--- the same by expiry date: f11 expiry date (text), f2 in, f4 out, f5 available
+-- the same by expiry date: f11 expiry date (text), f2 in, f4 out, f5 available; id and br_id for the
+-- drill-down to report 13
+DROP FUNCTION IF EXISTS get_items_det_e_date(integer, text, text);
 CREATE OR REPLACE FUNCTION get_items_det_e_date(p_comp_id integer, p_f_date text, p_t_date text)
-RETURNS TABLE (_id text, f1 text, f2 numeric, f4 numeric, f5 numeric, f10 text, f11 text)
+RETURNS TABLE (_id text, f1 text, f2 numeric, f4 numeric, f5 numeric, f10 text, f11 text, id integer, br_id integer)
 LANGUAGE sql STABLE AS $$
   SELECT br.name, i.name,
          sum(CASE WHEN m.qty > 0 AND (date_bound(p_f_date) IS NULL OR m.date_ >= date_bound(p_f_date)) THEN m.qty ELSE 0 END),
          sum(CASE WHEN m.qty < 0 AND (date_bound(p_f_date) IS NULL OR m.date_ >= date_bound(p_f_date)) THEN -m.qty ELSE 0 END),
-         sum(m.qty), u.name, COALESCE(m.e_date::text, '')
+         sum(m.qty), u.name, COALESCE(m.e_date::text, ''), i.id, m.br_id
   FROM item_moves(p_comp_id) m JOIN items i ON i.id = m.item_id
   LEFT JOIN branches br ON br.id = m.br_id
   LEFT JOIN units u ON u.id = i.unit_id
   WHERE date_bound(p_t_date) IS NULL OR m.date_ <= date_bound(p_t_date)
-  GROUP BY br.name, i.name, u.name, m.e_date
+  GROUP BY br.name, i.name, u.name, m.e_date, i.id, m.br_id
   ORDER BY 1, 2, 7 $$;
 
 -- stock value at a date (all branches)

@@ -125,8 +125,8 @@ namespace Tests
                     Assert.True(Rows(h) > 0, "report " + q + " has no rows");
                 }
                 Assert.True(s.Last.IsSuccessStatusCode, s.Get(R("5")));
-                // drill-downs: 1 -> 2, 3 -> 8, 6 -> 7 (from the first row)
-                foreach (var pair in new[] { new[] { "1", "2" }, new[] { "3", "8" }, new[] { "6&t=1", "7" } })
+                // drill-downs: 1 -> 2, 3 -> 8, 6 -> 7, 12 -> 13, 14 -> 13 (from the first row)
+                foreach (var pair in new[] { new[] { "1", "2" }, new[] { "3", "8" }, new[] { "6&t=1", "7" }, new[] { "12", "13" }, new[] { "14", "13" } })
                 {
                     Assert.Contains("report_other_template.aspx?id=" + pair[1], Callback(s, R(pair[0]), "CUSTOM|1", 0));
                     string h = s.Get(R(pair[1]));

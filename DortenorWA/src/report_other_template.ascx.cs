@@ -467,7 +467,7 @@ public partial class userControls_report_other_template : dortenor.ControlBase
             // This report builds its SQL text with string.Format and uses no parameters. Only the
             // dates are quote-escaped. comp_id and the rounding digits go in as plain numbers,
             // with round_q placed in {3}.
-            SqlDataSource1.SelectCommand = string.Format("select _id,f1,f10,f11,round(f2,{3}) f2,round(f4,{3}) f4,round(f5,{3}) f5 from get_items_det_e_date({0},'{1}','{2}')",
+            SqlDataSource1.SelectCommand = string.Format("select id,br_id,_id,f1,f10,f11,round(f2,{3}) f2,round(f4,{3}) f4,round(f5,{3}) f5 from get_items_det_e_date({0},'{1}','{2}')",
                 Session["comp_id"].ToString(), escape_sql(f_date_grid), escape_sql(t_date_grid),round_q);
             ASPxGridView1.DataSource = SqlDataSource1;
             // The key includes the expiry date (f11), because one item can have several lots in
@@ -539,7 +539,7 @@ public partial class userControls_report_other_template : dortenor.ControlBase
             SqlDataSource1.SelectParameters.Clear();
             // Unlike the others, this query is fully parameterised. The "%" markers are passed as
             // they are to get_items_det.
-            SqlDataSource1.SelectCommand = "select _id,f1,f10,round(f5,@round_) f5,round(f6,@round_) f6,round(f8,@round_) f8 from get_items_det(@comp_id,@f_date,@t_date)";
+            SqlDataSource1.SelectCommand = "select id,br_id,_id,f1,f10,round(f5,@round_) f5,round(f6,@round_) f6,round(f8,@round_) f8 from get_items_det(@comp_id,@f_date,@t_date)";
             SqlDataSource1.SelectParameters.Add("comp_id", DbType.Int32, Session["comp_id"].ToString());
             SqlDataSource1.SelectParameters.Add("f_date", f_date_grid);
             SqlDataSource1.SelectParameters.Add("t_date", t_date_grid);
