@@ -913,10 +913,10 @@ bill_no={20},user_id={11} ,param2='{22}'
 ,cost1=(select cost1*'{32}' from bills3 where comp_id={10} and bill_no2='{33}'  and tr_type=41)
 ,cost2=(select cost2*'{32}' from bills3 where comp_id={10} and bill_no2='{33}'  and tr_type=41)
 ,cost3=(select cost3*'{32}' from bills3 where comp_id={10} and bill_no2='{33}'  and tr_type=41)
-where id='{21}'", o);
+where id='{21}' and comp_id={10}", o);
 
 
-            String cmd3 = string.Format(@"delete from bill_transactions3 where bill_id='{21}'", o);
+            String cmd3 = string.Format(@"delete from bill_transactions3 where bill_id=(select id from bills3 where id='{21}' and comp_id={10})", o);
 
 
 
@@ -927,7 +927,7 @@ where id='{21}'", o);
 qty,qty_t,qty_pr,cost_price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val)
 select (select id from bills3 where id='{21}'),item_id,item_type_id,
 qty,qty_t,qty_pr,price,curr_id,remark,unit_id,u_val,base_unit,tax_id,t_val,discount_id,d_val
- from items_temp where session_id='{8}' and user_id='{9}' ", o);
+ from items_temp where session_id='{8}' and user_id='{9}' and exists(select 1 from bills3 where id='{21}' and comp_id={10}) ", o);
 
             }
 
